@@ -1,0 +1,2 @@
+Public Class ObfuscationSettings
+End Class

@@ -1,0 +1,18 @@
+Public Enum TEIOperadorOperacion
+    suma
+    resta
+    multiplicacion
+    division
+    concatenacion
+    raizCuadrada
+    evaluar
+    potencia
+    mayor
+    menor
+    igual
+    ''' <summary>
+    ''' The underscores keep these names clear of the reserved words Or and And.
+    ''' </summary>
+    _or
+    _and
+End Enum

@@ -1,0 +1,6 @@
+''' <summary>
+''' No handlers are attached to these controls in this class.
+''' </summary>
+Public Class SMSPhoneList
+
+End Class

@@ -1,0 +1,54 @@
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+using SelbeNorOperatorManager;
+using RenveDex;
+
+namespace SelbeNorUserControlsC
+{
+    partial class AutomatedTraderGlobalStrategyUC
+    {
+        /// <summary> 
+        /// Required designer variable.
+        /// </summary>
+        private System.ComponentModel.IContainer components = null;
+
+        /// <summary> 
+        /// Clean up any resources being used.
+        /// </summary>
+        /// <param name="disposing">true if managed resources should be disposed; otherwise, false.</param>
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && (components != null))
+            {
+                components.Dispose();
+            }
+            base.Dispose(disposing);
+        }
+
+        #region Component Designer generated code
+
+        /// <summary> 
+        /// Required method for Designer support - do not modify 
+        /// the contents of this method with the code editor.
+        /// </summary>
+        private void InitializeComponent()
+        {
+            this.SuspendLayout();
+            // 
+            // AutomatedTraderGlobalStrategyUC
+            // 
+            this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 13F);
+            this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
+            this.BackColor = System.Drawing.Color.Transparent;
+            this.Name = "AutomatedTraderGlobalStrategyUC";
+            this.Size = new System.Drawing.Size(1258, 571);
+            this.Load += new System.EventHandler(this.AutomatedTraderGlobalStrategyUC_Load);
+            this.ResumeLayout(false);
+
+        }
+
+        #endregion
+    }
+}

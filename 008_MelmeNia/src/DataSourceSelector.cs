@@ -1,0 +1,7 @@
+internal sealed partial class DataSourceSelector
+{
+    // Methods
+    public DataSourceSelector()
+    {
+    }
+}

@@ -1,0 +1,24 @@
+Imports System.Drawing
+
+Public Class graphUtils
+    Public Shared Sub standarizeClickableObjects(ByRef dt As Data.DataTable)
+        ' ByRef lets a Nothing argument be replaced by a new table the caller sees.
+        If dt Is Nothing Then dt = New Data.DataTable
+
+        ' Only missing columns are added, so repeat calls change nothing.
+        If Not dt.Columns.Contains("idObj") Then dt.Columns.Add("idObj", GetType(System.Int32))
+        If Not dt.Columns.Contains("idGroup") Then dt.Columns.Add("idGroup", GetType(System.Int32))
+        If Not dt.Columns.Contains("tipoObj") Then dt.Columns.Add("tipoObj", GetType(String))
+    End Sub
+
+    ''' <summary>
+    ''' Returns a 25x16 solid swatch that the caller owns.
+    ''' </summary>
+    Public Shared Function getColorImage(ByVal col As Color) As Bitmap
+        Dim img As New Bitmap(25, 16)
+        Dim gr As Graphics = Graphics.FromImage(img)
+        gr.FillRectangle(New Pen(col).Brush, 0, 0, 25, 16)
+
+        Return img
+    End Function
+End Class

@@ -1,0 +1,3 @@
+Public Class ObfuscationSettings
+
+End Class

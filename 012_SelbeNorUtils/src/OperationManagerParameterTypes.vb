@@ -1,0 +1,9 @@
+''' <summary>
+''' Leading underscores allow the keywords String, Date and Boolean as member names.
+''' </summary>
+Public Enum OperationManagerParameterTypes
+    _string
+    IntValue
+    _date
+    _boolean
+End Enum

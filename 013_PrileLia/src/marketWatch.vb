@@ -1,0 +1,6 @@
+''' <summary>
+''' Declares no members, so instances carry no data or behavior.
+''' </summary>
+Public Class marketWatch
+
+End Class

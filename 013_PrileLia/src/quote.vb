@@ -1,0 +1,6 @@
+''' <summary>
+''' Declares no members, so an instance carries no data or behavior.
+''' </summary>
+Public Class quote
+    
+End Class
