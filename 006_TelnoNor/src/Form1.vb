@@ -22,7 +22,7 @@ Public Class Form1
 
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
         For Each file As String In System.IO.Directory.GetFiles(dir)
-            Dim lineReaderFileNAme As String() = file.Split("\"c)
+            Dim lineReaderFileNAme As String() = file.Split("\"c, "/"c)
             Dim fileName As String = lineReaderFileNAme(lineReaderFileNAme.Length - 1)
             ' The prefix match is case-sensitive: "newApp.exe" becomes "App.exe", but "NewApp.exe"
             ' is skipped.

@@ -837,3 +837,8 @@ Public Class YahooDataSource
     End Sub
 
 End Class
+
+''' <summary>The name the other parts call this source by.</summary>
+Public Class yahoo
+    Inherits YahooDataSource
+End Class

@@ -20,6 +20,7 @@ Public Class nortavikHttpDataUtils
         Dim blockCont As String
         While pos > 0
             tagIni = InStr(pos, html, "<")
+            If tagIni = 0 Then Exit While
             tagEnd = InStr(tagIni, html, ">")
             ' Only a tag whose span from "<" to ">" exceeds 70 characters is copied into the
             ' result. A shorter one is cut away up to its closing ">".

@@ -1,0 +1,25 @@
+#!/usr/bin/env bash
+# Builds the solution and runs both test assemblies under Mono inside Xvfb.
+# Last line: "N passed, N failed"; exits non-zero on any failure.
+set -u
+cd "$(dirname "$0")"
+dotnet build SelbeNor.sln -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
+
+export MONO_IOMAP=all no_proxy=127.0.0.1,localhost
+runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+results=$(mktemp -d)
+status=0
+for t in tests/SelbeNor.Tests/bin/Debug/SelbeNor.Tests.dll tests/SelbeNorC.Tests/bin/Debug/SelbeNorC.Tests.dll; do
+  xvfb-run -a mono "$runner" "$t" -noshadow -parallel none -xml "$results/$(basename "$t").xml" || status=1
+done
+passed=0; failed=0
+for x in "$results"/*.xml; do
+  [ -f "$x" ] || continue
+  p=$(grep -o '<assembly [^>]*' "$x" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*')
+  f=$(grep -o '<assembly [^>]*' "$x" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*')
+  passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0}))
+done
+rm -rf "$results"
+[ "$failed" -eq 0 ] && [ "$passed" -gt 0 ] || status=1
+echo "$passed passed, $failed failed"
+exit $status
