@@ -1,6 +1,9 @@
 Imports Nortavik.SelbeNorUtils.Dao
 Imports Nortavik.SelbeNorUtils
 Public Class IndexDAL
+    ''' <summary>Column names of the indices table.</summary>
+    Public Const colTicker As String = "ticker"
+    Public Const colNombre As String = "description"
     Public Shared Sub insertIndex(ByVal ticker As String, ByVal description As String)
         Dim sql As String
         sql = "DELETE FROM indices WHERE ticker = '" + ticker + "';"

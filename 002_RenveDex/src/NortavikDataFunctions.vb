@@ -123,6 +123,11 @@ Public Class NortavikDataFunctions
         cn.Close()
     End Sub
 
+    ''' <summary>Number of rows in config_alertas (Alertas.saveConfig keeps one).</summary>
+    Public Shared Function regsitrosConfig() As Integer
+        Return consulta("select count(*) from config_alertas", "NortavikICM").Tables(0).Rows(0)(0)
+    End Function
+
     Public Shared Function onlineConnection(Optional ByVal configFile As String = "config.xml") As Boolean
         Dim xmlConFile As New System.Xml.XmlDocument
         xmlConFile.Load(System.AppDomain.CurrentDomain.BaseDirectory & configFile)

@@ -1,4 +1,6 @@
 Public Class PortfolioDAL
+    ''' <summary>ORDER BY text for getOperationsByPortfolioID: newest operation first.</summary>
+    Public Const OPERACIONES_VIGENTES As String = "[date] DESC"
     Public Shared Function getPortfolios() As DataTable
         Dim query As String = "SELECT * FROM portfolios ORDER BY name ASC"
         Return NortavikDataFunctions.consulta(query).Tables(0)
@@ -154,7 +156,7 @@ Public Class PortfolioDAL
                 query = query & "" & year
             End If
             query += ")"
-            query += "*" & (dr("figure") / 100).ToString.Replace(",", ".") & ", "
+            query += "*" & (dr("Ponderacion") / 100).ToString.Replace(",", ".") & ", "
         Next
 
         query = Left(query, query.Length - 2)

@@ -38,3 +38,11 @@ Public Class fxDAL
         Return where
     End Function
 End Class
+
+''' <summary>Periodicities in minutes, as DortaRio.FXPeriodicity passes them.</summary>
+Public Enum Resolution
+    Minute = 1
+    Hour = 60
+    Day = 1440
+    Month = 43200
+End Enum
