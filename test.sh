@@ -1,16 +1,23 @@
 #!/usr/bin/env bash
-# Builds the solution and runs both test assemblies under Mono inside Xvfb.
+# Builds the solution, starts the SQL Server and web stand-ins on free loopback ports, runs both
+# test assemblies under Mono inside Xvfb and stops the stand-ins.
 # Last line: "N passed, N failed"; exits non-zero on any failure.
 set -u
 cd "$(dirname "$0")"
 dotnet build SelbeNor.sln -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
+. ./stubs/standins.sh
+start_standins
+trap stop_standins EXIT
+for d in tests/SelbeNor.Tests/bin/Debug tests/SelbeNorC.Tests/bin/Debug; do point_config_at_standin "$d"; done
 
-export MONO_IOMAP=all no_proxy=127.0.0.1,localhost
-runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+# The runner runs from the test folder in the tests' own domain, so that AppDomain.BaseDirectory is
+# the exe folder (with its trailing separator) as in the programs.
+runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472"
 results=$(mktemp -d)
 status=0
 for t in tests/SelbeNor.Tests/bin/Debug/SelbeNor.Tests.dll tests/SelbeNorC.Tests/bin/Debug/SelbeNorC.Tests.dll; do
-  xvfb-run -a mono "$runner" "$t" -noshadow -parallel none -xml "$results/$(basename "$t").xml" || status=1
+  cp "$runner"/xunit.* "$(dirname "$t")/"
+  xvfb-run -a mono "$(dirname "$t")/xunit.console.exe" "$t" -noshadow -appdomains denied -parallel none -xml "$results/$(basename "$t").xml" || status=1
 done
 passed=0; failed=0
 for x in "$results"/*.xml; do

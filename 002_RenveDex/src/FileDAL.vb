@@ -12,18 +12,18 @@ Public Class FileDAL
         Dim tickerSearch As String = "|"
         Dim pos As Integer = tickerList.IndexOf(tickerSearch + ticker.ToUpper + ",")
         getTicker = Nothing
-        If pos > 0 Then
+        If pos >= 0 Then
             getTicker = New DataTable
             Dim ticketDetails As String = tickerList.Substring(pos + ("|" + ticker + ",").Length, 3)
             Dim digOperation As Int16 = CInt(ticketDetails.Substring(0, 1))
             Dim decOperation As Int16 = CInt(ticketDetails.Substring(1, 1))
             getTicker.Columns.Add("Ticker")
-            getTicker.Columns.Add("decimal", GetType(Int16))
-            getTicker.Columns.Add("digitos", GetType(Int16))
+            getTicker.Columns.Add("instrument", GetType(Int16))
+            getTicker.Columns.Add("countryId", GetType(Int16))
             Dim row As DataRow = getTicker.NewRow()
             row("Ticker") = ticker
-            row("decimal") = decOperation
-            row("digitos") = digOperation
+            row("instrument") = decOperation
+            row("countryId") = digOperation
             getTicker.Rows.Add(row)
         End If
         Return getTicker

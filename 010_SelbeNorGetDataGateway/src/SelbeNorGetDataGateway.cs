@@ -85,11 +85,11 @@ namespace SelbeNorGetDataGateway
                                         case 1: //yhahoo 
 
                                             PrileLia.yahoo obj = new PrileLia.yahoo();
-                                            obj.getData(ticker, isDr);
-                                            price = Convert.ToString(obj.getPrice(isDr));
-                                            volume = Convert.ToString(obj.getVolume(isDr));
-                                            change = Convert.ToString(obj.getChange(isDr));
-                                            open = Convert.ToString(obj.getOpen(isDr));
+                                            obj.getData(ticker, isDr.ToString());
+                                            price = Convert.ToString(obj.getPrice(isDr.ToString()));
+                                            volume = Convert.ToString(obj.getVolume(isDr.ToString()));
+                                            change = Convert.ToString(obj.getChange(isDr.ToString()));
+                                            open = Convert.ToString(obj.getOpen(isDr.ToString()));
                                             // The date has no zero padding, for example 2024-3-5,
                                             // and this is the format given to
                                             // insertIntraDayReturn.
@@ -99,10 +99,10 @@ namespace SelbeNorGetDataGateway
 
                                         case 2: // intraday la nacion
                                             PrileLia.laNacion objLaNacion = new PrileLia.laNacion();
-                                            objLaNacion.getDataStocks(isDr);
-                                            price = objLaNacion.getPrice(ticker, isDr).ToString();
-                                            change = objLaNacion.getChange(ticker, isDr).ToString();
-                                            date = objLaNacion.getDate(ticker, isDr).ToString();
+                                            objLaNacion.getDataStocks(isDr.ToString());
+                                            price = objLaNacion.getPrice(ticker, isDr.ToString()).ToString();
+                                            change = objLaNacion.getChange(ticker, isDr.ToString()).ToString();
+                                            date = objLaNacion.getDate(ticker, isDr.ToString()).ToString();
 
                                             // Overwrites the date the source just returned, so
                                             // every stored quote carries today's date.
@@ -114,10 +114,10 @@ namespace SelbeNorGetDataGateway
 
                                 case 2: //bonos la nacion
                                     PrileLia.laNacion objLaNacionB = new PrileLia.laNacion();
-                                    objLaNacionB.getDataBonds(isDr);
-                                    price = (objLaNacionB.getPrice(ticker, isDr));
-                                    change = (objLaNacionB.getChange(ticker, isDr));
-                                    date = (objLaNacionB.getDate(ticker, isDr));
+                                    objLaNacionB.getDataBonds(isDr.ToString());
+                                    price = Convert.ToString(objLaNacionB.getPrice(ticker, isDr.ToString()));
+                                    change = Convert.ToString(objLaNacionB.getChange(ticker, isDr.ToString()));
+                                    date = Convert.ToString(objLaNacionB.getDate(ticker, isDr.ToString()));
 
                                     date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
 
@@ -127,10 +127,10 @@ namespace SelbeNorGetDataGateway
 
                                 case 3: //Opciones
                                     PrileLia.laNacion objLaNacionO = new PrileLia.laNacion();
-                                    objLaNacionO.getDataOptions(isDr);
-                                    price = (objLaNacionO.getPrice(ticker, isDr));
-                                    change = (objLaNacionO.getChange(ticker, isDr));
-                                    date = (objLaNacionO.getDate(ticker, isDr));
+                                    objLaNacionO.getDataOptions(isDr.ToString());
+                                    price = Convert.ToString(objLaNacionO.getPrice(ticker, isDr.ToString()));
+                                    change = Convert.ToString(objLaNacionO.getChange(ticker, isDr.ToString()));
+                                    date = Convert.ToString(objLaNacionO.getDate(ticker, isDr.ToString()));
 
                                     date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
                                     objLaNacionO = null;
@@ -140,13 +140,13 @@ namespace SelbeNorGetDataGateway
                                     if (c == 1) // bloomber
                                     {
                                         PrileLia.Bloomberg objBB = new PrileLia.Bloomberg();
-                                        objBB.getDataRates(isDr);
+                                        objBB.getDataRates(isDr.ToString());
 
-                                        objBB.getRates(isDr);
+                                        objBB.getRates(isDr.ToString());
 
-                                        price = objBB.getPrice(ticker, isDr).ToString();
-                                        change = objBB.getChange(ticker, isDr);
-                                        date = objBB.getDate(ticker, isDr);//se setea fecha de hoy por que no devuelve nada
+                                        price = objBB.getPrice(ticker, isDr.ToString()).ToString();
+                                        change = objBB.getChange(ticker, isDr.ToString());
+                                        date = objBB.getDate(ticker, isDr.ToString());//se setea fecha de hoy por que no devuelve nada
                                         date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
                                         objBB = null;
                                     }
@@ -154,20 +154,20 @@ namespace SelbeNorGetDataGateway
                                     {
 
                                         PrileLia.ambito objAMBIT = new PrileLia.ambito();
-                                        objAMBIT.getDataRates(isDr);
-                                        price = (objAMBIT.getPrice(ticker, isDr)).ToString();
-                                        change = (objAMBIT.getChange(ticker, isDr));
+                                        objAMBIT.getDataRates(isDr.ToString());
+                                        price = (objAMBIT.getPrice(ticker, isDr.ToString())).ToString();
+                                        change = (objAMBIT.getChange(ticker, isDr.ToString()));
                                         date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
                                         objAMBIT = null;
                                     }
                                     break;
                                 case 5: // futuros
                                     PrileLia.Bloomberg objBBFutures = new PrileLia.Bloomberg();
-                                    objBBFutures.getDataFutures(isDr);
-                                    objBBFutures.getFutures(isDr);
-                                    price = objBBFutures.getPrice(ticker, isDr).ToString();
-                                    change = objBBFutures.getChange(ticker, isDr).ToString();
-                                    date = (objBBFutures.getDate(ticker, isDr));
+                                    objBBFutures.getDataFutures(isDr.ToString());
+                                    objBBFutures.getFutures(isDr.ToString());
+                                    price = objBBFutures.getPrice(ticker, isDr.ToString()).ToString();
+                                    change = objBBFutures.getChange(ticker, isDr.ToString()).ToString();
+                                    date = (objBBFutures.getDate(ticker, isDr.ToString()));
                                     date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
                                     objBBFutures = null;
                                     break;
@@ -177,9 +177,9 @@ namespace SelbeNorGetDataGateway
                                     // "=" is removed from the ticker before the FX lookup. The bid
                                     // becomes the price and the ask goes into priceAsk, while
                                     // change is left as "".
-                                    obFX.getFXData(ticker.Replace("=", string.Empty).ToString(), isDr);
-                                    price = obFX.getFXBid(isDr);
-                                    priceAsk = obFX.getFXAsk(isDr);
+                                    obFX.getFXData(ticker.Replace("=", string.Empty).ToString(), isDr.ToString());
+                                    price = obFX.getFXBid(isDr.ToString());
+                                    priceAsk = obFX.getFXAsk(isDr.ToString());
                                     date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
                                     obFX = null;
                                     break;
@@ -188,9 +188,9 @@ namespace SelbeNorGetDataGateway
                                 // with whatever date an earlier call left behind.
                                 case 7: //riesgo pais
                                     PrileLia.ambito objRiePJ = new PrileLia.ambito();
-                                    objRiePJ.getDataRiesgoPais(isDr);
-                                    price = (objRiePJ.getPrice(ticker, isDr)).ToString();
-                                    change = (objRiePJ.getChange(ticker, isDr));
+                                    objRiePJ.getDataRiesgoPais(isDr.ToString());
+                                    price = (objRiePJ.getPrice(ticker, isDr.ToString())).ToString();
+                                    change = (objRiePJ.getChange(ticker, isDr.ToString()));
                                     objRiePJ = null;
                                     break;
                             }

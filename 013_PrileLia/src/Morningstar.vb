@@ -334,21 +334,21 @@ Public Class Morningstar
         ' Yields Nothing when this row label is absent from the page.
         Dim pos As Integer = nortavikHttpDataUtils.getPosLabel(_tenValuationData, "<TD class=""rpttablerowlabel"">Price/Cash Flow<SUP>0</SUP></TD>", 1)
         If pos > 0 Then
-            Return getDataHelperFunction("Price/Book<SUP>0</SUP>", _tenValuationData, pos)
+            Return getDataHelperFunction("Price/Cash Flow<SUP>0</SUP>", _tenValuationData, pos)
         End If
     End Function
     Public Function getValuationTenPE(ByVal key As String) As String() Implements NortavikHttpValuationTenYears.getValuationTenPE
         ' Yields Nothing when this row label is absent from the page.
         Dim pos As Integer = nortavikHttpDataUtils.getPosLabel(_tenValuationData, "<TD class=""rpttablerowlabel"">Price/Earnings<SUP>0</SUP></TD>", 1)
         If pos > 0 Then
-            Return getDataHelperFunction("Price/Book<SUP>0</SUP>", _tenValuationData, pos)
+            Return getDataHelperFunction("Price/Earnings<SUP>0</SUP>", _tenValuationData, pos)
         End If
     End Function
     Public Function getValuationTenPS(ByVal key As String) As String() Implements NortavikHttpValuationTenYears.getValuationTenPS
         ' Yields Nothing when this row label is absent from the page.
         Dim pos As Integer = nortavikHttpDataUtils.getPosLabel(_tenValuationData, "<TD class=""rpttablerowlabel"">Price/Sales<SUP>0</SUP></TD>", 1)
         If pos > 0 Then
-            Return getDataHelperFunction("Price/Book<SUP>0</SUP>", _tenValuationData, pos)
+            Return getDataHelperFunction("Price/Sales<SUP>0</SUP>", _tenValuationData, pos)
         End If
     End Function
     Public Sub getValuationTenYearsData(ByVal ticker As String, ByVal key As String) Implements NortavikHttpValuationTenYears.getValuationTenYearsData

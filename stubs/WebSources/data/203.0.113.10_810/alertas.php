@@ -1,0 +1,1 @@
+12#Comprar ACME por debajo de 40
