@@ -163,11 +163,11 @@ Partial Public Class Bono : Inherits instrumento
             ' The redemption row below is always added.
             If Not soloFuturos OrElse soloFuturos And [DateTime].Compare(dr2(ResourceLookup.ah(2098137459)), Date.Now) > 0 Then
                 ' Safe to overwrite: cupones builds a new table on every call.
-                dr2(ResourceLookup.ah(2098137487)) = dr2(ResourceLookup.ah(2098137487)) * 100 / ((1 + tasaDescuento) ^ (DateDiff(Microsoft.VisualBasic.DateInterval.Day, Date.Now.ToShortDateString, dr2(ResourceLookup.ah(2098137459))) / 365))
+                dr2(ResourceLookup.ah(2098137487)) = dr2(ResourceLookup.ah(2098137487)) * 100 / ((1 + tasaDescuento) ^ (DateDiff(Microsoft.VisualBasic.DateInterval.Day, CDate(Date.Now.ToShortDateString), dr2(ResourceLookup.ah(2098137459))) / 365))
                 Me.addRowCashFlow(dt, dr2(ResourceLookup.ah(2098137459)), dr2(ResourceLookup.ah(2098137487)))
             End If
         Next
-        Me.addRowCashFlow(dt, Me.fechaVencimiento, 100 / ((1 + tasaDescuento) ^ (DateDiff(Microsoft.VisualBasic.DateInterval.Day, Date.Now.ToShortDateString, Me.fechaVencimiento) / 365)))
+        Me.addRowCashFlow(dt, Me.fechaVencimiento, 100 / ((1 + tasaDescuento) ^ (DateDiff(Microsoft.VisualBasic.DateInterval.Day, CDate(Date.Now.ToShortDateString), Me.fechaVencimiento) / 365)))
         Return dt
     End Function
     Private Function addRowCashFlow(ByRef dt As DataTable, ByVal fecha As Date, ByVal cupon As Double)
@@ -189,7 +189,7 @@ Partial Public Class Bono : Inherits instrumento
         End If
         For f As Short = 0 To dt.Rows.Count - 1
             If dt.Rows(f)(ResourceLookup.ah(2098137459)) >= fecha Then
-                interes += dt.Rows(f)(ResourceLookup.ah(2098137487)) / ((1 + tasa) ^ (DateDiff(Microsoft.VisualBasic.DateInterval.Day, Date.Now.ToShortDateString, dt.Rows(f)(ResourceLookup.ah(2098137459))) / 365))
+                interes += dt.Rows(f)(ResourceLookup.ah(2098137487)) / ((1 + tasa) ^ (DateDiff(Microsoft.VisualBasic.DateInterval.Day, CDate(Date.Now.ToShortDateString), dt.Rows(f)(ResourceLookup.ah(2098137459))) / 365))
             End If
         Next
         Return interes
@@ -259,7 +259,7 @@ Partial Public Class Bono : Inherits instrumento
         dt = Me.cashflows()
         For indice = 0 To dt.Rows.Count - 1
             If dt.Rows(indice)(ResourceLookup.ah(2098137459)) >= Date.Today Then
-                periodo = DateDiff(Microsoft.VisualBasic.DateInterval.Day, Date.Now.ToShortDateString, dt.Rows(indice)(ResourceLookup.ah(2098137459))) / 365
+                periodo = DateDiff(Microsoft.VisualBasic.DateInterval.Day, CDate(Date.Now.ToShortDateString), dt.Rows(indice)(ResourceLookup.ah(2098137459))) / 365
                 cashFlowActualizado = dt.Rows(indice)(ResourceLookup.ah(2098137487)) / ((1 + tir) ^ periodo)
 
                 duracion += cashFlowActualizado * periodo
@@ -288,7 +288,7 @@ Partial Public Class Bono : Inherits instrumento
         x = 0
         For Each dr As DataRow In Me.cupones.Rows
             If dr(ResourceLookup.ah(2098137459)) > CDate(Date.Now.ToShortDateString) Then
-                dia = DateDiff(Microsoft.VisualBasic.DateInterval.Day, dr(ResourceLookup.ah(2098137459)), Date.Now.ToShortDateString())
+                dia = DateDiff(Microsoft.VisualBasic.DateInterval.Day, dr(ResourceLookup.ah(2098137459)), CDate(Date.Now.ToShortDateString()))
                 dia = 360 / cuponesXano + dia
                 x = dia / (360 / cuponesXano) * CDbl(dr(ResourceLookup.ah(2098137487))) * 100
                 Exit For

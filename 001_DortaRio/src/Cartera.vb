@@ -257,12 +257,12 @@ Public Class Cartera
             Me._asDataRow.Columns.Add("NowCashflow")
         End If
         Dim nr As DataRow = Me._asDataRow.NewRow
-        ' The character from getChr(46) is replaced by the current culture's decimal separator.
+        ' The character from Chr(46) is replaced by the current culture's decimal separator.
         ' The two extreme columns each trigger a fresh sweep.
-        nr.Item("InitialCost") = Format(getInitialCost, "#,##0.00").Replace(getChr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
-        nr.Item("MaxLost") = Format(getMaxLost, "#,##0.00").Replace(getChr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
-        nr.Item("MaxProfit") = Format(getMaxProfit, "#,##0.00").Replace(getChr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
-        nr.Item("NowCashflow") = Format(getCashflowNow, "#,##0.00").Replace(getChr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        nr.Item("InitialCost") = Format(getInitialCost, "#,##0.00").Replace(Chr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        nr.Item("MaxLost") = Format(getMaxLost, "#,##0.00").Replace(Chr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        nr.Item("MaxProfit") = Format(getMaxProfit, "#,##0.00").Replace(Chr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        nr.Item("NowCashflow") = Format(getCashflowNow, "#,##0.00").Replace(Chr(46), System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
         Return nr
     End Function
     Public Function getCashflowNow() As Double

@@ -60,11 +60,11 @@ Public MustInherit Class EstadoContable
 
         For Each x As DataRow In dt.Rows
 
-            Dim x_ As Integer = CInt(Math.Abs(x.Item("year") - lastYear) + 1)
-            ' Every conceptname must resolve to a row. A -1 from the lookup, or a year 100 or more
+            Dim x_ As Integer = CInt(Math.Abs(x.Item("ano") - lastYear) + 1)
+            ' Every subtype must resolve to a row. A -1 from the lookup, or a year 100 or more
             ' from lastYear, throws IndexOutOfRangeException.
-            Dim y_ As Integer = getRowIndexByRowDescription(x.Item("conceptname"))
-            matrix(x_, y_) = x.Item("value")
+            Dim y_ As Integer = getRowIndexByRowDescription(x.Item("subtype"))
+            matrix(x_, y_) = x.Item("valor")
             If y_ > maxIVer Then maxIVer = y_
             If x_ > maxIHor Then maxIHor = x_
 

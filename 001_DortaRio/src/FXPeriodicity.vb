@@ -9,4 +9,8 @@ Public Enum FXPeriodicity
   SixtyMinutes = 60
   OneDay = 1440
   ThirtyDays = 60 * 24 * 30
+  semanal1 = 60 * 24 * 7
+  minuto1 = OneMinute
+  hora1 = SixtyMinutes
+  dia1 = OneDay
 End Enum

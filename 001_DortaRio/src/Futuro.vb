@@ -71,6 +71,11 @@ Public Class Futuro
 
     End Function
 
+    ''' <summary>Theoretical price under the scenario curve tasas.</summary>
+    Public Overridable Function getPrecioEscenario(ByVal tasasOriginales As yieldCurve, ByVal tasas As yieldCurve) As Double
+        Return getPrecioTeorico(tasas)
+    End Function
+
     Public Overrides Function getValueOfVariable(ByVal var As SelbeNorUtils.TEIVariable, _
     Optional ByVal parameters As System.Collections.ArrayList = Nothing) As Double
 

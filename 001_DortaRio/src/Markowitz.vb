@@ -63,9 +63,9 @@ Public Class Markowitz
                     vec(n - nActual) = max0
 
                     ' Fills row n - nActual from column 0 to the diagonal with weight × weight ×
-                    ' covariance.
+                    ' covariance, off-diagonal cells twice, as each stands for both cross terms.
                     For j = nActual To n
-                        mat(n - nActual, n - j) = vec(n - nActual) * vec(n - j) * covar(n - j, n - nActual)
+                        mat(n - nActual, n - j) = IIf(j = nActual, 1, 2) * vec(n - nActual) * vec(n - j) * covar(n - j, n - nActual)
                     Next
                     If nActual > 1 Then
                         iterar(covar, medias, mat, vec, n, nActual - 1, idx, dt, suma, min, max, condicionesMayor, condicionesMenor)

@@ -18,10 +18,32 @@ Public Class NodoBinomial
     Public barreraActiva As Boolean = False
     Public subNodoUpIndex As Integer
     Public subNodoDownIndex As Integer
+    Const NODO_ASCENDENTE As String = "u", NODO_DESCENDENTE As String = "d"
+    ' The names 011 draws with.
+    Public ReadOnly Property F As Double
+        Get
+            Return NodeValue
+        End Get
+    End Property
+    Public ReadOnly Property S As Double
+        Get
+            Return SpotPrice
+        End Get
+    End Property
+    Public ReadOnly Property _u As Double
+        Get
+            Return UpFactor
+        End Get
+    End Property
+    Public ReadOnly Property _d As Double
+        Get
+            Return DownFactor
+        End Get
+    End Property
 
     ''' <summary>
-    ''' A parentS of -1 marks the root, and a nonzero strikeInicial then replaces der.S0. der is
-    ''' late bound, so it must expose S0 and EjercerOpcion or the call fails at run time.
+    ''' A parentS of -1 marks the root, and a nonzero strikeInicial then replaces der.subyacente.
+    ''' der is late bound: a Derivado, whose getCashflow(spot, True, True) is the exercise value.
     ''' </summary>
     Public Sub New(ByVal parentsOfMe As String, ByVal whoIam As String, ByVal pAmericano As Boolean, ByVal pNivel As Integer, ByRef der As Object, ByVal ud As Double, ByVal u As Double, ByVal d As Double, ByVal r As Double, ByVal t As Double, ByVal parentS As Double, Optional ByVal strikeInicial As Double = 0, Optional ByVal barrera As binomialBarrier = Nothing, Optional ByVal situacionBarrera As barrierSituation = Nothing)
 
@@ -35,7 +57,7 @@ Public Class NodoBinomial
                 SpotPrice = strikeInicial
 
             Else
-                SpotPrice = der.S0
+                SpotPrice = der.subyacente
             End If
             nivel = pNivel
         Else
@@ -84,7 +106,7 @@ Public Class NodoBinomial
             delta = (nsUp.NodeValue - nsDw.NodeValue) / (nsUp.SpotPrice - nsDw.SpotPrice)
             bond = (nsUp.NodeValue - (nsUp.SpotPrice * delta)) / r
             If pAmericano Then
-                Dim ValorEjercer As Double = der.EjercerOpcion(SpotPrice, True, True)
+                Dim ValorEjercer As Double = der.getCashflow(SpotPrice, True, True)
 
                 ' Exercise replaces the value only when it pays more. Fejercido keeps the exercise
                 ' value either way.
@@ -102,7 +124,7 @@ Public Class NodoBinomial
             nsUp = Nothing
         Else
 
-            NodeValue = der.EjercerOpcion(SpotPrice, True, True)
+            NodeValue = der.getCashflow(SpotPrice, True, True)
             If pAmericano Then
                 If NodeValue > 0 Then
                     ejercido = True

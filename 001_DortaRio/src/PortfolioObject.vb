@@ -83,10 +83,9 @@ Public Class Portfolio
         If dt.Rows.Count > 0 Then
             Dim drs As DataRow()
 
-            ' Rows are sorted by Fecha only. The loop below merges rows of one ticker only while
-            ' they stay next to each other in this order, so the average price follows operation
-            ' order.
-            drs = dt.Select(String.Empty, ("Fecha"))
+            ' Sorted by Ticker, then Fecha, so the loop below merges all rows of one ticker and
+            ' the average price follows operation order.
+            drs = dt.Select(String.Empty, ("Ticker, Fecha"))
             Dim i As Integer = 0
             While i < drs.Length
                 currentTicker = drs(i)("Ticker")
@@ -198,8 +197,8 @@ Public Class Portfolio
         Dim dr As New SelbeNorGetDataGateway.SelbeNorGetDataGateway
         For Each drow As DataRow In dt.Rows
             dr.getInfoTicker(drow("Ticker"))
-            ' Only "Pais" groups by country; any other value groups by instrument.
-            drow("PonderationBy") = IIf(strPonderationBy = "Pais", SelbeNorUtils.Hardcodeo.getCountryById(dr.country), SelbeNorUtils.Hardcodeo.getInstrumentById(dr.instrument))
+            ' Only "country" groups by country; any other value groups by instrument.
+            drow("PonderationBy") = IIf(strPonderationBy = "country", SelbeNorUtils.Hardcodeo.getCountryById(dr.country), SelbeNorUtils.Hardcodeo.getInstrumentById(dr.instrument))
         Next
         Dim dtGrouped As DataTable = SelbeNorUtils.SelbeNorUtils.groupBy(dt, "PonderationBy", "Ponderacion")
         Return dtGrouped

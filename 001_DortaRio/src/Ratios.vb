@@ -4,7 +4,7 @@ Public Class Ratios
     Inherits EstadoContable
 
     Public Sub New(ByVal _ticker As String, ByVal years As Integer, ByVal _lastYear As Integer, ByVal _count As Integer, Optional ByVal _variablesDefinidas As ArrayList = Nothing)
-        dt = RenveDex.tickerDAL.getData(_ticker, "CashAsset")
+        dt = RenveDex.tickerDAL.getData(_ticker, "Ratio")
         count = _count
         ticker = _ticker
         Me.lastYear = _lastYear

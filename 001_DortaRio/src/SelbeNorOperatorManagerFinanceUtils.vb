@@ -32,9 +32,9 @@ Public Class SelbeNorOperatorManagerFinanceUtils
 
         If oper Is Nothing = False Then
 
-            ' Nodes whose type name is "sapixoperation" in any case are walked into. Each leaf
+            ' Nodes whose type name is "nortavikoperation" in any case are walked into. Each leaf
             ' operand whose text contains "variable" is rebuilt into its parent's slot 1 or 2.
-            If TypeName(oper).ToLower = "sapixoperation" Then
+            If TypeName(oper).ToLower = "nortavikoperation" Then
 
                 convertStringsToOper(oper.operando1, oper.operando1, 1, oper)
                 convertStringsToOper(oper.operando2, oper.operando2, 2, oper)

@@ -145,7 +145,7 @@ Public Class CarteraTradingDinamico
             Case LCase("stDev")
                 ' These cases index parameters, so it must be supplied with the keys they read.
                 Return Me.getStDev(parameters("observations"), parameters("lag"), parameters("variable"))
-            Case LCase("dineroAcumulado")
+            Case LCase("getMoney")
                 ' A lot holding only the ticker is enough, because the methods called below
                 ' compare tickers only.
                 Dim st As New stock(0)

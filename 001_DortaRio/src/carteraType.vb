@@ -4,4 +4,5 @@
 Public Enum carteraType
   stockSimulator = 0
   automatedTrading = 1
+  carteraTrading = automatedTrading
 End Enum

@@ -57,5 +57,8 @@ Public Class Commodity
         ' Reprices on the new curve but keeps the convenience yield implied by the original curve.
         Return spot * Math.Exp(-(tasaConvenienceYield / 100) * (Me.vencimiento / 360))
     End Function
+    Public Overrides Function getPrecioEscenario(ByVal tasasOriginales As yieldCurve, ByVal tasas As yieldCurve) As Double
+        Return getPrecioTeoricoConAlmacenamientoAOtraTasa(tasasOriginales, tasas)
+    End Function
 #End Region
 End Class

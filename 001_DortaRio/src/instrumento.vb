@@ -10,6 +10,13 @@ Public MustInherit Class instrumento
     Public autogenerado As Boolean = False
     Public position As Byte
     Public color As Pen
+    ''' <summary>011 draws the underlying's price for ACCION, which only a Derivado (code 0) has.</summary>
+    Public Enum INSTRUMENT_TYPES
+        ACCION = 0
+    End Enum
+    Public Function getPen() As Pen
+        Return color
+    End Function
     Public MustOverride Function getCashflow(ByVal price As Double, Optional ByVal payoff As Boolean = False, Optional ByVal noContract As Boolean = False) As Double
     Public MustOverride Function getCashflowNow(Optional ByVal payoff As Boolean = False) As Double
     Public MustOverride Function getInstrumentType() As String

@@ -562,36 +562,36 @@ Public Class stock
             Case Is = TEIVariable.VolatilidadMFJ
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockDeviationEngDescription, My.Resources.stockDeviationString)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockDeviationString, My.Resources.stockDeviationEngDescription)
             Case Is = TEIVariable.Retornos
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockReturnEngDescription, My.Resources.stockReturnString)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockReturnString, My.Resources.stockReturnEngDescription)
             Case Is = TEIVariable.RetornosLog
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockReturnEngDescription, My.Resources.stockLogReturnString)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockLogReturnString, My.Resources.stockReturnEngDescription)
             Case Is = TEIVariable.VolatilidadHFJ
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.numberOfPeriodsString, My.Resources.numberOfPeriodsStringDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockDeviationEngDescriptionHF, My.Resources.stockDeviationStringHF)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockDeviationStringHF, My.Resources.stockDeviationEngDescriptionHF)
             Case Is = TEIVariable.CorrRang
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.numberOfPeriodsString, My.Resources.numberOfPeriodsStringDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaBenchMark, My.Resources.filtroCriteriaBenchMarkDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockCorrelationEngDescriptionRange, My.Resources.stockCorrelationStringRange)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockCorrelationStringRange, My.Resources.stockCorrelationEngDescriptionRange)
             Case Is = TEIVariable.Changes
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockChangeEngDescription, My.Resources.stockChangeString)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockChangeString, My.Resources.stockChangeEngDescription)
             Case Is = TEIVariable.Change
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockChangeEngDescriptionSimple, My.Resources.stockChangeStringSimple)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockChangeStringSimple, My.Resources.stockChangeEngDescriptionSimple)
             Case Is = TEIVariable.Valor
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
-                retorno = New OperationManagerFunction(parameters, My.Resources.stockValueEngDescriptionNULL, My.Resources.stockValueStringNULL)
+                retorno = New OperationManagerFunction(parameters, My.Resources.stockValueStringNULL, My.Resources.stockValueEngDescriptionNULL)
         End Select
 
         Return retorno

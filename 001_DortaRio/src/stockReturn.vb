@@ -34,14 +34,14 @@ Public Class stockReturn
   ''' </summary>
   Sub New(ByVal dr As DataRow)
 
-    Me.close = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("close_"))
+    Me.close = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr(My.Resources.AdjClose))
     Me.adjClose = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("adj_close"))
     Me.open = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("open_"))
     Me.high = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("high"))
     Me.Low = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("low"))
     Me.fecha = dr("fecha")
     Me.volume = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("volume"))
-    Me.change = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr("change_"))
+    Me.change = SelbeNorUtils.SelbeNorUtils.dbNullToZero(dr(My.Resources.returnString))
 
   End Sub
 

@@ -4,7 +4,7 @@ CREATE TABLE tickers_instrument (Idtickers_instrument int IDENTITY(1,1) PRIMARY 
 CREATE TABLE instrumentTypes (id int PRIMARY KEY, colorR int NOT NULL, colorG int NOT NULL, colorB int NOT NULL);
 CREATE TABLE country (id int PRIMARY KEY, imgName char(30) NOT NULL);
 CREATE TABLE historico (tick varchar(20) NOT NULL, ano int NOT NULL, type varchar(20) NOT NULL, subtype nvarchar(100) NOT NULL, valor decimal(28,6) NULL);
-CREATE TABLE retornos (ticker varchar(20) NOT NULL, fecha datetime NOT NULL, [close] float NULL, r1w float NULL, r1m float NULL, r3m float NULL, r6m float NULL, r1y float NULL, ordenGrupo int NULL);
+CREATE TABLE retornos (ticker varchar(20) NOT NULL, fecha datetime NOT NULL, [close] float NULL, adj_close float NULL, open_ float NULL, high float NULL, low float NULL, volume float NULL, r1w float NULL, r1m float NULL, r3m float NULL, r6m float NULL, r1y float NULL, ordenGrupo int NULL);
 CREATE TABLE intraday_returns (ticker varchar(20) NOT NULL, price float NOT NULL, dat datetime NOT NULL);
 CREATE TABLE news (Idnews int IDENTITY(1,1) PRIMARY KEY, Tick varchar(20) NULL, fecha datetime NULL, cabecera nvarchar(500) NULL, fuente nvarchar(200) NULL, resumen nvarchar(max) NULL, contenido nvarchar(max) NULL, leida bit DEFAULT 0);
 CREATE TABLE sectoresGICS (id int PRIMARY KEY, sector nvarchar(100) NOT NULL);

@@ -78,7 +78,7 @@ Public Class EquationConstructor
                 Dim oper1 As Object
                 ' TypeName of a Nothing operand is "Nothing", so a missing operand is also
                 ' wrapped as an evaluar operation.
-                If TypeName(op1).ToLower = "sapixoperation" Then
+                If TypeName(op1).ToLower = "nortavikoperation" Then
                     'Se trata como una variable.
                     oper1 = op1
                 Else
@@ -87,7 +87,7 @@ Public Class EquationConstructor
                 End If
 
                 Dim oper2 As Object
-                If TypeName(op2).ToLower = "sapixoperation" Then
+                If TypeName(op2).ToLower = "nortavikoperation" Then
                     'Se trata como una variable.
                     oper2 = op2
                 Else

@@ -7,4 +7,10 @@ Public Enum NortavikActionType
     sms
     mail
     sound
+    OSCILADORES_CRUCE
+    OSCILADORES_HISTOGRAMA_NEGATIVO
+    PRICERO_TIPPING_POINT
+    NORTAVIK_OPERACION_A_MERCADO
+    NORTAVIK_OPERACION_CORBATAS
+    [long] = buy
 End Enum

@@ -183,7 +183,7 @@ Public Class NortavikOperation
         If LCase(TypeName(v)) = "string" Then
             If Mid(v.ToString, 1, 3) = "sp|" Then Return True
         End If
-        If LCase(TypeName(v)) = "sapixinterrogationvalue" Then Return True
+        If LCase(TypeName(v)) = "nortavikinterrogationvalue" Then Return True
         Return False
     End Function
     Private Function convertToObjectIteracion(ByVal obj As Object) As Object
@@ -283,12 +283,12 @@ Public Class NortavikOperation
                 If res = "NO_DATA" Then
                     value = autoValue
                 ElseIf IsNumeric(res) Then
-                    value = CDbl(objetoOperable.buildDoubleNotationFunc(valueString, res, ""))
+                    value = CDbl(objetoOperable.getValueOfVariable(valueString, res, ""))
                 Else
-                    value = CDbl(objetoOperable.buildDoubleNotationFunc(valueString, "", res))
+                    value = CDbl(objetoOperable.getValueOfVariable(valueString, "", res))
                 End If
             Else
-                value = CDbl(objetoOperable.buildDoubleNotationFunc(valueString))
+                value = CDbl(objetoOperable.getValueOfVariable(valueString))
             End If
         End If
 
@@ -305,8 +305,8 @@ Public Class NortavikOperation
             value = "no data"
         ElseIf TypeName(obj) = "NortavikOperation" Then
             value = obj.operar(environmentParams, results)
-        ElseIf TypeName(obj).ToLower = "sapixinterrogationvalue" Then
-            value = obj.getValue()
+        ElseIf TypeName(obj).ToLower = "nortavikinterrogationvalue" Then
+            value = obj.iterationValue
         ElseIf TypeName(obj) = "String" AndAlso obj = String.Empty Then
             Return String.Empty
         ElseIf IsNumeric(obj) Then
@@ -317,8 +317,8 @@ Public Class NortavikOperation
             value = obj
         Else
             ' Anything else, including strings that contain a dot, is handed to late-bound
-            ' buildDoubleNotationFunc. Only this branch records a step in results.
-            value = obj.buildDoubleNotationFunc(func, params, environmentParams)
+            ' getValueOfVariable. Only this branch records a step in results.
+            value = obj.getValueOfVariable(func, params, environmentParams)
             If Not results Is Nothing Then
                 results.Add(Me.getDescription(obj, func, params) & " : " & value)
             End If
@@ -358,8 +358,8 @@ Public Class NortavikOperation
             strVal = "Web data"
         ElseIf TypeName(obj) = "NortavikOperation" Then
             strVal = "{" & obj.getDescription(0) & "}"
-        ElseIf TypeName(obj).ToLower = "sapixinterrogationvalue" Then
-            strVal = obj.getValue
+        ElseIf TypeName(obj).ToLower = "nortavikinterrogationvalue" Then
+            strVal = obj.iterationValue
         Else
             Dim strObj As String = "{Func:nortavikWS.getData}"
             If TypeName(obj) = "sapixcalculo" Then

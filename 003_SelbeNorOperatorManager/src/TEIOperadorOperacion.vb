@@ -15,4 +15,9 @@ Public Enum TEIOperadorOperacion
     ''' </summary>
     _or
     _and
+    indefinido
+    nada = evaluar
+    CALL_FUNCTION = evaluar
+    RAIZ = raizCuadrada
+    POW = potencia
 End Enum

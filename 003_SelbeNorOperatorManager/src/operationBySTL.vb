@@ -77,7 +77,7 @@ Public Class operationBySTL
                     Dim sOper As NortavikOperation = EquationConstructor.getOperationByEquation(tValue, True)
 
                     ' Every condition goes to the single instruction created above.
-                    strategyItem.tradingInstructions(0).eventConditions.Add(sOper)
+                    strategyItem.tradingInstructions(0).conditions.Add(sOper)
                 End If
             Next
 
@@ -133,7 +133,7 @@ Public Class operationBySTL
         ' An action is added for every form. Only the five-token form sets name, entry and
         ' stop; the others keep "" and 0.
         Dim sAccion As New NortavikAction(tName, tEntry, tVariable, tStop)
-        strategyItem.tradingInstructions(0).eventActions.Add(sAccion)
+        strategyItem.tradingInstructions(0).actions.Add(sAccion)
     End Sub
 
     ''' <summary>

@@ -20,6 +20,8 @@ Public Class OperationManagerParameter
                 Return "_int"
             Case OperationManagerParameterTypes._string
                 Return "_string"
+            Case OperationManagerParameterTypes.number
+                Return "_double"
         End Select
         Return String.Empty
     End Function

@@ -6,4 +6,9 @@ Public Enum OperationManagerParameterTypes
     IntValue
     _date
     _boolean
+    number
+    [Double] = number
+    decimalType = number
+    stringValue = _string
+    [Integer] = IntValue
 End Enum

@@ -24,9 +24,9 @@ Public Class SelbeNorUtils
                 Return TEIVariable.valorPresente
             Case "colocado"
                 Return TEIVariable.colocado
-            Case "stdev"
+            Case "stdev", "volatilidadmfj", "variable_stdev"
                 Return TEIVariable.stDev
-            Case "correlation"
+            Case "correlation", "corrrang"
                 Return TEIVariable.correlation
             Case "change"
                 Return TEIVariable.change
@@ -52,18 +52,32 @@ Public Class SelbeNorUtils
                 Return TEIVariable.semiDevMkt
             Case "semidev0"
                 Return TEIVariable.semiDev0
-            Case "money"
+            Case "money", "variable_moneyinvestedonaspecificstock"
                 Return TEIVariable.money
-            Case "ponderation"
+            Case "ponderation", "variable_weightstock"
                 Return TEIVariable.ponderation
-            Case "have"
+            Case "have", "variable_numberofstocks"
                 Return TEIVariable.have
-            Case "ret"
+            Case "ret", "retornos", "variable_returns"
                 Return TEIVariable.ret
             Case "high"
                 Return TEIVariable.high
             Case "low"
                 Return TEIVariable.low
+            Case "ventasanuales"
+                Return TEIVariable.ventasAnuales
+            Case "strikelong"
+                Return TEIVariable.strikeLong
+            Case "retornoslog"
+                Return TEIVariable.RetornosLog
+            Case "volatilidadhfj"
+                Return TEIVariable.VolatilidadHFJ
+            Case "changes"
+                Return TEIVariable.Changes
+            Case "valor"
+                Return TEIVariable.Valor
+            Case "variable_valueatriskonmoney"
+                Return TEIVariable.variable_ValueAtRiskOnMoney
             ' This arm can never run because the earlier "stdev" case matches first.
             Case "stdev"
                 Return TEIVariable.stDev

@@ -28,4 +28,19 @@ Public Enum TEIVariable
     ponderation
     have
     ret
+    ventasAnuales
+    strikeLong
+    RetornosLog
+    VolatilidadHFJ
+    Changes
+    Valor
+    variable_ValueAtRiskOnMoney
+    VolatilidadMFJ = stDev
+    variable_stDev = stDev
+    CorrRang = correlation
+    Retornos = ret
+    variable_Returns = ret
+    variable_numberOfStocks = have
+    variable_weightStock = ponderation
+    variable_moneyInvestedOnASpecificStock = money
 End Enum
