@@ -1,4 +1,25 @@
 Public Class Cramer
+    ''' <summary>
+    ''' Cofactor expansion down column 0.
+    ''' </summary>
+    Public Shared Function getDeterminante(ByVal matrix As Double(,)) As Double
+        If matrix.GetUpperBound(0) = 0 Then Return matrix(0, 0)
+        Dim det As Double = 0
+        For row As Byte = 0 To matrix.GetUpperBound(0)
+            det += If(row Mod 2 = 0, 1, -1) * matrix(row, 0) * getDeterminante(extractRowAndColumn(row, matrix))
+        Next
+        Return det
+    End Function
+
+    ''' <summary>
+    ''' Writes values into the given column of matrix and returns it.
+    ''' </summary>
+    Public Shared Function replaceColumn(ByVal column As Integer, ByVal values As Double(), ByVal matrix As Double(,)) As Double(,)
+        For row As Integer = 0 To matrix.GetUpperBound(0)
+            matrix(row, column) = values(row)
+        Next
+        Return matrix
+    End Function
     Private Shared Function extractRowAndColumn(ByVal row As Byte, ByVal matrix As Double(,)) As Object
         Dim newi, newj As Byte
         newi = 0

@@ -9,4 +9,9 @@ Public Enum refreshType
     cashflow
     other
     all
+    EMPRESAS
+    BALANCES = balance
+    CASHFLOWS = cashflow
+    ERESULTADOS = estresult
+    RETORNOS_DIARIOS = returns
 End Enum

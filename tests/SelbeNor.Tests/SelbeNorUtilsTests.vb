@@ -100,3 +100,17 @@ Public Class SelbeNorUtilsTests
         Assert.Equal(100.0 * 50 / 60, CDbl(flipped.Rows(0)("precio")), 10)
     End Sub
 End Class
+
+Public Class CramerTests
+    <Fact>
+    Public Sub SolvesALinearSystemByDeterminants()
+        ' 2x + y = 5, x + 3y = 10  ->  x = 1, y = 3
+        Dim m As Double(,) = {{2, 1}, {1, 3}}
+        Dim b As Double() = {5, 10}
+        Dim det As Double = Cramer.getDeterminante(m)
+        Assert.Equal(5.0, det)
+        Assert.Equal(1.0, Cramer.getDeterminante(Cramer.replaceColumn(0, b, m.Clone())) / det, 10)
+        Assert.Equal(3.0, Cramer.getDeterminante(Cramer.replaceColumn(1, b, m.Clone())) / det, 10)
+        Assert.Equal(-306.0, Cramer.getDeterminante(New Double(,) {{6, 1, 1}, {4, -2, 5}, {2, 8, 7}}))
+    End Sub
+End Class
