@@ -137,8 +137,8 @@ Public Class Portfolio
                         Dim dtLastPrice = PortfolioDAL.getLastPrice(priorTicker)
 
                         If dtLastPrice.Rows.Count > 0 Then
-                            lastPriceDB = dtLastPrice.Rows(0)(("Precio"))
-                            totalValue = dtLastPrice.Rows(0)("Chg%")
+                            lastPriceDB = dtLastPrice.Rows(0)("lastPrice")
+                            totalValue = dtLastPrice.Rows(0)("change1")
                         End If
                     End If
 

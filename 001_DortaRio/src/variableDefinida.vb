@@ -30,8 +30,8 @@ Public Class variableDefinida
       Dim dt As DataTable = RenveDex.VariablesDefinidasDal.getVariableDefinida(id)
       If Not dt Is Nothing Then
         ' Expects at least one row whenever a table comes back.
-        Me.nombre = dt.Rows(0)("nombre")
-        Me.tipo = dt.Rows(0)("tipo")
+        Me.nombre = dt.Rows(0)("NombreVariable")
+        Me.tipo = dt.Rows(0)("TipoVariable")
         Me.Id = id
       End If
     End If
@@ -88,8 +88,8 @@ Public Class variableDefinida
       Dim fechaAnterior As String = String.Empty
       For i As Integer = 0 To dtRangos.Rows.Count - 1
         Dim row As DataRow = dt.NewRow
-        row("fecha") = dtRangos.Rows(dtRangos.Rows.Count - 1 - i)("fecha")
-        row("kReal") = dtRangos.Rows(dtRangos.Rows.Count - 1 - i)("kReal")
+        row("fecha") = dtRangos.Rows(dtRangos.Rows.Count - 1 - i)("FechaDato")
+        row("kReal") = dtRangos.Rows(dtRangos.Rows.Count - 1 - i)("Valor")
         If fechaAnterior <> String.Empty Then
           row("nivel") = fechaAnterior
         End If

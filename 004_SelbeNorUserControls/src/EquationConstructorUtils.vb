@@ -269,7 +269,7 @@ Public Class EquationConstructorUtils
     ''' </summary>
     Private Shared Function validateParameters(ByVal ctrl As Object, ByVal operando As Object, ByVal name As String, ByVal [params] As Hashtable) As Object
         If Not operando Is Nothing Then
-            Dim functionByOperando As OperationManagerFunction = operando.getFunction(SelbeNorUtils.SelbeNorUtils.getTEIVariableByName(name))
+            Dim functionByOperando As OperationManagerFunction = operando.getValueDefinition(SelbeNorUtils.SelbeNorUtils.getTEIVariableByName(name))
             Dim params1 As New ArrayList
             If Not functionByOperando Is Nothing Then
                 For Each parameter As SelbeNorUtils.OperationManagerParameter In functionByOperando._parameters

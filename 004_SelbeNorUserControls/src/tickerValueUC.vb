@@ -109,9 +109,9 @@ Public Class TickerValueUC
 
         'Construye el formulario de parametros que pertenecen a la variable seleccionada
         Dim tick As Object = getClassFromTickerValueType()
-        ' tick is late-bound, so stock and CarteraTradingDinamico must both expose
-        ' getTEIVariableByName. Nothing means this type cannot draw the function.
-        Dim func As OperationManagerFunction = tick.getTEIVariableByName(getTEIVariableByName(name))
+        ' tick is late-bound: stock and CarteraTradingDinamico both expose the catalogue
+        ' getValueDefinition. Nothing means this type cannot draw the function.
+        Dim func As OperationManagerFunction = tick.getValueDefinition(getTEIVariableByName(name))
         If Not func Is Nothing Then
             Dim contador As Integer = 0
             labDescription.Text = func._description
