@@ -206,9 +206,8 @@ namespace EvtaTra
                         }
                     }
                     // Raised once per active strategy with the same growing logItems list, so
-                    // later calls also carry earlier strategies' entries. It needs a subscriber;
-                    // otherwise it throws outside any try.
-                    logEvent(logItems);
+                    // later calls also carry earlier strategies' entries.
+                    logEvent?.Invoke(logItems);
                 }
             }
             checkTickOnMuestreoCartera();
@@ -261,12 +260,12 @@ namespace EvtaTra
                     }
                 case "average":
                     {
-                        // Guards against dividing by zero before the first tick, returning an
-                        // empty string instead. Example: timePass 2 and ticks 4 give 2 * 1000 / 4
-                        // = 500.
+                        // Milliseconds per round; timePass is in DateTime ticks. Guards against
+                        // dividing by zero before the first tick, returning an empty string
+                        // instead. Example: timePass 20,000,000 (2 s) and ticks 4 give 500.
                         if (monitor.ticks > 0)
                         {
-                            double masterAverage = ((this.monitor.timePass) * 1000) / monitor.ticks;
+                            double masterAverage = ((this.monitor.timePass) / TimeSpan.TicksPerMillisecond) / monitor.ticks;
                             return masterAverage.ToString();
                         }
                         else

@@ -41,11 +41,9 @@ namespace MelmeNia
         public void stopMonitor()
         {
             this.stopRequested = true;
-            if (this.monitorThread != null)
+            if (this.timer != null)
             {
-                // monitorThread is never assigned in this class, so as shown this branch never
-                // runs and the timer keeps firing.
-                this.monitorThread.Abort();
+                this.timer.Dispose();
             }
             this.isStarted = false;
         }
@@ -147,15 +145,12 @@ namespace MelmeNia
             }
             if ((gateway1.open != null) && (gateway1.open != string.Empty))
             {
-                // The open value is parsed but discarded; only a format failure here has any
-                // effect.
-                Convert.ToDouble(gateway1.open.Replace("$", ""));
+                num5 = Convert.ToDouble(gateway1.open.Replace("$", ""));
             }
             // A price of zero is treated as a failed fetch rather than a real quote.
             if (num2 != 0.0)
             {
-                // The price is passed as both of the first two arguments, and num5 is always zero
-                // here.
+                // The price is passed as both close and adjClose.
                 DortaRio.stockReturn priceData = new DortaRio.stockReturn(num2, num2, num5, 0.0, 0.0, DateTime.Now, num4, num3);
                 this.addReturn(text1, priceData);
             }

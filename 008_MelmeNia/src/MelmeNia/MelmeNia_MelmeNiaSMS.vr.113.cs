@@ -29,6 +29,7 @@ namespace MelmeNia
         // Methods
         public void stopMonitor()
         {
+            this.stopped = true;
         }
 
         public void startMonitor()
@@ -47,7 +48,7 @@ namespace MelmeNia
             this.smsTable.Columns.Add("content");
             this.smsTable.Columns.Add("id");
             this.smsTable.Columns.Add("response");
-            while (true)
+            while (!this.stopped)
             {
                 // A new poll thread starts every 2 s whether or not the previous one finished, so
                 // slow polls can run side by side.

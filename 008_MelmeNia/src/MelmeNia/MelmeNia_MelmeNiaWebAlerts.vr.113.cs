@@ -104,6 +104,8 @@ namespace MelmeNia
         }
 
         // Fields
+        // The alert text column, on both paths (the alertas table and the feed's id#content).
+        public const string NEWS = "content";
         private int lastAlertId;
         private WebAlertEventHandler webAlertHandler;
         private bool stopped;
