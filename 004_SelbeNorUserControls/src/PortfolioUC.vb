@@ -84,6 +84,8 @@ Public Class PortfolioUC
         config = New pieChartConfig
         config.spaceBetweenLabels = 160
         config.xValues = 450
+        config.valueField = "instrumentsPrice"
+        config.codeField = IIf(show = String.Empty, "ticker", show)
 
         ' The chart is read from the file the drawing call returns, so deleteLastFile must come
         ' only after Load.

@@ -79,6 +79,8 @@ Public Class miPortfolio
         pcc.spaceBetweenLabels = 160
         pcc.xValues = 170
         pcc.radio = 110
+        pcc.valueField = "Ponderacion"
+        pcc.codeField = "PonderationBy"
         ' Each chart is drawn to a file whose path is returned. Load reads it at once, so the file
         ' can be deleted right after, before the next chart is drawn. All three charts share the
         ' same pie settings.

@@ -52,6 +52,7 @@ Public Class Graph
     Private Shared yScreenPoint As Integer = 300
     Private Shared xScreen As Integer = 0
 #End Region
+    Private Const fuentePrincipal As String = "Arial"
     Private Shared fuente As New Font(fuentePrincipal, 10, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte))
 
     Public Shared Function dibujarLineaPunteadaVertical(ByVal precio As Double, ByRef gr As Graphics)
@@ -99,6 +100,19 @@ Public Class Graph
     End Function
     Private Shared Function getCashflowByY(ByVal x As Integer) As Double
         Return ((-x + ceroY) / Ytotal) * cashflowMaximo
+    End Function
+    ''' <summary>
+    ''' Joins the (price, cash flow) points in order with pen; prices above precioMaximo are left out.
+    ''' </summary>
+    Public Shared Function dibujarCashflow(ByVal pen As Pen, ByVal points As ArrayList, ByRef gr As Graphics, ByVal owner As Object, ByVal payoff As Boolean)
+        Dim prev As Point = Nothing
+        For Each p As PointF In points
+            If p.X > precioMaximo Then Continue For
+            Dim pt As New Point(getXLocation(p.X), getCashFlowLocation(p.Y))
+            If Not prev.IsEmpty Then gr.DrawLine(pen, prev, pt)
+            prev = pt
+        Next
+        Return True
     End Function
     ''' <summary>
     ''' Para un valor de Y devuelve el cashflow correspondiente

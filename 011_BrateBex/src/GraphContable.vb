@@ -46,17 +46,17 @@ Public Class GraphContable
         ' Counts every column already drawn across all statements, so each gets its own 65-pixel
         ' slot. Example: j = 1 gives x = 110 for the first statement and 175 for the second.
         Dim iDes As Double = 0
-        For j = 1 To maxIHor - 1
+        For j = 1 To maxIHor
             For Each estadoCont In estadosContables
                 matrix = CType(IIf(type = 0, estadoCont.matrix, estadoCont.matrixOperaciones), String(,))
-                For i = 0 To maxIVer - 1
+                For i = 0 To maxIVer
                     Dim iHor As Integer = CInt(j * 10 + (iDes * 65) + 100)
                     gr.DrawString(matrix(j, i), getFont(estadoCont, j, i), getColor(estadoCont, j, i), iHor, i * 10)
                 Next
                 iDes += 1
             Next
             ' After each column of all statements, a dashed separator is drawn 5 pixels left of
-            ' the next slot. i equals maxIVer here, so it runs to the bottom row.
+            ' the next slot. i is maxIVer + 1 here, so it runs past the bottom row.
             Dim pen As New Pen(Color.FromArgb(0, 128, 158), 2)
             pen.DashStyle = Drawing2D.DashStyle.Dash
             Dim iHor2 As Integer = CInt(j * 10 + (iDes * 65) + 100)
@@ -70,7 +70,7 @@ Public Class GraphContable
     Private Shared Function drawAnotaciones(ByVal maxY As Integer, ByVal anotaciones As ArrayList, ByRef gr As Drawing.Graphics) As Boolean
         Dim i As Integer = 1
         For Each anota As SelbeNorUtils.Anotacion In anotaciones
-            gr.DrawString("[" & anota.nroAnotacion & "]", New Drawing.Font("Arial", 10, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), Brushes.Red, anota.x, anota.y)
+            gr.DrawString("[" & anota.nroAnotacion & "]", New Drawing.Font("Arial", 10, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), Brushes.Red, anota.PositionX, anota.PositionY)
             ' The legend starts below the table: 30 + 10 * i + maxY * 10. Example: maxY = 20 puts
             ' the first note at y = 240.
             gr.DrawString("[" & anota.nroAnotacion & "]" & anota.text, New Drawing.Font("Arial", 10, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), Brushes.Red, 10, 30 + (10 * i) + maxY * 10)
@@ -130,7 +130,7 @@ Public Class GraphContable
                         If config.showValues Then gr.DrawString(value, New Drawing.Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), coloresOut(posOut), posX, posYValue - posYValue2 - 20)
 
                         ' dibuja barra
-                        gr.DrawRectangle(coloresOut(posOut), posX, IIf(posYValue2 > 0, posYValue - posYValue2, posYValue), config.barWidth, Math.Abs(posYValue2))
+                        gr.FillRectangle(coloresOut(posOut), posX, IIf(posYValue2 > 0, posYValue - posYValue2, posYValue), config.barWidth, Math.Abs(posYValue2))
 
                         ' A trend line needs the previous year, so it starts from the second year.
                         If nroAno > 0 Then

@@ -7,21 +7,21 @@ Public Class Options
     Public Shared seteadas As Boolean = False
     Private Shared Sub setGraphProps(ByVal der As Object)
         If Not seteadas Then ' To set once only, because necessary to have a subyacente and just once for empty portfolios
-            If der.subyacente = 0 Then
+            If der.subyacente <> 0 Then
                 Graph.precioMaximo = der.subyacente * 2
                 Graph.cashflowMaximo = obtenerMaxCFEscala(der.subyacente, der) * 2
                 seteadas = True
             End If
             ' The price axis reaches twice the price. Example: precio 10 gives precioMaximo 20.
             ' The cashflow axis reaches twice cotizacion times cantidad.
-            If der.tipo = 1 Then
+            If der.getInstrumentTypeCode = 1 Then
                 Graph.precioMaximo = der.precio * 2
                 Graph.cashflowMaximo = der.cotizacion * der.cantidad * 2
                 seteadas = True
             End If
             ' This branch never sets seteadas, so it is applied again on every call until another
             ' branch marks the flag.
-            If der.tipo = 2 Then
+            If der.getInstrumentTypeCode = 2 Then
                 Graph.precioMaximo = 1
                 Graph.cashflowMaximo = der.nominal
             End If
@@ -96,7 +96,7 @@ Public Class Options
         Dim situacion As New ArrayList
         Dim cfvalores As New ArrayList
         cartera.getTramosProfit(tramos, situacion, cfvalores)
-        Graph.dibujarTramos(tramos, situacion, cfvalores, gr)
+        Graph.dibujarTramos(cfvalores, tramos, situacion, gr)
         Return True
     End Function
 End Class

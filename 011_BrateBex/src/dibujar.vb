@@ -133,7 +133,7 @@ Public Module dibujar
         Return System.AppDomain.CurrentDomain.BaseDirectory + "curvaFuturos.bmp"
 
     End Function
-    Public Function dibujarRetornos(ByVal retornos As System.Data.DataTable, ByVal config As ReturnsConfig, Optional arrRetornos As ArrayList = Nothing, Optional pic As Image = Nothing, Optional continueDrawing As Boolean = False, Optional functions As ArrayList = Nothing, Optional rangos As System.Data.DataTable = Nothing) As Object
+    Public Function dibujarRetornos(ByVal retornos As System.Data.DataTable, ByVal config As ReturnsConfig, Optional arrRetornos As ArrayList = Nothing, Optional pic As Image = Nothing, Optional continueDrawing As Boolean = False, Optional functions As ArrayList = Nothing, Optional rangos As System.Data.DataTable = Nothing) As String
 
         ' A single table is wrapped so the drawer always gets a list of series.
         If arrRetornos Is Nothing Then

@@ -9,6 +9,9 @@ Public Class graphUtils
         If Not dt.Columns.Contains("idObj") Then dt.Columns.Add("idObj", GetType(System.Int32))
         If Not dt.Columns.Contains("idGroup") Then dt.Columns.Add("idGroup", GetType(System.Int32))
         If Not dt.Columns.Contains("tipoObj") Then dt.Columns.Add("tipoObj", GetType(String))
+        If Not dt.Columns.Contains("xCoord") Then dt.Columns.Add("xCoord", GetType(System.Int32))
+        If Not dt.Columns.Contains("yCoord") Then dt.Columns.Add("yCoord", GetType(System.Int32))
+        If Not dt.Columns.Contains("texto") Then dt.Columns.Add("texto", GetType(String))
     End Sub
 
     ''' <summary>

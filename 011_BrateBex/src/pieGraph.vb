@@ -9,6 +9,8 @@ Public Class pieChartConfig
     Public spaceBetweenUnits As Integer = 120
     Public spaceBetweenLabels As Integer = 50
     Public upper As Boolean = True
+    Public valueField As String = "value"
+    Public codeField As String = "code"
 End Class
 Public Class pieGraph
     ''' <summary>
@@ -25,10 +27,10 @@ Public Class pieGraph
 
         Dim startAngle As Integer
         Dim minValuesCount As Integer = 0
-        Dim minValue As Integer = 0
+        Dim minValue As Double = 0
         Dim count As Integer = 0
         Dim pen As Pen
-        Dim total As Double = sumValue(dt)
+        Dim total As Double = sumValue(dt, conf.valueField)
         If total > 0 Then
             Dim _font As New Font("Eurostile", 10, FontStyle.Bold, GraphicsUnit.Pixel, 0)
 
@@ -36,17 +38,17 @@ Public Class pieGraph
                 pen = definirColor(count)
                 ' The share is rounded to whole degrees. Example: 25 of 200 gives 45. Rounding can
                 ' make the slices miss 360 slightly.
-                Dim headsAngle As Integer = (fila("value") / total) * 360
+                Dim headsAngle As Integer = (fila(conf.valueField) / total) * 360
                 ' 20 degrees is about 5.6% of the total.
                 If headsAngle >= 20 Then
                     gr.FillPie(pen.Brush, 50, 50, conf.radio, conf.radio, startAngle, headsAngle)
-                    drawValueLabel(count, conf, _font, pen, IIf(conf.upper, UCase(fila("code")), fila("code")), fila("value"), total, gr)
+                    drawValueLabel(count, conf, _font, pen, IIf(conf.upper, UCase(fila(conf.codeField)), fila(conf.codeField)), fila(conf.valueField), total, gr)
                     startAngle += headsAngle
                     count += 1
                 Else
 
                     minValuesCount += headsAngle
-                    minValue += fila("value")
+                    minValue += fila(conf.valueField)
                 End If
             Next
             If minValuesCount > 0 Then
@@ -68,10 +70,10 @@ Public Class pieGraph
         ' Example: 25 of 200 shows "12.50%".
         gr.DrawString(Format(value / total, "0.00%"), _font, penpie.Brush, conf.xValues + conf.spaceBetweenLabels + conf.spaceBetweenUnits, conf.yValues + 10 * count)
     End Function
-    Private Shared Function sumValue(ByVal x As DataTable) As Double
+    Private Shared Function sumValue(ByVal x As DataTable, ByVal field As String) As Double
         Dim result As Double = 0
         For Each fila As DataRow In x.Rows
-            result += fila("value")
+            result += fila(field)
         Next
         Return result
     End Function

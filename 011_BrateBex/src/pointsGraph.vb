@@ -32,8 +32,8 @@ Public Class pointsGraph
                 gr.DrawEllipse(pen1, x, y, 1, 1)
                 'cargamos los datos a la parte clickable del grafico
                 Dim dtr As DataRow = clickableObjects.NewRow
-                dtr.Item("x") = x
-                dtr.Item("y") = y
+                dtr.Item("xCoord") = x
+                dtr.Item("yCoord") = y
                 Dim column As DataColumn
                 For Each column In dt1.Columns
                     ' Each of the row's dt1 column values is added, one per line, as the click

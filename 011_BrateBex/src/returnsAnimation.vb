@@ -42,9 +42,9 @@ Public Class returnsAnimation
         Dim size = 5
         ' A 400-pixel-wide image gives 200 frames with a 15 ms sleep each, at least 3 s.
         For i As Integer = 1 To img2.Width / ReturnIncrement
-            ' A fresh copy is made on even steps only. The next odd step draws onto that same
+            ' A fresh copy is made on odd steps only. The next even step draws onto that same
             ' copy.
-            If i Mod 2 = 0 Then
+            If i Mod 2 = 1 Then
                 temp = img2.Clone
                 gr1 = Graphics.FromImage(temp)
             End If
