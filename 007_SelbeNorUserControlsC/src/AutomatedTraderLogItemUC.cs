@@ -17,13 +17,15 @@ namespace SelbeNorUserControlsC
         }
 
         /// <summary>
-        /// Every column must hold a string; a DBNull or other type makes the cast throw.
+        /// Reads a row of CarteraTradingDinamico.getLog, whose columns are all strings; a DBNull
+        /// makes the cast throw.
         /// </summary>
         public void fill(DataRow logItem) {
-            volumeLabel.Text = (string)logItem["tipo"];
-            actionLabel.Text = (string)logItem["ticker"];
-            valueLabel.Text = (string)logItem["full_author_name"];
-            tickerLabel.Text = (string)logItem["detalle2"];
+            tickerLabel.Text = (string)logItem["ticker"];
+            headerLabel.Text = (string)logItem["fecha"];
+            typeLabel.Text = (string)logItem["type"] + "/ " + (string)logItem["cantidad"];
+            valueLabel.Text = (string)logItem["investment"];
+            actionLabel.Text = volumeLabel.Text = string.Empty;
         }
 
         private void label8_Click(object sender, EventArgs e)

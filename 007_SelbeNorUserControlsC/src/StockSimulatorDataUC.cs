@@ -151,17 +151,17 @@ System.Collections;
 
         private void configLimitYearTotalReturnDates(stock _stock, int index)
         {
-            string date1 = string.Format("{0}/{1}/{2}", "1", "1", "2011");
+            string date1 = "2011";
             panelTickers.Controls.Add(getCover(ref Label20, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
-            panelTickers.Controls.Add(getCover(ref lblYearReturn, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
+            panelTickers.Controls.Add(getCover(ref lblYearReturn, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, date1), index));
 
-            date1 = string.Format("{0}/{1}/{2}", "1", "1", "2012");
-            panelTickers.Controls.Add(getCover(ref Label20, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
-            panelTickers.Controls.Add(getCover(ref lblYearReturn, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
+            date1 = "2012";
+            panelTickers.Controls.Add(getCover(ref Label22, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
+            panelTickers.Controls.Add(getCover(ref Label21, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, date1), index));
 
-            date1 = string.Format("{0}/{1}/{2}", "1", "1", "2013");
-            panelTickers.Controls.Add(getCover(ref Label20, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
-            panelTickers.Controls.Add(getCover(ref lblYearReturn, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
+            date1 = "2013";
+            panelTickers.Controls.Add(getCover(ref Label24, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
+            panelTickers.Controls.Add(getCover(ref Label23, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, date1), index));
         }
         #endregion
     }

@@ -49,7 +49,7 @@ System.Collections;
         private void redrawTable()
         {
 
-            // Any item without a case, such as "YIELD (anual)", keeps the default "Yield" column.
+            // Any item without a case, such as "YIELD (pts)", keeps the default "Yield" column.
             string yieldType = "Yield";
             panelReturns.Controls.Clear();
             switch (cmbYield.SelectedItem.ToString())
@@ -60,7 +60,7 @@ System.Collections;
                 case "YIELD (bps)":
                     yieldType = "YieldBPs";
                     break;
-                case "YIELD (pts)":
+                case "YIELD (anual)":
                     yieldType = "YieldAnnualized";
                     break;
             }
