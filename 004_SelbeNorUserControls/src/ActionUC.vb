@@ -203,7 +203,7 @@ Public Class ActionUC
     Private Sub loadImg()
         ' The file name comes from the action type, appended to the DrSSDK prefix under the
         ' Resources folder of the application base directory.
-        picType.Load(System.AppDomain.CurrentDomain.BaseDirectory & "\Resources\DrSSDK" & SelbeNorOperatorManager.NortavikAction.getImageByActionType(type))
+        picType.Load((System.AppDomain.CurrentDomain.BaseDirectory & "\Resources\DrSSDK" & SelbeNorOperatorManager.NortavikAction.getImageByActionType(type)).Replace("\", IO.Path.DirectorySeparatorChar))
     End Sub
 
     Public Sub clearErrors() Implements EquationConstructorObject.clearErrors
@@ -229,7 +229,7 @@ Public Class ActionUC
     Public Sub loadSourceCode(obj As Object) Implements EquationConstructorObject.loadSourceCode
         Me.Top = obj.y
         Me.Left = obj.x
-        picType.Load(System.AppDomain.CurrentDomain.BaseDirectory & "\Resources\DrSSDK" & SelbeNorOperatorManager.NortavikAction.getImageByActionType(obj.type))
+        picType.Load((System.AppDomain.CurrentDomain.BaseDirectory & "\Resources\DrSSDK" & SelbeNorOperatorManager.NortavikAction.getImageByActionType(obj.type)).Replace("\", IO.Path.DirectorySeparatorChar))
         Me.type = obj.type
         labTicker.Text = obj.ticker
         txtCant.Text = obj.cant

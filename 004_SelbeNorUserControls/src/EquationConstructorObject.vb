@@ -115,8 +115,11 @@ Public Enum tickerGridType
     index
     portfolio
     free
+    portfolioactual = portfolioComponents
 End Enum
 Public Enum panelStockItemType
     detail
     list
+    itemWithDialog = detail
+    itemWithoutDialog = list
 End Enum

@@ -118,9 +118,9 @@ Public Class EquationConstructorUC
         Dim ctrlDeleting As New ArrayList
 
         For Each ctrl As Object In Me.Controls
-            ' Canvas objects are found by interface name, so renaming IeqConstructorObject makes
+            ' Canvas objects are found by interface name, so renaming EquationConstructorObject makes
             ' clearing, saving and error marking skip every object.
-            If Not (ctrl.GetType.GetInterface("IeqConstructorObject") Is Nothing) Then
+            If Not (ctrl.GetType.GetInterface("EquationConstructorObject") Is Nothing) Then
                 ctrlDeleting.Add(ctrl)
             End If
         Next
@@ -230,13 +230,13 @@ Public Class EquationConstructorUC
         ' Marks from the previous compile are cleared before the new ones are set, so only current
         ' errors stay highlighted.
         For Each objOper As Object In Me.Controls
-            If Not (objOper.GetType.GetInterface("IeqConstructorObject") Is Nothing) Then
+            If Not (objOper.GetType.GetInterface("EquationConstructorObject") Is Nothing) Then
                 objOper.clearErrors()
             End If
         Next
         ' Every item must be a SelbeNorErrorCompiling; the object that raised it marks itself.
         For Each err As SelbeNorErrorCompiling In errors
-            err.sender.markAsError(err.sender)
+            err.sender.errorOnMe(True)
         Next
     End Sub
 #End Region
@@ -269,9 +269,9 @@ Public Class EquationConstructorUC
             ' Only canvas objects are written; each is stamped with the current strategy name
             ' first so loading can restore it.
             For Each objControl In Me.Controls
-                If Not (objControl.GetType.GetInterface("IeqConstructorObject") Is Nothing) Then
+                If Not (objControl.GetType.GetInterface("EquationConstructorObject") Is Nothing) Then
                     objControl.nombre = txtNombre.Text
-                    arlControls.Add(objControl.save())
+                    arlControls.Add(objControl.saveSourceCode())
                 End If
             Next
 
@@ -505,9 +505,8 @@ Public Class EquationConstructorUC
 
                 Dim objOper1 As Object = addOperObject(objSapOper.operando1)
                 Dim objOper2 As Object = addOperObject(objSapOper.operando2)
-                DirectCast(objDestiny, OperationUC).addOperando(CType(objDestiny.panOperador1, Panel), Nothing, objOper1)
-                DirectCast(objDestiny, OperationUC).addOperando(CType(objDestiny.panOperador2, Panel), Nothing, objOper2)
-                objDestiny.cargarNombreBoxes()
+                DirectCast(objDestiny, OperationUC).addOperando(CType(objDestiny.panOperando1, Panel), Nothing, objOper1)
+                DirectCast(objDestiny, OperationUC).addOperando(CType(objDestiny.panOperando2, Panel), Nothing, objOper2)
                 objDestiny.getOperators()
 
             End If

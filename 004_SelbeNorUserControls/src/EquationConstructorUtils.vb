@@ -140,7 +140,7 @@ Public Class EquationConstructorUtils
         Dim operando As Object = Nothing
         Dim parameters As Hashtable = Nothing
         getOperandoByControl(ctrl, operando, actionName, parameters, tickersInvolved)
-        Dim operationResult As New NortavikOperation(String.Empty, operando, Nothing, TEIOperadorOperacion.CALL_FUNCTION, actionName, String.Empty, parameters)
+        Dim operationResult As New NortavikOperation(String.Empty, operando, Nothing, TEIOperadorOperacion.CALL_FUNCTION, actionName, String.Empty, parameters, Nothing)
         Return operationResult
     End Function
 
@@ -227,8 +227,8 @@ Public Class EquationConstructorUtils
             Case LCase(g.ah(-1628908281))
                 ' A method is accepted only when it is neither empty nor equal to the placeholder
                 ' text. Otherwise an error is recorded and method stays unset.
-                If (DirectCast(ctrl, TickerValueUC).txtMethod.Text <> String.Empty) And (DirectCast(ctrl, TickerValueUC).txtMethod.Text <> g.ah(-1628908181)) Then
-                    method = DirectCast(ctrl, TickerValueUC).txtMethod.Text
+                If (DirectCast(ctrl, TickerValueUC).labValue.Text <> String.Empty) And (DirectCast(ctrl, TickerValueUC).labValue.Text <> g.ah(-1628908181)) Then
+                    method = DirectCast(ctrl, TickerValueUC).labValue.Text
                 Else
                     setError(g.ah(-1628908185), ctrl, String.Empty)
                 End If
@@ -239,8 +239,8 @@ Public Class EquationConstructorUtils
                         ' then stays unset, and setTickerInvolved skips it only if that value is
                         ' empty.
                         operando = New stock
-                        If (DirectCast(ctrl, TickerValueUC).txtTicker.Text <> String.Empty) And (DirectCast(ctrl, TickerValueUC).txtTicker.Text <> g.ah(-1628905800)) Then
-                            DirectCast(operando, DortaRio.instrumento).ticker = DirectCast(ctrl, TickerValueUC).txtTicker.Text
+                        If (DirectCast(ctrl, TickerValueUC).labTicker.Text <> String.Empty) And (DirectCast(ctrl, TickerValueUC).labTicker.Text <> g.ah(-1628905800)) Then
+                            DirectCast(operando, DortaRio.instrumento).ticker = DirectCast(ctrl, TickerValueUC).labTicker.Text
                         Else
                             setError(g.ah(-1628908372), ctrl, String.Empty)
                         End If
@@ -252,7 +252,7 @@ Public Class EquationConstructorUtils
                 End Select
             Case LCase(g.ah(-1628908299))
                 ' A constant is passed on as its raw text, with no numeric check here.
-                operando = DirectCast(ctrl, ConstantUC).txtValue.Text
+                operando = DirectCast(ctrl, ConstantUC).txtConstant.Text
                 If operando = String.Empty Then setError(g.ah(-1628908316), ctrl, String.Empty)
         End Select
     End Sub

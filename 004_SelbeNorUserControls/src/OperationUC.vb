@@ -21,6 +21,12 @@ Public Class OperationUC
 
     End Sub
 
+    ''' <summary>
+    ''' Called by the canvas after it builds the block; the operator arrives by drop or addOperator.
+    ''' </summary>
+    Public Sub getOperators()
+    End Sub
+
     Public Sub addOperator(ByVal operador As SelbeNorOperatorManager.TEIOperadorOperacion)
         Dim oper As New toolboxItemUC(operador)
 
@@ -127,11 +133,6 @@ Public Class OperationUC
             Case buttonToolbox.operation
                 control = IIf(forceObj Is Nothing, New OperationUC(), forceObj)
 
-                ' control is typed Object, so padre and setSet are resolved late, at run time.
-                control.padre = Me
-
-                control.setSet()
-
                 AddHandler CType(control, OperationUC).setSize, AddressOf _setSize
                 AddHandler CType(control, OperationUC).delete, AddressOf panOperator_delete
             Case buttonToolbox.constante
@@ -146,8 +147,6 @@ Public Class OperationUC
 
                     Case "webuc"
                         control = New webUc
-
-                        control.padre = Me
 
                         AddHandler CType(control, webUc).delete, AddressOf panOperator_delete
                     Case "tickervalueportfolio"

@@ -1,6 +1,4 @@
 Imports SelbeNorUtils
-Imports NortavikHttpData
-Imports NortavikHttpData.temporalHtmlControl
 Imports BrateBex
 ''' <summary>
 ''' Draws one bar chart per entry in metrics into panMetrics, two charts per row.

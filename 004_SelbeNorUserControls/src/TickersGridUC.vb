@@ -137,7 +137,7 @@ Public Class TickersGridUC
         ' Every control in panTickers must be a TickersRowUC, including the add row, or the loop's
         ' cast throws.
         For Each t As TickersRowUC In panTickers.Controls
-            If t.cbFirst.Checked Then lista.Add(t.cbFirst.Text)
+            If t.chkTicker.Checked Then lista.Add(t.chkTicker.Text)
         Next
 
         Return lista

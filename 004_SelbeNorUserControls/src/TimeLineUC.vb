@@ -34,7 +34,7 @@ Public Class TimeLineUC
             ' Rows whose dates land on the same pixel are grouped into one item, so news must be
             ' sorted by Fecha or equal positions split into separate items.
             While (d = tlItem.Left)
-                Dim tmp As New SelbeNorBuildedGraphs.timeLineItem
+                Dim tmp As New timeLineItem
                 tmp.title = news.Rows(i)("Title")
                 tmp.id = news.Rows(i)("Id")
                 tmp.note = news.Rows(i)("Note")

@@ -4,7 +4,7 @@ Public Class TrayMessage
     End Sub
     Dim url As String
     Sub setText(ByVal text As String, ByVal url As String)
-        url = Me.url
+        Me.url = url
         Me.labNoticia.Text = text
     End Sub
     Public Sub New()

@@ -85,7 +85,7 @@ Public Class dataImporterUC
         ' importar pairs config entries with file columns by position, so panFields must hold the
         ' cmdConfigurar controls in their added order.
         For Each control As Object In Me.panFields.Controls
-            Dim item As Hashtable = control.item()
+            Dim item As Hashtable = control.getConfig()
             config.Add(item)
             ' index_nombre stays -1 when no field is "Nome"; with several, the last one wins.
             If item.Item(g.ah(-1628913132)) = "Nome" Then

@@ -43,6 +43,7 @@ Public Class equationRatioForm
 
 
         globalStrategy = myEquationManager.getGlobalStrategy(lacondiciones)
+        tickers = globalStrategy.tickers
 
         Randomize()
 

@@ -25,7 +25,7 @@ Public Class ForexReturnsUC
     End Sub
 
     Private Sub BarTickers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles BarTickers.DragDrop
-        Dim tbox2 As SelbeNorUserControls.buttonToolbox = CType(e.Data.GetData(GetType(toolboxItemUC)).TboxId, SelbeNorUserControls.buttonToolbox)
+        Dim tbox2 As SelbeNorUserControls.buttonToolbox = CType(e.Data.GetData(GetType(toolboxItemUC)).buttonType, SelbeNorUserControls.buttonToolbox)
 
         Dim symbol As String = String.Empty
         Dim fxId As Integer = 0

@@ -30,8 +30,8 @@ Public Class newsGrid
                 Dim uc As New newsRowUC
                 ' Rows stack by height: the third row starts at 2 * uc.Height.
                 uc.Top = (count - 1) * uc.Height
-                uc.headline.Text = row("title") + " :: " & row("source") & " :: " & row("author")
-                uc.text.Text = row("text")
+                uc.labTitle.Text = row("title") + " :: " & row("source") & " :: " & row("author")
+                uc.txtTexto.Text = row("text")
                 uc.source = row("source")
                 ' Parts are not zero-padded, so month 3 gives "-3-".
                 uc.dat = txtYear.Text + "-" + txtMonth.Text + "-" + txtDay.Text

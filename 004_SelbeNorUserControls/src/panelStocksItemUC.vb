@@ -170,9 +170,9 @@ Public Class panelStocksItemUC
                 Me.ag.instrument = 1
             End If
 
-            lastPrice_ = price
+            If IsNumeric(price) Then lastPrice_ = price
 
-            ag_updatePrice(IIf(price <> "RRRR", price, "-"), IIf(change <> -1, change, "-"), IIf(open <> "RRRR", open, "-"), countryImage, ag.instrument)
+            ag_updatePrice(IIf(price <> "RRRR", price, "-"), IIf(change <> -1, change, "-"), IIf(open <> -1, open, "-"), countryImage, ag.instrument)
 
             ' Flashes only when the previous price was a positive number. Green means the price
             ' rose and red means it fell. An unchanged price does not flash.
@@ -230,7 +230,7 @@ Public Class panelStocksItemUC
             Dim d As New SetImageCallback(AddressOf setImage)
             Call Me.imgCountry.Invoke(d, New Object() {[image]})
         Else
-            Me.imgCountry.Load([image])
+            Me.imgCountry.Load([image].Replace("\", IO.Path.DirectorySeparatorChar))
         End If
     End Sub
 

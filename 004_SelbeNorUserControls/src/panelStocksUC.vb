@@ -185,6 +185,7 @@ Public Class panelStocksUC
                 item.instrumentType = panelStockInstrumentType.stock
             End If
             item.type = type
+            item.fill()
             tick = item
         Else
             Dim item As New variableDefinidaUC(New variableDefinida(obj.ToString))
@@ -330,7 +331,6 @@ Public Class panelStocksUC
 
         ' Only string data is read from the drop.
         addTicker(e.Data.GetData(GetType(System.String)))
-        cont += 1
     End Sub
 
     Private Sub sellTicker(ByVal tick As panelStocksItemUC)

@@ -60,6 +60,7 @@ Public Class tickerSelectionUC
     End Sub
 
     Private Sub cmdBuscar_Click(sender As Object, e As EventArgs) Handles cmdBuscar.Click
+        Dim BuscarTickerForm As New tickerTreeForm
         BuscarTickerForm.ShowDialog()
         ' Setting a different text raises TextChanged, which re-validates the chosen symbol.
         ticker.Text = BuscarTickerForm.ticker

@@ -199,15 +199,15 @@ Public Class TickerValueUC
     End Sub
 
     ''' <summary>
-    ''' obj is late-bound and needs Left, top, ticker, value and parameters. Type is not read from
+    ''' obj is late-bound and needs x, y, ticker, value and parameters. Type is not read from
     ''' it, so the control must already have the matching type.
     ''' </summary>
     Public Sub loadSourceCode(ByVal obj As Object) Implements EquationConstructorObject.loadSourceCode
         fill()
 
 
-        Me.Left = obj.Left
-        Me.Top = obj.top
+        Me.Left = obj.x
+        Me.Top = obj.y
         labTicker.Text = obj.ticker
         labValue.Text = obj.value
 
@@ -233,6 +233,8 @@ Public Class TickerValueUC
         tvus.ticker = labTicker.Text
         tvus.value = labValue.Text
         tvus.type = type
+        tvus.x = Me.Left
+        tvus.y = Me.Top
 
         Dim ar As New ArrayList
         ' Rows are saved in panel order, which loadSourceCode uses to stack them again.

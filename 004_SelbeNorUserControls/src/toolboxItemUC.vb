@@ -198,9 +198,9 @@ Public Class toolboxItemUC
             Case buttonToolbox.sms
                 retFunction = "smsAction"
             Case buttonToolbox.sound
-                retFunction = "emailAction"
-            Case buttonToolbox.mail
                 retFunction = "soundAction"
+            Case buttonToolbox.mail
+                retFunction = "emailAction"
             Case Else
                 retFunction = buttonOtherDescription
         End Select
@@ -216,7 +216,7 @@ Public Class toolboxItemUC
     Private Function getImage() As String
         Dim functionName As String = getFunctionName()
         functionName = System.AppDomain.CurrentDomain.BaseDirectory + "\Imgs\Botones\" + functionName + ".bmp"
-        Return functionName
+        Return functionName.Replace("\", IO.Path.DirectorySeparatorChar)
     End Function
 
     ''' <summary>
