@@ -20,27 +20,17 @@ Namespace Global.SelbeNorBuildedGraphs
         End Function
 
         ''' <summary>
-        ''' Histogram of the daily returns (from adj_close) counted by whole standard deviations
-        ''' from the mean: code -3..3, stdev = the count.
+        ''' The stock's return distribution (stock.getRetornosHistogramDistribution: count of daily
+        ''' returns per whole percent).
         ''' </summary>
         Public Shared Function getHistogramReturnsByTicker(ByVal ticker As String, ByVal height As Integer) As String
-            Dim dt As DataTable = RenveDex.tickerDAL.getReturns(ticker)
-            Dim r As New List(Of Double)
-            For i As Integer = 0 To dt.Rows.Count - 2
-                r.Add(dt.Rows(i)("adj_close") / dt.Rows(i + 1)("adj_close") - 1)
-            Next
-            Dim mean As Double = If(r.Count > 0, r.Average, 0)
-            Dim sd As Double = If(r.Count > 1, Math.Sqrt(r.Sum(Function(x) (x - mean) ^ 2) / (r.Count - 1)), 0)
-            Dim hist As New DataTable
-            hist.Columns.Add("code", GetType(Integer))
-            hist.Columns.Add("stdev", GetType(Double))
-            For c As Integer = -3 To 3
-                Dim code As Integer = c
-                hist.Rows.Add(c, r.LongCount(Function(x) Math.Max(-3, Math.Min(3, If(sd = 0, 0, Math.Round((x - mean) / sd)))) = code))
-            Next
+            Dim s As New DortaRio.stock()
+            s.ticker = ticker
             Dim config As New BrateBex.histogramChartConfig
+            config.codeField = "bin"
+            config.valueField = "count"
             config.maxBarHeight = Math.Min(height, 100)
-            Return BrateBex.dibujar.dibujarHistograma(hist, config)
+            Return BrateBex.dibujar.dibujarHistograma(s.getRetornosHistogramDistribution(), config)
         End Function
     End Class
 End Namespace
