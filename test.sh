@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Builds the solution, starts the SQL Server and web stand-ins on free loopback ports, runs both
 # test assemblies under Mono on an Xvfb display of its own and stops the stand-ins.
-# Last line: "N passed, N failed"; exits non-zero on any failure.
+# Last line: "N passed, N failed"; exits non-zero on any failure. Arguments go to the xunit runner
+# (e.g. -class SelbeNor.Tests.RenveDexTests).
 set -u
 cd "$(dirname "$0")"
 dotnet build SelbeNor.sln -nologo -v q || { echo "0 passed, 1 failed"; exit 1; }
@@ -23,7 +24,7 @@ export DISPLAY=":$(cat "$results/display")"
 status=0
 for t in tests/SelbeNor.Tests/bin/Debug/SelbeNor.Tests.dll tests/SelbeNorC.Tests/bin/Debug/SelbeNorC.Tests.dll; do
   cp "$runner"/xunit.* "$(dirname "$t")/"
-  mono "$(dirname "$t")/xunit.console.exe" "$t" -noshadow -appdomains denied -parallel none -xml "$results/$(basename "$t").xml" || status=1
+  mono "$(dirname "$t")/xunit.console.exe" "$t" -noshadow -appdomains denied -parallel none -xml "$results/$(basename "$t").xml" "$@" || status=1
 done
 passed=0; failed=0
 for x in "$results"/*.xml; do

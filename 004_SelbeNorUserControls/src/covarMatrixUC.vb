@@ -252,7 +252,7 @@ Public Class covarMatrixUC
         config.ejeXLabel = "Desviacion Estandar"
         config.startX = 0
         config.endX = Me.panMarkowitz.Width
-        config.specialField = "Curvas"
+        config.specialField = "valido"
         config.eje = 450
 
         config.penNormal.Color = Color.FromArgb(0, 121, 158)
@@ -264,11 +264,10 @@ Public Class covarMatrixUC
 
         config.corr = estruct
         Dim listaComparacion As New ArrayList
-        listaComparacion.Add("Medias")
         Dim iGraph As New interactiveGraph
         iGraph.Width = Me.panMarkowitz.Width
         iGraph.Height = Me.panMarkowitz.Height
-        iGraph.dibujarPointGraph(dtCurvaMarkowitz, dtCurvaMarkowitz, "Medias", "Du", config, listaComparacion)
+        iGraph.dibujarPointGraph(dtCurvaMarkowitz, dtCurvaMarkowitz, "desvioonal", "media", config, listaComparacion)
         AddHandler iGraph.clickObject, AddressOf processMark
         Me.panMarkowitz.Controls.Add(iGraph)
     End Sub
@@ -279,8 +278,8 @@ Public Class covarMatrixUC
 
         ' These are the pixel coordinates of the clicked point, and the letter label is placed
         ' there.
-        Dim x As Integer = row.Item("valueX")
-        Dim y As Integer = row.Item("valueY")
+        Dim x As Integer = row.Item("xCoord")
+        Dim y As Integer = row.Item("yCoord")
 
         ' Points are lettered from A: curr 1 gives "A" and 26 gives "Z". curr is never reset, so
         ' the letters keep counting across redraws.

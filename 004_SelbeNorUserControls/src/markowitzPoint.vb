@@ -10,14 +10,14 @@ Public Class markowitzPoint
         panMove.Text = name
         Me.Top = _top
         Me.Left = _left
-        ' Index 0 holds comma-separated weights, 1 the deviation, 2 the mean.
-        Dim str() As String = dr("pond").ponderadores("")
+        ' The clicked point's text holds the frontier row: weights ("60;40;"), deviation, mean.
+        Dim str() As String = Split(dr("texto"), vbCrLf)
         ' For example, 0.1234 is shown as "0.12".
         labMedia.Text = Format(CDbl(str(2)), "0.00")
         labDesvio.Text = Format(CDbl(str(1)), "0.00")
         ' Weights match tickers by position, so tickers needs an entry at the index of every
         ' non-empty weight.
-        Dim arr() As String = str(0).Split(",")
+        Dim arr() As String = str(0).Split(";")
         Dim x As Integer
         For x = 0 To arr.Length - 1
             If Not arr(x) = String.Empty Then

@@ -1,9 +1,9 @@
 Public Class matrixItemUC
     Public Sub New(ByVal value As Object, ByVal title As Boolean)
         InitializeComponent()
-        ' genericuc values become label text; anything else is added as a child control at the
+        ' Plain values become label text; a control (a chart cell) is added as a child at the
         ' top-left.
-        If TypeName(value).ToLower = "genericuc" Then
+        If Not TypeOf value Is Control Then
             labValue.Text = value
         Else
             labValue.Visible = False

@@ -393,8 +393,8 @@ Public Class panelStocksUC
             Dim tickers As System.Collections.ArrayList = s.tickers
             ' The ratio's tickers go to the monitor here because addTicker only registers string
             ' entries.
-            monitor.addTickersToMonitor(s.tickers)
             addTicker(ratio)
+            monitor.addTickersToMonitor(s.tickers)
 
         End If
     End Sub

@@ -54,7 +54,7 @@ Public Class returnsGraphUC
 
     End Sub
 
-    Private Sub cmdMostrarComp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdMostrarComp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMostrarComp.Click
         Dim tickOn As tickerOnGraph = getPortfolioToGraph(tickersOnGraph.Count, portfolioId, cmbPortfolioAl.SelectedItem, txtStartDate.Text, txtEndDate.Text)
         addReturn(tickOn)
     End Sub

@@ -75,10 +75,8 @@ Public Class RenveDexTests
     End Sub
 
     <Fact>
-    Public Sub CovarianceReturnsWithWeekdaysFail()
-        ' Two weekdays give "(wd =2wd =3)"; T-SQL also rejects the unbracketed "return".
-        Dim days As New ArrayList From {True, True, False, False, False}
-        Assert.Throws(Of SqlException)(Function() CovarianceDAL.getReturnsByTicker("J7", "2021-01-01", "", days))
+    Public Sub CovarianceReturnsFailOnTheUnbracketedKeywordReturn()
+        Assert.Throws(Of SqlException)(Function() CovarianceDAL.getReturnsByTicker("J7", "2021-01-01", "", New ArrayList From {False, False, False, False, False}))
     End Sub
 
     <Fact>
