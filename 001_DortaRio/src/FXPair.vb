@@ -13,8 +13,8 @@ Public Class FXPair
     Public pair As String
 
     Private storedData As DataTable = Nothing
-    Private storedDateStart As Date = Nothing
-    Private storedDateEnd As Date = Nothing
+    Private storedDateStart As String = Nothing
+    Private storedDateEnd As String = Nothing
     Private storedPeriodicity As FXPeriodicity
     Public Sub New(ByVal _pair As String)
         pair = _pair

@@ -188,24 +188,6 @@ Public Class BondRatesCurve
         Dim x As Double = 0.3
 
 
-        newRow = dtM.NewRow()
-
-        newRow("M") = 0.58
-        newRow("yM") = 0.057
-        dtM.Rows.Add(newRow)
-
-        newRow = dtM.NewRow()
-
-        newRow("M") = 2.71
-        newRow("yM") = 0.083
-        dtM.Rows.Add(newRow)
-
-        newRow = dtM.NewRow()
-
-        newRow("M") = 5.12
-        newRow("yM") = 0.098
-        dtM.Rows.Add(newRow)
-
         ' Samples the fitted curve at 8001 points, x from 0.301 to 8.301 in steps of 0.001.
         For i = 0 To (8000)
             x = x + 0.001

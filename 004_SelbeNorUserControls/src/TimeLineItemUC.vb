@@ -51,7 +51,7 @@ Public Class TimeLineItemUC
                 cerrar.Top = cmdCerrar.Top + (13 * x)
             Else
                 linea.Top = labLine.Top + (13 * x) + freeSpace
-                cerrar.Top = cerrar.Top + (13 * x) + freeSpace + 4
+                cerrar.Top = cmdCerrar.Top + (13 * x) + freeSpace + 4
             End If
 
             If (x = 0) Then frst = linea.Top
@@ -145,14 +145,14 @@ Public Class TimeLineItemUC
 
     Private Sub mouseEnt(sender As System.Object, e As System.EventArgs)
         Dim fontt As New System.Drawing.Font(Me.labTitle.Font, System.Drawing.FontStyle.Regular)
-        Dim colorTexto As Color = System.Drawing.Color.FromArgb(0, 0, 121, 158)
+        Dim colorTexto As Color = System.Drawing.Color.FromArgb(0, 121, 158)
 
         sender.ForeColor = colorTexto
     End Sub
 
     Private Sub mouseLea(sender As System.Object, e As System.EventArgs)
         Dim fontt As New System.Drawing.Font(Me.labTitle.Font, System.Drawing.FontStyle.Regular)
-        Dim colorTexto As Color = System.Drawing.Color.FromArgb(0, 0, 0, 0)
+        Dim colorTexto As Color = System.Drawing.Color.FromArgb(0, 0, 0)
 
         sender.ForeColor = colorTexto
     End Sub

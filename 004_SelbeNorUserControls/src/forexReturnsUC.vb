@@ -87,7 +87,7 @@ Public Class ForexReturnsUC
         currentFunctionsOnChart.Add("ema,30")
         currentFunctionsOnChart.Add("ema,100")
         currentFunctionsOnChart.Add("ema,200")
-        currentFunctionCharts.Add("EUR/USD")
+        currentFunctionCharts.Add("EURUSD")
         colorIndex = 5 ' el cero es blanco ya para el precio
         ' fillCombos must run before calculateReturns, which reads the selected periodicity; it
         ' selects "minutos" so an item is already selected on first load.

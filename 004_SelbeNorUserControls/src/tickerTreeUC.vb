@@ -48,7 +48,7 @@ Public Class tickerTreeUC
 
                     Dim img As String = grDao.getCountryImageByCountry(CInt(drFiltered("countryId")))
                     If img.ToLower <> "noimage" Then
-                        Me.tree.ImageList.Images.Add(CStr(drFiltered("countryId")), Image.FromFile(System.AppDomain.CurrentDomain.BaseDirectory & "\flags\" & img & ".gif"))
+                        Me.tree.ImageList.Images.Add(CStr(drFiltered("countryId")), Image.FromFile((System.AppDomain.CurrentDomain.BaseDirectory & "\flags\" & img & ".gif").Replace("\", IO.Path.DirectorySeparatorChar)))
                     End If
                 End If
                 ' The node Name is the mnemonic that selectedTicker reports, and the image key is
