@@ -8,7 +8,9 @@ cd "$(dirname "$0")"
 standins=no
 case "${1:-}" in
   TelnoNor) exe=006_TelnoNor/src/bin/Debug/TelnoNor.exe; proj=006_TelnoNor/src/TelnoNor.vbproj ;;
-  *) echo "usage: bash start.sh TelnoNor <program>" >&2; exit 2 ;;
+  MiviDex) exe=005_MiviDex/src/bin/Debug/MiviDex.exe; proj=005_MiviDex/src/MiviDex.vbproj; standins=yes ;;
+  ControlsExample) exe=examples/ControlsExample/bin/Debug/ControlsExample.exe; proj=examples/ControlsExample/ControlsExample.vbproj; standins=yes ;;
+  *) echo "usage: bash start.sh MiviDex | ControlsExample | TelnoNor <program>" >&2; exit 2 ;;
 esac
 shift
 [ -f "$exe" ] || dotnet build "$proj" -nologo -v q || exit 1

@@ -157,28 +157,28 @@ Public Class TickersRowUC
 
                 ' Rounds to a whole number with a group separator and two trailing spaces. For
                 ' example, 1234.56 becomes "1,235  " under an English culture.
-                labPrecioComponents.Text = CStr(Format(CDbl(Me.data("PurchasePrice")), "#0,###  "))
+                labPrecioComponents.Text = CStr(Format(CDbl(Me.data("Precio")), "#0,###  "))
 
-                labCantComponents.Text = data("Quantity")
+                labCantComponents.Text = data("Cantidad")
 
 
-                labPorcentajeComponents.Text = CStr(Format(CDbl(Me.data("priceNumberUp")), "#0,###  "))
+                labPorcentajeComponents.Text = CStr(Format(CDbl(Me.data("Ponderacion")), "#0,###  "))
 
-                ' If either value is null, these labels keep their designer text. percentage is
+                ' If either value is null, these labels keep their designer text. Ganancia is
                 ' read only inside this branch.
-                If Not IsDBNull(data("average")) And Not IsDBNull(data("Resultado")) Then
-                    labPrecioActual.Text = CStr(Format(CDbl(Me.data("average")), "#0,###  "))
+                If Not IsDBNull(data("Valor")) And Not IsDBNull(data("Chg%")) Then
+                    labPrecioActual.Text = CStr(Format(CDbl(Me.data("Valor")), "#0,###  "))
 
-                    labChange.Text = CStr(Format(CDbl(Me.data("Resultado")), "#0,###  ")) & " %"
+                    labChange.Text = CStr(Format(CDbl(Me.data("Chg%")), "#0,###  ")) & " %"
 
-                    setColorByPositiveOrNegative(Me.data("Resultado"), Me.labChange)
+                    setColorByPositiveOrNegative(Me.data("Chg%"), Me.labChange)
 
 
                     ' Only positive values get a "+". Negative values already carry their own
                     ' minus sign.
-                    labRenta.Text = CType(IIf(Me.data("percentage") > 0, "+", String.Empty), String) & CType(CStr(Format(CDbl(Me.data("percentage")), "#0,###  ")), String) & " %"
+                    labRenta.Text = CType(IIf(Me.data("Ganancia") > 0, "+", String.Empty), String) & CType(CStr(Format(CDbl(Me.data("Ganancia")), "#0,###  ")), String) & " %"
 
-                    setColorByPositiveOrNegative(Me.data("percentage"), Me.labRenta)
+                    setColorByPositiveOrNegative(Me.data("Ganancia"), Me.labRenta)
 
                 End If
 
@@ -203,15 +203,15 @@ Public Class TickersRowUC
                     tsUC.ticker.Text = Me.data("Ticker")
                     tsUC.doSearch = False
 
-                    txtCantidadOper.Text = Me.data("Quantity")
-                    txtPrecioOper.Text = Me.data("PurchasePrice")
+                    txtCantidadOper.Text = Me.data("Cantidad")
+                    txtPrecioOper.Text = Me.data("Precio")
                     ' Setting txtComisionOper afterwards raises TextChanged even on disabled
                     ' boxes. calculaTotalOperation then overwrites this total with the commission
                     ' included.
-                    txtTotalOper.Text = Me.data("Quantity") * Me.data("PurchasePrice")
-                    txtFechaOper.Text = dateToyyyymmdd(Me.data("Date"))
-                    txtComisionOper.Text = Me.data("Commission")
-                    cmbOperacion.SelectedItem = Me.data("Type")
+                    txtTotalOper.Text = Me.data("Cantidad") * Me.data("Precio")
+                    txtFechaOper.Text = dateToyyyymmdd(Me.data("Fecha"))
+                    txtComisionOper.Text = Me.data("Comision")
+                    cmbOperacion.SelectedItem = Me.data("Tipo")
 
                     Me.cmbOperacion.Enabled = False
                     Me.txtFechaOper.Enabled = False

@@ -55,6 +55,7 @@ Public Class Monitor
                 AddHandler link.Click, AddressOf labClick
                 Tray.flowPanel.Controls.Add(link)
                 Tray.labCount.Text = newCount
+                Tray.Show()
                 Dim t As New Thread(AddressOf closeAlertDelayed)
                 t.Start()
             End If

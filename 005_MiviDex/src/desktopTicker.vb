@@ -33,6 +33,19 @@ Public Class desktopTicker
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the ticker on the desktop (the tutorial's setNewTicker); showTitle shows or hides the side strip.
+    ''' </summary>
+    Public Sub desktopMode()
+        Me.Show()
+    End Sub
+
+    Public WriteOnly Property showTitle As Boolean
+        Set(value As Boolean)
+            panHeader.Visible = value
+        End Set
+    End Property
+
     Private Sub _ctrl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _ctrl.DoubleClick
         If Not _isExpanded Then
             _isExpanded = True

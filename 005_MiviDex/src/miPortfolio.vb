@@ -34,7 +34,7 @@ Public Class miPortfolio
         colores = ar.Split(","c)
         panHeader.BackColor = Color.FromArgb(CInt(colores(0)), CInt(colores(1)), CInt(colores(2)))
 
-        port.type = tickerGridType.portfolio
+        port.type = tickerGridType.operations
         portActual.type = tickerGridType.portfolioactual
         port.showHeader = False
         portActual.showHeader = False
