@@ -10,27 +10,6 @@ Imports SelbeNorUserControls
 ' 004's library controls for the larger host, each on a form under Xvfb; database rows go through
 ' the SQL Server stand-in.
 Public Class LibraryControls2Tests
-    Private Shared Function F(Of T As Control)(c As Control, name As String) As T
-        Return CType(c.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Host(c As Control) As Form
-        Dim frm As New Form With {.Width = 1000, .Height = 700}
-        frm.Controls.Add(c)
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
-    Private Shared Function Pump(cond As Func(Of Boolean), Optional ms As Integer = 8000) As Boolean
-        Dim t As Date = Now.AddMilliseconds(ms)
-        While Not cond() AndAlso Now < t
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return cond()
-    End Function
-
     Private Shared Sub Run(sql As String)
         NortavikDataFunctions.ejecucion(sql)
     End Sub

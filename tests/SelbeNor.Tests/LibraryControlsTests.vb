@@ -6,10 +6,6 @@ Imports SelbeNorUserControls
 ' 004's library controls (equation editor, ratio dialog, portfolio view, returns chart, Markowitz
 ' frontier), each on a form shown under Xvfb; drops and clicks go through the controls' own handlers.
 Public Class LibraryControlsTests
-    Private Shared Function F(Of T As Control)(c As Control, name As String) As T
-        Return CType(c.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Host(c As Control) As Form
         Dim frm As New Form With {.Width = 1100, .Height = 800}
         frm.Controls.Add(c)

@@ -16,19 +16,6 @@ Public Class MiviDexTests
     Private Shared ReadOnly Web As String = Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA")
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
-    Private Shared Function F(Of T As Control)(c As Control, name As String) As T
-        Return CType(c.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Pump(cond As Func(Of Boolean), Optional ms As Integer = 8000) As Boolean
-        Dim t As Date = Now.AddMilliseconds(ms)
-        While Not cond() AndAlso Now < t
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return cond()
-    End Function
-
     ' Calls a member the program reaches through an event (handlers, protected On... raisers).
     Private Shared Function Run(o As Object, name As String, ParamArray args() As Object) As Object
         Return o.GetType().GetMethod(name, Flags).Invoke(o, args)

@@ -9,28 +9,6 @@ Imports SelbeNorUserControls
 ' calls and events (designer controls found by name). Quotes: BBVA.MC is in TickerList.txt
 ' (country 1 = afghanistan.png, instrument 1); the tests hand the monitor its quote directly.
 Public Class UserControlsTests
-    Private Shared Function F(Of T As Control)(c As Control, name As String) As T
-        Return CType(c.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Host(c As Control) As Form
-        Dim frm As New Form With {.Width = 1000, .Height = 700}
-        frm.Controls.Add(c)
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
-    ' Pumps events until cond holds or ms pass.
-    Private Shared Function Pump(cond As Func(Of Boolean), Optional ms As Integer = 8000) As Boolean
-        Dim t As Date = Now.AddMilliseconds(ms)
-        While Not cond() AndAlso Now < t
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return cond()
-    End Function
-
     Private Shared Sub Quote(m As MelmeNia.MelmeNia, ticker As String, price As Double, change As Double)
         m.getStock(ticker).AutomatedTradingMonitorAddReturn(New stockReturn(price, price, 9.5, 0, 0, Now, 100, change))
     End Sub
