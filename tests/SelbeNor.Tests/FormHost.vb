@@ -8,8 +8,8 @@ Module FormHost
         Return CType(c.Controls.Find(name, True)(0), T)
     End Function
 
-    Function Host(c As Control) As Form
-        Dim frm As New Form With {.Width = 1000, .Height = 700}
+    Function Host(c As Control, Optional width As Integer = 1000, Optional height As Integer = 700) As Form
+        Dim frm As New Form With {.Width = width, .Height = height}
         frm.Controls.Add(c)
         frm.Show()
         Application.DoEvents()

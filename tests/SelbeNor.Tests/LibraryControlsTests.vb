@@ -6,14 +6,6 @@ Imports SelbeNorUserControls
 ' 004's library controls (equation editor, ratio dialog, portfolio view, returns chart, Markowitz
 ' frontier), each on a form shown under Xvfb; drops and clicks go through the controls' own handlers.
 Public Class LibraryControlsTests
-    Private Shared Function Host(c As Control) As Form
-        Dim frm As New Form With {.Width = 1100, .Height = 800}
-        frm.Controls.Add(c)
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
     Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
         GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
@@ -29,7 +21,7 @@ Public Class LibraryControlsTests
     <Fact>
     Public Sub EquationEditorBuildsBlocksFromItsToolboxesSavesLoadsAndStopsAtTheHiddenCompile()
         Dim canvas As New EquationConstructorUC
-        Dim frm As Form = Host(canvas)
+        Dim frm As Form = Host(canvas, 1100, 800)
         Try
             Dim tool = Function(b As buttonToolbox) canvas.Controls.OfType(Of ToolboxUC)().SelectMany(Function(t) t.buttons.Cast(Of toolboxItemUC)()).First(Function(i) i.buttonType = b)
             Drop(canvas, tool(buttonToolbox.condition))
@@ -125,7 +117,7 @@ Public Class LibraryControlsTests
         Dim err As Exception = Nothing
         Dim h As New Threading.ThreadExceptionEventHandler(Sub(s, e) err = e.Exception)
         AddHandler Application.ThreadException, h
-        Host(uc).Close()
+        Host(uc, 1100, 800).Close()
         RemoveHandler Application.ThreadException, h
         Assert.IsType(Of ArgumentOutOfRangeException)(err)
         Assert.Contains("getReturnsByComponents", err.StackTrace)
@@ -134,7 +126,7 @@ Public Class LibraryControlsTests
     <Fact>
     Public Sub ReturnsChartDrawsEachSeriesAndItsLegendHighlightsAndRemovesThem()
         Dim g As New returnsGraphUC
-        Dim frm As Form = Host(g)
+        Dim frm As Form = Host(g, 1100, 800)
         Dim series = Function(p0 As Double)
                          Dim dt As New DataTable
                          dt.Columns.Add("fecha", GetType(Date))
@@ -165,7 +157,7 @@ Public Class LibraryControlsTests
     <Fact>
     Public Sub MarkowitzFrontierShowsTheClickedPortfoliosWeightsAndMean()
         Dim m As New covarMatrixUC
-        Dim frm As Form = Host(m)
+        Dim frm As Form = Host(m, 1100, 800)
         m.tickers.AddRange({"LCA", "LCB"})
         m.matCovar = New Double(,) {{0.0004, 0.00005, 0}, {0.00005, 0.0001, 0}, {0, 0, 0}}
         m.vecMedias = {0.02, 0.01, 0}
@@ -192,7 +184,7 @@ Public Class LibraryControlsTests
     <Fact>
     Public Sub PairCovarianceStopsAtTheGivenReturnsSql()
         Dim uc As New CovarianceUC
-        Dim frm As Form = Host(uc)
+        Dim frm As Form = Host(uc, 1100, 800)
         F(Of tickerSelectionUC)(uc, "TickerSelectionUC1").ticker.Text = "LCA"
         F(Of tickerSelectionUC)(uc, "TickerSelectionUC2").ticker.Text = "LCB"
         Assert.Throws(Of SqlClient.SqlException)(Sub() F(Of Button)(uc, "cmdCalcular").PerformClick())
