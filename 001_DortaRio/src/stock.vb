@@ -455,6 +455,36 @@ Public Class stock
 
 #Region "families 0"
     ''' <summary>
+    ''' The stored rows from startDate to endDate, newest first, with the adjusted close as Price
+    ''' for the returns chart.
+    ''' </summary>
+    Public Function getReturns(ByVal startDate As String, ByVal endDate As String) As DataTable
+        Return betweenDates(tickerDAL.getReturns(Me.ticker), My.Resources.[date], My.Resources.PxAdjClose, startDate, endDate)
+    End Function
+    ''' <summary>
+    ''' The rows of dt whose date lies from startDate to endDate, newest first, as the returns
+    ''' chart's columns fecha and Price. An empty date leaves that end open; a date is either
+    ''' yyyyMMdd text, as PortfolioUC's designer gives its chart, or any text CDate reads.
+    ''' </summary>
+    Friend Shared Function betweenDates(ByVal dt As DataTable, ByVal dateColumn As String, ByVal priceColumn As String, ByVal startDate As String, ByVal endDate As String) As DataTable
+        Dim result As New DataTable
+        result.Columns.Add(My.Resources.[date], GetType(Date))
+        result.Columns.Add("Price", GetType(Double))
+        For Each row As DataRow In dt.Rows
+            Dim fecha As Date = CDate(row(dateColumn))
+            If (startDate = String.Empty OrElse fecha >= textToDate(startDate)) AndAlso (endDate = String.Empty OrElse fecha <= textToDate(endDate)) Then
+                result.Rows.Add(fecha, CDbl(row(priceColumn)))
+            End If
+        Next
+        result.DefaultView.Sort = My.Resources.[date] & " DESC"
+        Return result.DefaultView.ToTable()
+    End Function
+    Private Shared Function textToDate(ByVal text As String) As Date
+        Dim d As Date
+        If Date.TryParseExact(text, "yyyyMMdd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d
+        Return CDate(text)
+    End Function
+    ''' <summary>
     ''' Reads from the database on every call rather than from the cached table.
     ''' </summary>
     Public Function getRetornosBase100(Optional ByVal firstDate As String = "", Optional ByVal endDate As String = "") As Object

@@ -59,6 +59,14 @@ Public Class variableDefinida
     Return Nothing
   End Function
 
+  ''' <summary>
+  ''' The variable's data from startDate to endDate, newest first, in the columns of a stock's
+  ''' returns for the returns chart.
+  ''' </summary>
+  Function getReturns(ByVal startDate As String, ByVal endDate As String) As DataTable
+    Return stock.betweenDates(RenveDex.VariablesDefinidasDal.getVariableDefinidaData(Me.Id), "FechaDato", "Valor", startDate, endDate)
+  End Function
+
   Function getData()
     Return Nothing
   End Function

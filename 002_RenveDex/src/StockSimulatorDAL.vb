@@ -12,11 +12,11 @@ Public Class StockSimulatorDAL
         Dim sqlString As String
         ' The ticker is used as a LIKE pattern. Quotes are doubled, but % and _ still match as
         ' wildcards.
-        sqlString = "select MAX(sr_date) FROM Stock_Return where sr_ticker like '" + Replace(ticker, "'", "''") + "'"
+        sqlString = "select " & IIf(max, "MAX", "MIN") & "(sr_date) FROM Stock_Return where sr_ticker like '" + Replace(ticker, "'", "''") + "'"
         sqlString = sqlString & IIf(max, " AND sd_date <> '2999-12-31'", String.Empty)
         Dim dt As DataTable
         dt = consulta(sqlString).Tables(0)
-        ' MAX always yields one row, and that value is null when nothing matches, so the caller
+        ' MAX and MIN always yield one row, and that value is null when nothing matches, so the caller
         ' gets an empty string.
         If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)(0)) Then
             With CDate(dt.Rows(0)(0))
@@ -34,7 +34,7 @@ Public Class StockSimulatorDAL
     End Function
     Public Shared Function getMaxMinData(ByVal ticker As String, ByVal type As String, ByVal max As Boolean) As String
         Dim sqlString As String
-        sqlString = "select MAX(sd_date) FROM Stock_Data where sd_ticker like '" + Replace(ticker, "'", "''") + "' and sd_type like '"
+        sqlString = "select " & IIf(max, "MAX", "MIN") & "(sd_date) FROM Stock_Data where sd_ticker like '" + Replace(ticker, "'", "''") + "' and sd_type like '"
         sqlString += Replace(type, "'", "''") + "'"
         sqlString = sqlString & IIf(max, " AND sd_date <> '2999-12-31'", String.Empty)
         Dim dt As DataTable

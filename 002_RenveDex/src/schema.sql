@@ -1,7 +1,7 @@
-CREATE TABLE tickers (id int IDENTITY(1,1) PRIMARY KEY, tick varchar(20) NULL, name nvarchar(200) NULL, sector1 nvarchar(100) NULL, sector2 nvarchar(100) NULL, country nvarchar(100) NULL, countryId smallint NULL, tickers_activo bit DEFAULT 0, idBroker int NULL, ticker varchar(20) NULL, nombre nvarchar(200) NULL, descripcion nvarchar(max) NULL, indice varchar(20) NULL, pais nvarchar(100) NULL, sector nvarchar(100) NULL, activo bit DEFAULT 0);
+CREATE TABLE tickers (id int IDENTITY(1,1) PRIMARY KEY, tick varchar(20) NULL, name nvarchar(200) NULL, sector1 nvarchar(100) NULL, sector2 nvarchar(100) NULL, country nvarchar(100) NULL, countryId smallint NULL, tickers_activo bit DEFAULT 0, idBroker int NULL, ticker varchar(20) NULL, nombre nvarchar(200) NULL, descripcion nvarchar(max) NULL, indice varchar(20) NULL, pais nvarchar(100) NULL, sector nvarchar(100) NULL, activo bit DEFAULT 0, mnemonic AS (tick));
 CREATE TABLE instruments (Idinstrument int PRIMARY KEY, instrument varchar(50) NOT NULL);
 CREATE TABLE tickers_instrument (Idtickers_instrument int IDENTITY(1,1) PRIMARY KEY, ticker varchar(20) NOT NULL, instrument smallint NOT NULL);
-CREATE TABLE instrumentTypes (id int PRIMARY KEY, colorR int NOT NULL, colorG int NOT NULL, colorB int NOT NULL);
+CREATE TABLE instrumentTypes (id int PRIMARY KEY, colorR int NOT NULL, colorG int NOT NULL, colorB int NOT NULL, instrumentId AS (id));
 CREATE TABLE country (id int PRIMARY KEY, imgName char(30) NOT NULL);
 CREATE TABLE historico (tick varchar(20) NOT NULL, ano int NOT NULL, type varchar(20) NOT NULL, subtype nvarchar(100) NOT NULL, valor decimal(28,6) NULL);
 CREATE TABLE retornos (ticker varchar(20) NOT NULL, fecha datetime NOT NULL, [close] float NULL, adj_close float NULL, open_ float NULL, high float NULL, low float NULL, volume float NULL, r1w float NULL, r1m float NULL, r3m float NULL, r6m float NULL, r1y float NULL, ordenGrupo int NULL);
@@ -18,14 +18,14 @@ CREATE VIEW vt_tickers_int_ret AS SELECT DISTINCT t.tick AS ticker, r.ticker AS 
 CREATE VIEW vt_tickers_int_name AS SELECT tick AS ticker, 0 AS errorName FROM tickers WHERE name IS NULL;
 CREATE TABLE alertas (id int IDENTITY(1,1) PRIMARY KEY, stl nvarchar(max) NULL, content nvarchar(max) NULL, isEnd bit DEFAULT 0, fechaEnd datetime NULL, nuevoEnvio bit DEFAULT 0);
 CREATE TABLE portfolios (id int IDENTITY(1,1) PRIMARY KEY, name nvarchar(100) NOT NULL, description nvarchar(500) NULL, benchmarkId varchar(20) NULL);
-CREATE TABLE operations (id_portfolio int NOT NULL, ticker varchar(20) NOT NULL, [date] datetime NOT NULL, amount int NOT NULL, price float NOT NULL, comision float NULL);
+CREATE TABLE operations (id_portfolio int NOT NULL, ticker varchar(20) NOT NULL, [date] datetime NOT NULL, amount int NOT NULL, price float NOT NULL, comision float NULL, Fecha AS ([date]), Cantidad AS (amount), Precio AS (price), Tipo AS (CASE WHEN amount < 0 THEN 'venta' ELSE 'compra' END));
 CREATE TABLE instrument (ticker varchar(20) PRIMARY KEY, lastPrice float NULL, change1 float NULL, sector nvarchar(100) NULL, marketCap nvarchar(50) NULL, netCap nvarchar(50) NULL);
 CREATE VIEW operationsInstrumentVw AS SELECT o.id_portfolio AS portfolio, o.ticker, o.amount, o.price, o.amount * 100.0 / (SELECT SUM(p.amount) FROM operations p WHERE p.id_portfolio = o.id_portfolio) AS ponderated, i.sector, i.marketCap, i.netCap FROM operations o LEFT JOIN instrument i ON i.ticker = o.ticker;
 CREATE TABLE operationDates (portfolio int NOT NULL, dateIndex int NOT NULL, fecha datetime NOT NULL);
 CREATE TABLE nav ([date] datetime NOT NULL);
 CREATE TABLE returns_view (ticker varchar(20) NOT NULL, [day] datetime NOT NULL, [year] int NOT NULL, [month] int NOT NULL, [return] float NULL, wd int NOT NULL);
 CREATE TABLE bonos_cartera_v (ticker varchar(20) NOT NULL);
-CREATE TABLE Stock_Return (sr_ticker varchar(20) NOT NULL, sr_date datetime NOT NULL);
+CREATE TABLE Stock_Return (sr_ticker varchar(20) NOT NULL, sr_date datetime NOT NULL, sd_date datetime NOT NULL DEFAULT GETDATE());
 CREATE TABLE Stock_Data (sd_ticker varchar(20) NOT NULL, sd_type varchar(20) NOT NULL, sd_date datetime NOT NULL);
 CREATE TABLE VariablesDefinidas (idVariable int IDENTITY(1,1) PRIMARY KEY, NombreVariable nvarchar(100) NOT NULL, TipoVariable nvarchar(50) NULL);
 CREATE TABLE DatosVariablesDefinidas (idVaribleDefinida int NOT NULL, FechaDato nvarchar(50) NULL, Valor nvarchar(100) NULL);

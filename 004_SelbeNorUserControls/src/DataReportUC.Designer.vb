@@ -272,7 +272,7 @@ Partial Class DataReportUC
         'labEResult
         '
         Me.labEResult.AutoSize = True
-        Me.labEResult.Location = New System.Drawing.Point(316, 84)
+        Me.labEResult.Location = New System.Drawing.Point(316, 107)
         Me.labEResult.Name = "labEResult"
         Me.labEResult.Size = New System.Drawing.Size(40, 13)
         Me.labEResult.TabIndex = 71
@@ -290,7 +290,7 @@ Partial Class DataReportUC
         'labRatios
         '
         Me.labRatios.AutoSize = True
-        Me.labRatios.Location = New System.Drawing.Point(316, 107)
+        Me.labRatios.Location = New System.Drawing.Point(316, 84)
         Me.labRatios.Name = "labRatios"
         Me.labRatios.Size = New System.Drawing.Size(40, 13)
         Me.labRatios.TabIndex = 72

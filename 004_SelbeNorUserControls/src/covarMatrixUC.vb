@@ -38,10 +38,10 @@ Public Class covarMatrixUC
     End Sub
 
     Public Sub fill(ByVal type As matrixType)
-        ' Dates are built as yyyyMMdd text covering the whole year; "2010" gives 20100101 to
-        ' 20101231.
-        Dim dtInicio As String = Me.txtAno.Text & "0101"
-        Dim dtFinal As String = Me.txtAno.Text & "1231"
+        ' Dates are built as yyyy-MM-dd text covering the whole year; "2010" gives 2010-01-01 to
+        ' 2010-12-31.
+        Dim dtInicio As String = Me.txtAno.Text & "-01-01"
+        Dim dtFinal As String = Me.txtAno.Text & "-12-31"
 
         Me.currType = type
 

@@ -11,6 +11,15 @@ Public Class indexInfo
         Dim dt As DataTable = RenveDex.IndexDAL.getComponentsByIndex(indexId)
         Dim dtt As DataTable
         dtt = RenveDex.IndexDAL.getIndexByIndexId(indexId)
+        ' The grid's ticker rows read Ticker, Name, Sector and Sector2: each component's ticker with
+        ' its name and sectors from tickers, where that table holds it.
+        dt.Columns("tickerSimb").ColumnName = "Ticker"
+        For Each col As String In {"Name", "Sector", "Sector2"} : dt.Columns.Add(col) : Next
+        For Each row As DataRow In dt.Rows
+            For Each t As DataRow In RenveDex.tickerDAL.getTickersByTicker(row("Ticker"), String.Empty, String.Empty, False, False, False, False, False).Select("tick = '" & Replace(row("Ticker"), "'", "''") & "'")
+                row("Name") = t("name") : row("Sector") = t("sector1") : row("Sector2") = t("sector2")
+            Next
+        Next
         gridComponents.type = tickerGridType.showTickers
         gridComponents.fillGrid(dt)
         labCant.Text = CStr(dt.Rows.Count)

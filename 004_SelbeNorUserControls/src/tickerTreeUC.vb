@@ -33,14 +33,14 @@ Public Class tickerTreeUC
             tree.ImageList.Images.Add(CStr("InstrumentId" & dr("instrumentId")), BrateBex.graphUtils.getColorImage(System.Drawing.Color.FromArgb(rv, gv, bv)))
         Next
         For Each drDefault As DataRow In dtDefault.Rows
-            Dim nodTemp As New TreeNode(CStr(drDefault("defaultTicker")))
+            Dim nodTemp As New TreeNode(CStr(drDefault("ticker")))
             ' This key must match the "InstrumentId" & id key given to the colour images above.
-            nodTemp.ImageKey = CStr("InstrumentId" & drDefault("instrumentId"))
-            nodTemp.SelectedImageKey = CStr("InstrumentId" & drDefault("instrumentId"))
+            nodTemp.ImageKey = CStr("InstrumentId" & drDefault("Idinstrument"))
+            nodTemp.SelectedImageKey = CStr("InstrumentId" & drDefault("Idinstrument"))
 
             ' Runs one query per group, passing that group's instrument id with the text and
             ' checkbox filters.
-            dtFiltered = tickerDAL.getAllTickers(txtTicker.Text, chkAcciones.Checked, chkBonos.Checked, chkOpciones.Checked, chkFuturos.Checked, chkTasas.Checked, chkDivisas.Checked, chkOtros.Checked, CInt(drDefault("instrumentId")))
+            dtFiltered = tickerDAL.getAllTickers(txtTicker.Text, chkAcciones.Checked, chkBonos.Checked, chkOpciones.Checked, chkFuturos.Checked, chkTasas.Checked, chkDivisas.Checked, chkOtros.Checked, CInt(drDefault("Idinstrument")))
             For Each drFiltered As DataRow In dtFiltered.Rows
                 'Comprobamos que tenemos la bandera del país
                 If Not Me.tree.ImageList.Images.ContainsKey(CStr(drFiltered("countryId"))) Then

@@ -78,7 +78,7 @@ System.Collections;
                 while (i < results.Rows.Count && day == int.Parse((string)row["day"]))
                 {
                     month = int.Parse((string)row["month"]);
-                    while (i < results.Rows.Count && month == int.Parse((string)row["month"]))
+                    while (i < results.Rows.Count && month == int.Parse((string)row["month"]) && day == int.Parse((string)row["day"]))
                     {
                         total += double.Parse((string)row[yieldType]);
                         i++;

@@ -24,7 +24,7 @@ Public Class ExampleForm
         AddTab("Estrategia", Function() editor)
         AddTab("Ratio", Function() Opener("Abrir equationRatioForm", Sub() Call New equationRatioForm().ShowDialog()))
         AddTab("Portfolio", Function() New PortfolioUC With {.portfolioId = SampleData.PortfolioId}, Sub(c) CType(c, PortfolioUC).fill())
-        AddTab("Retornos", Function() New returnsGraphUC, Sub(c) Array.ForEach({"GOOG", "IBM"}, AddressOf CType(c, returnsGraphUC).addReturn))
+        AddTab("Retornos", Function() New returnsGraphUC With {.startDate = "2021-03-01", .endDate = "2021-03-31"}, Sub(c) Array.ForEach({"GOOG", "IBM"}, AddressOf CType(c, returnsGraphUC).addReturn))
         AddTab("Markowitz", AddressOf MakeCovarMatrix)
         AddTab("Covarianza", Function() New CovarianceUC, AddressOf CalcCovariance)
         AddTab("Datos", Function() New DataReportUC)

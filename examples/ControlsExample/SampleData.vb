@@ -35,7 +35,7 @@ Public Module SampleData
             Next
         Next
         Run("DELETE FROM Stock_Return WHERE sr_ticker = 'GOOG'")
-        Run("INSERT INTO Stock_Return (sr_ticker, sr_date) VALUES ('GOOG', '2021-03-01')")
+        Run("INSERT INTO Stock_Return (sr_ticker, sr_date) VALUES ('GOOG', '2021-03-01'), ('GOOG', '2021-03-15'), ('GOOG', '2021-03-31')")
 
         Run("DELETE FROM operations WHERE id_portfolio IN (SELECT id FROM portfolios WHERE name = 'Cartera ejemplo')")
         Run("DELETE FROM operationDates WHERE portfolio IN (SELECT id FROM portfolios WHERE name = 'Cartera ejemplo')")
@@ -68,7 +68,8 @@ Public Module SampleData
         Run("DELETE FROM ticker WHERE SIMBOLO IN ('SAN.MC', 'BBVA.MC', 'ITX.MC')")
         Run("INSERT INTO ticker (SIMBOLO, code, value) VALUES ('SAN.MC', 'Banca', 40), ('BBVA.MC', 'Banca', 35), ('ITX.MC', 'Textil', 25)")
 
-        Run("DELETE FROM tickers WHERE tick IN ('GOOG', 'IBM')")
+        Run("DELETE FROM tickers WHERE tick IN ('GOOG', 'IBM', 'SAN.MC', 'BBVA.MC', 'ITX.MC')")
+        Run("INSERT INTO tickers (tick, name, sector1, sector2) VALUES ('SAN.MC', 'Banco Santander', 'Banca', 'Minorista'), ('BBVA.MC', 'BBVA', 'Banca', 'Minorista'), ('ITX.MC', 'Inditex', 'Textil', 'Moda')")
         Run("DELETE FROM tickers_instrument WHERE ticker IN ('GOOG', 'IBM')")
         Run("DELETE FROM instruments WHERE Idinstrument = 1")
         Run("INSERT INTO tickers (tick, name, countryId, tickers_activo) VALUES ('GOOG', 'Alphabet', 8, 1), ('IBM', 'IBM', 8, 1)")

@@ -24,6 +24,8 @@ Public Class LibraryControls2Tests
         Dim frm As Form = Host(rep)
         Dim bal As Label = F(Of Label)(rep, "labBalances"), cf As Label = F(Of Label)(rep, "labCashflows"), emp As Label = F(Of Label)(rep, "labEmpresas")
         Dim b0 As Integer = CInt(bal.Text), c0 As Integer = CInt(cf.Text), e0 As Integer = CInt(emp.Text)
+        ' Each count stands beside its caption: ratios by "Ratios Fi", income statements by "E/Res".
+        Assert.Equal({"Ratios Fi", "E/Res"}, {"labRatios", "labEResult"}.Select(Function(n) rep.Controls.OfType(Of Label).Single(Function(c) c.Left > 200 AndAlso c.Left < 300 AndAlso Math.Abs(c.Top - F(Of Label)(rep, n).Top) < 5).Text))
         Run("INSERT INTO historico (tick, ano, type, subtype, valor) VALUES ('DR1', 2021, 'Balance', 'Patrimonio total', 1), ('DR1', 2021, 'Cashflow', 'Deferred Taxes', 2)")
         Run("INSERT INTO tickers (tick) VALUES ('DR1')")
         ' The balances batch ends at once (its list query fails) and raises doRefresh(BALANCES):
@@ -97,29 +99,39 @@ Public Class LibraryControls2Tests
     End Sub
 
     <Fact>
-    Public Sub IndexInfoShowsTheIndexAndStopsAtComponentRows()
-        Run("DELETE FROM indices WHERE ticker = '^II1'")
-        Run("DELETE FROM componentesIndice WHERE tickerIndice = '^II1'")
-        Run("INSERT INTO indices VALUES ('^II1', 'Indice Uno')")
+    Public Sub IndexInfoListsItsComponentsWithNamesAndSectorsAndDrawsTheSectorPie()
+        Run("DELETE FROM tickers WHERE tick IN ('II1A', 'II1B')")
+        Run("INSERT INTO tickers (tick, name, sector1, sector2) VALUES ('II1A', 'Uno A', 'Banca', 'Minorista'), ('II1B', 'Uno B', 'Energia', 'Gas')")
+        Run("DELETE FROM ticker WHERE SIMBOLO IN ('II1A', 'II1B', 'II1C')")
+        Run("INSERT INTO ticker (SIMBOLO, code, value) VALUES ('II1A', 'Banca', 60), ('II1B', 'Energia', 40)")
+        IndexDAL.insertIndex("^II1", "Indice Uno")
+        Dim comps As New DataTable
+        comps.Columns.Add("Ticker")
+        For Each t In {"Ticker", "II1A", "II1B", "II1C"} : comps.Rows.Add(t) : Next
+        IndexDAL.insertIndexComponents("^II1", comps)
         Dim ii As New indexInfo With {.indexId = "^II1"}
         Dim frm As Form = Host(ii)
         ii.fill()
-        Assert.Equal({"Indice Uno", "^II1", "0"}, {"labName", "labTicker", "labCant"}.Select(Function(n) F(Of Label)(ii, n).Text))
+        Assert.Equal({"Indice Uno", "^II1", "3"}, {"labName", "labTicker", "labCant"}.Select(Function(n) F(Of Label)(ii, n).Text))
+        ' A component that tickers does not hold is listed with its ticker alone.
+        Dim rows = F(Of Panel)(ii, "panTickers").Controls.Cast(Of Control).OrderBy(Function(r) r.Top)
+        Assert.Equal({"II1A Uno A Banca Minorista", "II1B Uno B Energia Gas", "II1C   "}, rows.Select(Function(r) String.Join(" ", {"chkTicker", "labName", "labSector1", "labSector2"}.Select(Function(n) r.Controls.Find(n, True)(0).Text))))
         Dim pic As PictureBox = F(Of PictureBox)(ii, "picSectors")
         Assert.Equal(1200, pic.Image.Width)
         Assert.False(File.Exists(pic.ImageLocation))
-        ' The components grid reads a Ticker column; componentesIndice has tickerIndice, tickerSimb.
-        Run("INSERT INTO componentesIndice VALUES ('^II1', 'II1A')")
-        Assert.Contains("Ticker", Assert.Throws(Of ArgumentException)(Sub() ii.fill()).Message)
         frm.Close()
     End Sub
 
     <Fact>
-    Public Sub TickerTreeStopsAtTheInstrumentColumn()
-        ' The designer's checked boxes fill the tree while it is built; instrumentTypes has id, not
-        ' the instrumentId the tree reads, so neither the tree nor its form can be made (the tree
-        ' stops before getAllTickers' query, which fails as well).
-        Assert.Contains("instrumentId", Assert.Throws(Of ArgumentException)(Function() New tickerTreeForm).Message)
+    Public Sub TickerTreeColoursItsInstrumentsAndStopsAtTheGivenTickerListSql()
+        Run("DELETE FROM tickers_instrument WHERE ticker = 'TT1'")
+        Run("INSERT INTO tickers_instrument (ticker, instrument) VALUES ('TT1', 2)")
+        Run("DELETE FROM instruments WHERE Idinstrument = 2")
+        Run("INSERT INTO instruments (Idinstrument, instrument) VALUES (2, 'Bono Soberano')")
+        ' The designer's checked boxes build the tree while it is made: the instrument colours, a
+        ' group per ticker and instrument, then each group's list, whose given SQL SQL Server refuses.
+        Dim ex As SqlException = Assert.Throws(Of SqlException)(Function() New tickerTreeUC)
+        Assert.Contains("getAllTickers", ex.StackTrace)
     End Sub
 
     <Fact>

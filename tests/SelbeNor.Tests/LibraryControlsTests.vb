@@ -101,56 +101,57 @@ Public Class LibraryControlsTests
         End Try
     End Sub
 
+    Private Shared Function RowTexts(grid As Control, ParamArray names As String()) As String()
+        Return F(Of Panel)(grid, "panTickers").Controls.Cast(Of Control).OrderBy(Function(r) r.Top).Select(Function(r) String.Join(" ", names.Select(Function(n) r.Controls.Find(n, True)(0).Text))).ToArray()
+    End Function
+
     <Fact>
-    Public Sub PortfolioViewShowsItsHeaderAndSectorPiesAndItsReturnsChartStopsAtTheGivenSql()
+    Public Sub PortfolioViewListsItsHoldingsAndOperationsFromTheDatabaseAndItsReturnsChartStopsAtTheGivenSql()
         NortavikDataFunctions.ejecucion("DELETE FROM portfolios WHERE name = 'LC cartera'")
         NortavikDataFunctions.ejecucion("INSERT INTO portfolios (name, description) VALUES ('LC cartera', 'bancos')")
         Dim id As Integer = NortavikDataFunctions.consulta("SELECT id FROM portfolios WHERE name = 'LC cartera'").Tables(0).Rows(0)(0)
-        NortavikDataFunctions.ejecucion("INSERT INTO operationDates (portfolio, dateIndex, fecha) VALUES (" & id & ", 1, '2021-03-02')")
+        NortavikDataFunctions.ejecucion("INSERT INTO operationDates (portfolio, dateIndex, fecha) SELECT id, 1, '2021-03-02' FROM portfolios WHERE name = 'LC cartera'")
+        NortavikDataFunctions.ejecucion("DELETE FROM instrument WHERE ticker IN ('LCA', 'LCB')")
+        NortavikDataFunctions.ejecucion("INSERT INTO instrument (ticker, lastPrice, change1, sector) VALUES ('LCA', 30, 1.5, 'Banca'), ('LCB', 36, -2, 'Energia')")
+        PortfolioDAL.insertOperation(id, "LCA", #3/1/2021#, 10, 20, 1)
+        PortfolioDAL.insertOperation(id, "LCB", #3/2/2021#, 5, 40, 1)
+        Call New DortaRio.PortfolioOperation(id, "LCA", #3/3/2021#, 4, 25, 0, "venta").save()
         Dim uc As New PortfolioUC With {.portfolioId = id}
         uc.fill()
         Assert.Equal({"LC cartera", "bancos"}, {F(Of TextBox)(uc, "txtNombre").Text, F(Of TextBox)(uc, "txtDescripcion").Text})
-        Assert.NotNull(F(Of PictureBox)(uc, "picNumeroTickers").Image)
-        Assert.NotNull(F(Of PictureBox)(uc, "picPonderacion").Image)
-        ' Loading draws the portfolio's returns; PortfolioDAL.getReturnsByComponents fails as given
-        ' (here on a portfolio with no current holdings, before its SQL).
+        Assert.Equal({"LCA 6", "LCB 5"}, RowTexts(F(Of TickersGridUC)(uc, "gridComponents"), "labTickerComponents", "labCantComponents"))
+        ' Newest first, then the row that adds an operation.
+        Assert.Equal({"LCA -4 25", "LCB 5 40", "LCA 10 20", "  "}, RowTexts(F(Of TickersGridUC)(uc, "GridOperaciones"), "ticker", "txtCantidadOper", "txtPrecioOper"))
+        ' Loading draws the portfolio's returns; PortfolioDAL.getReturnsByComponents fails as given.
         Dim err As Exception = Nothing
         Dim h As New Threading.ThreadExceptionEventHandler(Sub(s, e) err = e.Exception)
         AddHandler Application.ThreadException, h
         Host(uc, 1100, 800).Close()
         RemoveHandler Application.ThreadException, h
-        Assert.IsType(Of ArgumentOutOfRangeException)(err)
+        Assert.IsType(Of SqlClient.SqlException)(err)
         Assert.Contains("getReturnsByComponents", err.StackTrace)
     End Sub
 
     <Fact>
-    Public Sub ReturnsChartDrawsEachSeriesAndItsLegendHighlightsAndRemovesThem()
-        Dim g As New returnsGraphUC
+    Public Sub ReturnsChartDrawsEachStoredSeriesInItsDatesAndItsLegendHighlightsAndRemovesThem()
+        NortavikDataFunctions.ejecucion("DELETE FROM retornos WHERE ticker IN ('LRA', 'LRB')")
+        NortavikDataFunctions.ejecucion("INSERT INTO retornos (ticker, fecha, adj_close) VALUES ('LRA', '2021-03-01', 10), ('LRA', '2021-03-02', 11), ('LRA', '2021-03-03', 12), ('LRA', '2021-04-01', 13), ('LRB', '2021-03-01', 20), ('LRB', '2021-03-03', 21)")
+        Dim varId As Integer = VariablesDefinidasDal.addVariableDefinida("LR var", "serie")
+        VariablesDefinidasDal.addVariableDefinidaData(varId, "2021-03-02", "1.5")
+        Dim g As New returnsGraphUC With {.startDate = "2021-03-01", .endDate = "2021-03-31"}
         Dim frm As Form = Host(g, 1100, 800)
-        Dim series = Function(p0 As Double)
-                         Dim dt As New DataTable
-                         dt.Columns.Add("fecha", GetType(Date))
-                         dt.Columns.Add("Price", GetType(Double))
-                         For i As Integer = 0 To 9 : dt.Rows.Add(#3/1/2021#.AddDays(i), p0 + i) : Next
-                         Return dt
-                     End Function
-        g.addReturn("AAA", series(10))
-        g.addReturn("BBB", series(20))
-        Dim pic As PictureBox = F(Of PictureBox)(g, "picRetornos")
-        Assert.NotNull(pic.Image)
+        For Each t In {"LRA", "LRB", "LR var", "LRNONE"} : g.addReturn(t) : Next
         Dim legend As Panel = F(Of Panel)(F(Of BarTickersHeaderUC)(g, "BarTickers"), "panTickers")
         Dim rows = legend.Controls.Cast(Of BarTickersHeaderRowUC).ToList()
-        Assert.Equal({"AAA", "BBB"}, rows.Select(Function(r) F(Of Label)(r, "labTicker").Text))
-        Assert.Equal(rows(0).Width, rows(1).Left)
+        ' Each series holds its rows inside the dates, newest first; an unknown ticker has none.
+        Assert.Equal({"LRA 12 11 10", "LRB 21 20", "LR VAR 1.5", "LRNONE"}, rows.Select(Function(r) String.Join(" ", {F(Of Label)(r, "labTicker").Text}.Concat(r.tick.retornos.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("Price")))))))
+        Dim pic As Bitmap = F(Of PictureBox)(g, "picRetornos").Image
+        Dim lineColour As Integer = SelbeNorUtils.SelbeNorUtils.definirColor(0).Color.ToArgb()
+        Assert.Contains(Enumerable.Range(0, pic.Width * pic.Height).Select(Function(k) pic.GetPixel(k Mod pic.Width, k \ pic.Width).ToArgb()), Function(c) c = lineColour)
         Raise(F(Of Label)(rows(1), "labTicker"), "OnClick", EventArgs.Empty)
-        Assert.Equal({False, True}, rows.Select(Function(r) r.tick.selected))
+        Assert.Equal({False, True, False, False}, rows.Select(Function(r) r.tick.selected))
         F(Of Button)(rows(0), "cmdCerrar").PerformClick()
-        Assert.Equal({"BBB"}, legend.Controls.Cast(Of BarTickersHeaderRowUC).Select(Function(r) r.tick.description))
-        ' The compare button now adds the portfolio's returns, which stop in
-        ' PortfolioDAL.getReturnsByComponents as given.
-        g.portfolioId = 707
-        Dim ex = Assert.Throws(Of ArgumentOutOfRangeException)(Sub() F(Of Button)(g, "cmdMostrarComp").PerformClick())
-        Assert.Contains("getReturnsByComponents", ex.StackTrace)
+        Assert.Equal({"LRB", "LR VAR", "LRNONE"}, legend.Controls.Cast(Of BarTickersHeaderRowUC).Select(Function(r) r.tick.description))
         frm.Close()
     End Sub
 
@@ -176,6 +177,9 @@ Public Class LibraryControlsTests
         Assert.Equal("A", pan.Controls.OfType(Of Label).Single().Text)
         F(Of Button)(mk, "cmdCerrar").PerformClick()
         Assert.False(mk.Visible)
+        ' The Retornos button reads the year's (2010) returns through tickerDAL's given date-filtered
+        ' SQL, whose double-quoted dates SQL Server refuses.
+        Assert.Contains("tickerDAL.getReturns", Assert.Throws(Of SqlClient.SqlException)(Sub() F(Of Button)(m, "cmdReturns").PerformClick()).StackTrace)
         frm.Close()
     End Sub
 

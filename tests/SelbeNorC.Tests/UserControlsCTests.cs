@@ -143,19 +143,17 @@ public class UserControlsCTests
     }
 
     [Fact]
-    public void StockSimulatorCoverageStopsAtTheGivenMaxDateQuery()
+    public void StockSimulatorCoverageShowsTheFirstAndLastDatesOfEachTicker()
     {
         NortavikDataFunctions.ejecucion("DELETE FROM Stock_Return WHERE sr_ticker = 'SS1'");
-        NortavikDataFunctions.ejecucion("INSERT INTO Stock_Return (sr_ticker, sr_date) VALUES ('SS1', '2011-01-03')");
+        NortavikDataFunctions.ejecucion("INSERT INTO Stock_Return (sr_ticker, sr_date) VALUES ('SS1', '2011-01-03'), ('SS1', '2011-03-31'), ('SS1', '2011-02-15')");
         var uc = new StockSimulatorDataUC { tickers = new ArrayList() };
         using (Show(uc))
         {
             uc.tickers.Add(new stock { ticker = "SS1" });
-            // The given SQL of the last return date filters Stock_Return on sd_date, which SQL Server
-            // rejects, so the row stops after its ticker and first-date labels.
-            Assert.Throws<System.Data.SqlClient.SqlException>(() => uc.Fill());
-            var labels = Find<Panel>(uc, "panelTickers").Controls.OfType<Label>().Select(l => l.Text);
-            Assert.Equal(new[] { "SS1", "2011.01.03" }, labels);
+            uc.Fill();
+            var labels = Find<Panel>(uc, "panelTickers").Controls.OfType<Label>().Select(l => l.Text).Take(3);
+            Assert.Equal(new[] { "SS1", "2011.01.03", "2011.03.31" }, labels);
         }
     }
 
@@ -167,16 +165,17 @@ public class UserControlsCTests
         results.Rows.Add("1", "1", "2", "200", "24");
         results.Rows.Add("1", "1", "3", "300", "36");
         results.Rows.Add("1", "2", "-4", "-400", "-48");
-        results.Rows.Add("2", "1", "0", "0", "0");
+        results.Rows.Add("2", "2", "1", "100", "12");
         var uc = new simulationResultsByDate { results = results };
         using (Show(uc))
         {
             var panel = Find<Panel>(uc, "panelReturns");
             // Day 2 is the last day, so day 1 is one column (50 px) to its right; month 2 is 17 px lower.
+            // Day 2 follows day 1 in the same month and gets a cell of its own.
             Func<string> cells = () => string.Join(" ", panel.Controls.OfType<Label>().Select(l => $"{l.Left},{l.Top}:{l.Text}:{l.ForeColor.Name}"));
-            Assert.Equal("50,9:5%:Green 50,26:-4%:Red 0,9:0%:Black", cells());
+            Assert.Equal("50,9:5%:Green 50,26:-4%:Red 0,26:1%:Green", cells());
             Find<ComboBox>(uc, "cmbYield").SelectedIndex = 1; // YIELD (anual)
-            Assert.Equal("50,9:60%:Green 50,26:-48%:Red 0,9:0%:Black", cells());
+            Assert.Equal("50,9:60%:Green 50,26:-48%:Red 0,26:12%:Green", cells());
         }
     }
 }
