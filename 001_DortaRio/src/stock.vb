@@ -653,5 +653,17 @@ Public Class stock
         End If
     End Function
 
+    ''' <summary>
+    ''' The stock as an operand in 003's English text: the catalogue's English description of the
+    ''' function, or else its help text, then the ticker.
+    ''' </summary>
+    Public Function getEnglishDescription(ByVal func As String, Optional ByVal params As System.Collections.Hashtable = Nothing) As String
+        For Each v As TEIVariable In [Enum].GetValues(GetType(TEIVariable))
+            Dim f As OperationManagerFunction = getValueDefinition(v)
+            If Not f Is Nothing AndAlso f._name = LCase(func) Then Return f._description & My.Resources.openclosingBracket & ticker
+        Next
+        Return getDescOfVariable(func, params)
+    End Function
+
 
 End Class

@@ -107,6 +107,9 @@ Public Class NortavikOperation
                     strResult = obj
                 ElseIf TypeName(obj) = "String" AndAlso LCase(Left(obj, 4)) = "http" Then
                     strResult = "Web data"
+                ElseIf TypeName(obj) = "NortavikOperation" Then
+                    ' As getDescription does in Spanish: the operands' text joined by the operator's.
+                    strResult = obj.getEnglishDescription(obj.operando1, obj.func1, obj.params1, accomplished) & obj.getEnglishDescriptionOperator & obj.getEnglishDescription(obj.operando2, obj.func2, obj.params2, accomplished)
                 Else
                     strResult = obj.getEnglishDescription(func, params)
                 End If

@@ -47,8 +47,19 @@ Public Class OperatorManagerTests
         Assert.Equal("(5[Mayor[1+2)", o.getStl())
         Assert.Equal("5", o.getEnglishDescription(5))
         Assert.Equal("Web data", o.getEnglishDescription("http://quotes.example/k20"))
-        ' No branch describes a nested operation in English: it is asked to describe "".
-        Assert.Throws(Of MissingMemberException)(Function() o.getEnglishDescription(inner))
+    End Sub
+
+    <Fact>
+    Public Sub StrategyInEnglish()
+        ' GOOG adjclose > 100 AND (IBM adjclose < 50), both at 110 on the day, with an SMS action.
+        Dim lag As New Hashtable From {{"lag", 0}}
+        Dim cond As NortavikOperation = Op(TO_._and, New NortavikOperation("", DortaRioTests.Quotes("GOOG"), "100", TO_.mayor, "adjclose", "", lag, Nothing), New NortavikOperation("", DortaRioTests.Quotes("IBM"), "50", TO_.menor, "adjclose", "", lag, Nothing))
+        Dim ti As New NortavikTradingInstruction
+        ti.conditions.Add(cond)
+        ti.actions.Add(New NortavikAction("GOOG", 0, "SMS", 0) With {.phoneNumber = "5550100"})
+        Dim st As New AutomatedTraderStrategyItem With {.tradingInstructions = New ArrayList From {ti}}
+        Assert.Equal("WHEN Adjusted close: GOOG greater than 100 and Adjusted close: IBM smaller than 50, Enviar SMS a al numero 5550100", st.getEnglish())
+        Assert.Equal("False", cond.operar(New Hashtable From {{"date", DortaRioTests.d}}))
     End Sub
 
     <Fact>
