@@ -163,6 +163,15 @@ Public Class CarteraTradingDinamico
                 Return Me.getChange(parameters("lag"))
             Case LCase("_return")
                 Return Me.getReturn(parameters("lag"))
+            Case LCase("varOnMoney")
+                ' Parametric value at risk: the money times the deviation of the daily returns up to
+                ' lag times the normal quantile of probability, read back from 012's table of
+                ' P(Z <= z), whose index i holds z = (i + 1) / 1000. The deviation is the list
+                ' one: Stats' table overloads need a "return" column that dtResults lacks.
+                If Stats.NormTable.Count = 0 Then Stats.loadNormDist()
+                Dim z As Double = (Stats.NormTable.Cast(Of Double).Count(Function(p) p < CDbl(parameters("probability"))) + 1) / 1000
+                Dim changes As New ArrayList(Me.dtResults.Rows.Cast(Of DataRow).Take(Me.dtResults.Rows.Count + CInt(parameters("lag"))).Select(Function(r) CDbl(r("change"))).ToArray())
+                Return parameters("dineroAcumulado") * z * Stats.getStDev(changes)
             Case Else
                 ' An unknown name returns 0.
                 Return x

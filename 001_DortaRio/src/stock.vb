@@ -560,6 +560,7 @@ Public Class stock
         Dim retorno As OperationManagerFunction = Nothing
         Select Case var
             Case Is = TEIVariable.VolatilidadMFJ
+                parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.numberOfPeriodsString, My.Resources.numberOfPeriodsStringDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaVariable, My.Resources.filtroCriteriaVariableDesc))
                 parameters.Add(New OperationManagerParameter(OperationManagerParameterTypes.number, My.Resources.filtroCriteriaIntraDay, My.Resources.intraDayString))
                 retorno = New OperationManagerFunction(parameters, My.Resources.stockDeviationString, My.Resources.stockDeviationEngDescription)
@@ -607,7 +608,7 @@ Public Class stock
         Select Case LCase(var)
             ' Routes to getChange, which gives a ratio of prices rather than the stored return
             ' column.
-            Case My.Resources.returnString
+            Case My.Resources.returnString, My.Resources.stockChangeString, My.Resources.stockChangeStringSimple
                 Return Me.getChange(CDate(environmentalParameters(My.Resources.environmentDate)), CInt(parameters(My.Resources.filtroCriteriaVariable)), CByte(parameters(My.Resources.filtroCriteriaIntraDay)))
             Case Is = My.Resources.PxOpen
                 Return Me.getOpen(CDate(environmentalParameters(My.Resources.environmentDate)), CInt(parameters(My.Resources.filtroCriteriaVariable)), CByte(parameters(My.Resources.filtroCriteriaIntraDay)))
@@ -619,7 +620,7 @@ Public Class stock
                 Return Me.getHigh(CDate(environmentalParameters(My.Resources.environmentDate)), CInt(parameters(My.Resources.filtroCriteriaVariable)))
             Case Is = My.Resources.PxLow
                 Return Me.getLow(CDate(environmentalParameters(My.Resources.environmentDate)), CInt(parameters(My.Resources.filtroCriteriaVariable)))
-            Case Is = My.Resources.VolatilidadMFJ
+            Case Is = My.Resources.VolatilidadMFJ, My.Resources.stockDeviationStringHF
                 Return Me.getStDev(CDate(environmentalParameters(My.Resources.environmentDate)), CInt(parameters(My.Resources.numberOfPeriodsString)), CInt(parameters(My.Resources.filtroCriteriaVariable)), CByte(parameters(My.Resources.filtroCriteriaIntraDay)))
         End Select
     End Function

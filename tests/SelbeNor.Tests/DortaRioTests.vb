@@ -53,6 +53,9 @@ Public Class DortaRioTests
         Dim env As Hashtable = Ht("date", d)
         Assert.Equal(99.0, s.getValueOfVariable("open_", Ht("lag", -1), env))
         Assert.Equal(1.1, s.getValueOfVariable("return", Ht("lag", 0, "intraday", 0), env), 9)
+        ' The catalogue's change, changes and volatilidadhfj: 100 / 105 a day back; st. dev. of 0.1, -0.048, 0.05.
+        Assert.Equal({1.1, 100 / 105, 0.0613015}, {s.getValueOfVariable("change", Ht("lag", 0), env), s.getValueOfVariable("changes", Ht("lag", -1, "intraday", 0), env), Math.Round(s.getValueOfVariable("volatilidadhfj", Ht("observations", 2, "lag", 0), env), 7)})
+        Assert.Equal("observations", o.getValueDefinition(TEIVariable.VolatilidadMFJ)._parameters(0)._name)
         Assert.Equal(0.0, s.getValueOfVariable("nothing", Ht(), env))
         Assert.Equal("Opening price: K2", s.getDescOfVariable("OPEN_"))
     End Sub
@@ -92,6 +95,11 @@ Public Class DortaRioTests
         Assert.Equal(2.16, c.getMoneyWithComisions(), 9)
         Assert.Equal(100 * (1 + (13 / 12 - 1) * 60 / 36), c.getValueOfVariable("_return", Ht("lag", 0)), 9)
         Assert.Equal(50003.0, New userAccount().getSaldo(c.getMoney()), 9)
+        ' Back to 12: daily returns 1/12 * 60/36 and -1/13 * 65/39; value at risk on 1000 at 95 % (z 1.645).
+        m.AutomatedTradingMonitorAddReturn(New stockReturn(12, 12, 12, 12, 12, d, 1, 0))
+        c.tickMonitor(tickers)
+        c.closeDay(d)
+        Assert.Equal(1000 * 1.645 * (60 / 36 / 12 + 65 / 39 / 13) / Math.Sqrt(2), c.getValueOfVariable("varOnMoney", Ht("lag", 0, "probability", 0.95, "dineroAcumulado", 1000)), 9)
     End Sub
 
     <Fact>
