@@ -41,8 +41,8 @@ Public Class LibraryControlsTests
             Dim tv As TickerValueUC = F(Of Panel)(cond, "panOperando1").Controls.OfType(Of TickerValueUC).Single()
             Drop(F(Of Label)(tv, "labTicker"), "GGAL")
             Drop(F(Of Label)(tv, "labValue"), tool(buttonToolbox.stDev))
-            Assert.Equal({"lag", "intraday"}, F(Of Panel)(tv, "panParameters").Controls.Cast(Of ParameterUC).Select(Function(p) CStr(p.getParameterName())))
-            CType(F(Of Panel)(tv, "panParameters").Controls(0), ParameterUC).txtValue.Text = "3"
+            Assert.Equal({"observations", "lag", "intraday"}, F(Of Panel)(tv, "panParameters").Controls.Cast(Of ParameterUC).Select(Function(p) CStr(p.getParameterName())))
+            CType(F(Of Panel)(tv, "panParameters").Controls(1), ParameterUC).txtValue.Text = "3"
             F(Of TextBox)(cond, "txtConstant").Text = "5"
             Dim act As ActionUC = Blocks(Of ActionUC)(canvas).Single()
             Drop(F(Of Panel)(act, "panAction"), tool(buttonToolbox.sell))
