@@ -3,29 +3,27 @@
 ''' replace mdTbl; getPrice, getChange and getDate then look the ticker up in the table stored last.
 ''' </summary>
 Public Class Bloomberg
-    Implements NortavikHttpEPortal
-
     Private mcDataRates, mcDataFutures As String
     Private mdTbl As System.Data.DataTable
 
-    Sub getDataRates(ByVal key As String) Implements NortavikHttpEPortal.getDataRates
+    Sub getDataRates(ByVal key As String)
         checkKey(key)
         mcDataRates = nortavikHttpDataUtils.getWeb("http://www.bloomberg.com/markets/rates.html")
         mdTbl = getRates(key)
     End Sub
 
-    Function getRates(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getRates
+    Function getRates(ByVal key As String) As System.Data.DataTable
         checkKey(key)
         Return readBoard(mcDataRates)
     End Function
 
-    Sub getDataFutures(ByVal key As String) Implements NortavikHttpEPortal.getDataFutures
+    Sub getDataFutures(ByVal key As String)
         checkKey(key)
         mcDataFutures = nortavikHttpDataUtils.getWeb("http://www.bloomberg.com/markets/futures.html")
         mdTbl = getFutures(key)
     End Sub
 
-    Function getFutures(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getFutures
+    Function getFutures(ByVal key As String) As System.Data.DataTable
         checkKey(key)
         Return readBoard(mcDataFutures)
     End Function
@@ -80,17 +78,4 @@ Public Class Bloomberg
         End While
         Return tbl
     End Function
-
-#Region "NortavikHttpEPortal members without a Bloomberg board"
-    Sub getDataStocks(ByVal key As String) Implements NortavikHttpEPortal.getDataStocks : End Sub
-    Function getStocks(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getStocks : End Function
-    Sub getDataCurrencies(ByVal key As String) Implements NortavikHttpEPortal.getDataCurrencies : End Sub
-    Function getCurrencies(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getCurrencies : End Function
-    Sub getDataBonds(ByVal key As String) Implements NortavikHttpEPortal.getDataBonds : End Sub
-    Function getBonds(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getBonds : End Function
-    Sub getDataOptions(ByVal key As String) Implements NortavikHttpEPortal.getDataOptions : End Sub
-    Function getOptions(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getOptions : End Function
-    Sub getDataIndexes(ByVal key As String) Implements NortavikHttpEPortal.getDataIndexes : End Sub
-    Function getIndexes(ByVal key As String) As System.Data.DataTable Implements NortavikHttpEPortal.getIndexes : End Function
-#End Region
 End Class
