@@ -507,6 +507,7 @@ Public Class EquationConstructorUC
                 Dim objOper2 As Object = addOperObject(objSapOper.operando2)
                 DirectCast(objDestiny, OperationUC).addOperando(CType(objDestiny.panOperando1, Panel), Nothing, objOper1)
                 DirectCast(objDestiny, OperationUC).addOperando(CType(objDestiny.panOperando2, Panel), Nothing, objOper2)
+                objDestiny.cargarNombreBoxes()
                 objDestiny.getOperators()
 
             End If

@@ -14,6 +14,11 @@ Public Class OperationUC
 
     Public startX As Integer = 0
 
+    ''' <summary>
+    ''' The block whose operand slot holds this one; Nothing for a block on the canvas.
+    ''' </summary>
+    Public padre As OperationUC
+
     Sub New()
 
         ' Llamada necesaria para el diseñador.
@@ -22,9 +27,40 @@ Public Class OperationUC
     End Sub
 
     ''' <summary>
-    ''' Called by the canvas after it builds the block; the operator arrives by drop or addOperator.
+    ''' Takes up the operator that addOperator put in the slot of a block rebuilt from a saved
+    ''' operation, and sizes the slot and the block to it. A new block's slot is empty until an
+    ''' operator is dropped, so nothing changes then.
     ''' </summary>
     Public Sub getOperators()
+        If panOperator.Controls.Count = 0 Then Exit Sub
+        _operator = CType(panOperator.Controls.Item(0), toolboxItemUC)
+        panOperator.Height = _operator.Height
+        panOperator.Width = _operator.Width
+        setSize_panel1_panel2()
+        setSize_panel1_height_panel2()
+    End Sub
+
+    ''' <summary>
+    ''' Readies a block that is about to go into a slot of padre: it takes padre's name, keeps its
+    ''' move strip hidden (it moves with padre) and lays itself out, so the slot takes its size.
+    ''' </summary>
+    Public Sub setSet()
+        Me.nombre = padre.nombre
+        Me.panMove.Visible = False
+        _setSize()
+    End Sub
+
+    ''' <summary>
+    ''' Gives the blocks in both operand slots this block's name, down through nested operations.
+    ''' Constants and ticker values keep no name of their own, so only operations take it.
+    ''' </summary>
+    Public Sub cargarNombreBoxes()
+        For Each pan As Panel In {panOperando1, panOperando2}
+            If pan.Controls.Count > 0 Then
+                CType(pan.Controls.Item(0), EquationConstructorObject).nombre = Me.nombre
+                If TypeOf pan.Controls.Item(0) Is OperationUC Then CType(pan.Controls.Item(0), OperationUC).cargarNombreBoxes()
+            End If
+        Next
     End Sub
 
     Public Sub addOperator(ByVal operador As SelbeNorOperatorManager.TEIOperadorOperacion)
@@ -133,6 +169,11 @@ Public Class OperationUC
             Case buttonToolbox.operation
                 control = IIf(forceObj Is Nothing, New OperationUC(), forceObj)
 
+                ' control is typed Object, so padre and setSet are resolved late, at run time.
+                control.padre = Me
+
+                control.setSet()
+
                 AddHandler CType(control, OperationUC).setSize, AddressOf _setSize
                 AddHandler CType(control, OperationUC).delete, AddressOf panOperator_delete
             Case buttonToolbox.constante
@@ -147,6 +188,8 @@ Public Class OperationUC
 
                     Case "webuc"
                         control = New webUc
+
+                        control.padre = Me
 
                         AddHandler CType(control, webUc).delete, AddressOf panOperator_delete
                     Case "tickervalueportfolio"

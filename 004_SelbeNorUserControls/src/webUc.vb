@@ -11,6 +11,11 @@ Public Class webUc
 
     Dim wName As String
 
+    ''' <summary>
+    ''' The operation block whose operand slot holds this panel.
+    ''' </summary>
+    Public padre As OperationUC
+
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         ' Passes itself so the handler knows which panel to drop; nothing in this class removes it
         ' from its parent.

@@ -209,14 +209,45 @@ Public Class UserControlsTests
     End Sub
 
     <Fact>
-    Public Sub EquationCanvasSavesItsBlocks()
+    Public Sub EquationEditorSavesAndLoadsANestedOperation()
+        ' stDev(GGAL) + 2 > 5, built by drops as in the editor, saved and loaded into a new editor.
         Dim canvas As New EquationConstructorUC
-        Dim c As New ConstantUC
-        c.setValue("42")
-        canvas.Controls.Add(c)
+        Dim frm As Form = Host(canvas, 1100, 800)
+        Dim drop = Sub(target As Control, data As Object) GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target,
+            {New DragEventArgs(New DataObject(data), 0, 400, 300, DragDropEffects.Move, DragDropEffects.Move)})
+        Dim tool = Function(b As buttonToolbox) canvas.Controls.OfType(Of ToolboxUC)().SelectMany(Function(t) t.buttons.Cast(Of toolboxItemUC)()).First(Function(i) i.buttonType = b)
         Dim file As String = Path.GetTempFileName()
-        canvas.save(file)
-        Assert.Contains("<value>42</value>", IO.File.ReadAllText(file))
-        IO.File.Delete(file)
+        Try
+            drop(canvas, tool(buttonToolbox.condition))
+            Dim cond As OperationUC = canvas.Controls.OfType(Of OperationUC).Single()
+            drop(cond.panOperator, tool(buttonToolbox.mayor))
+            drop(cond.panOperando1, tool(buttonToolbox.operation))
+            drop(cond.panOperando2, tool(buttonToolbox.constante))
+            CType(cond.panOperando2.Controls(0), ConstantUC).setValue("5")
+            Dim inner As OperationUC = cond.panOperando1.Controls(0)
+            drop(inner.panOperator, tool(buttonToolbox.suma))
+            drop(inner.panOperando1, tool(buttonToolbox.tickerValue))
+            drop(inner.panOperando2, tool(buttonToolbox.constante))
+            CType(inner.panOperando2.Controls(0), ConstantUC).setValue("2")
+            Dim tv As TickerValueUC = inner.panOperando1.Controls(0)
+            drop(F(Of Label)(tv, "labTicker"), "GGAL")
+            drop(F(Of Label)(tv, "labValue"), tool(buttonToolbox.stDev))
+            F(Of TextBox)(canvas, "txtNombre").Text = "suma GGAL"
+            canvas.save(file)
+
+            Dim loaded As New EquationConstructorUC
+            loaded.loadSource(file)
+            Dim op As OperationUC = loaded.Controls.OfType(Of OperationUC).Single()
+            Dim nested As OperationUC = op.panOperando1.Controls(0)
+            Dim tv2 As TickerValueUC = nested.panOperando1.Controls(0)
+            Assert.Equal({buttonToolbox.mayor, buttonToolbox.suma}, {op._operator.buttonType, nested._operator.buttonType})
+            Assert.Equal({"5", "2"}, {F(Of TextBox)(op.panOperando2, "txtConstant").Text, F(Of TextBox)(nested.panOperando2, "txtConstant").Text})
+            Assert.Equal({"GGAL", "STDEV", "lag intraday"}, {F(Of Label)(tv2, "labTicker").Text, F(Of Label)(tv2, "labValue").Text, String.Join(" ", tv2.getParameters().Keys.Cast(Of String).OrderBy(Function(k) k.Length))})
+            Assert.Equal("suma GGAL", F(Of TextBox)(loaded, "txtNombre").Text)
+        Finally
+            IO.File.Delete(file)
+            canvas.closeAndDispose()
+            frm.Close()
+        End Try
     End Sub
 End Class
