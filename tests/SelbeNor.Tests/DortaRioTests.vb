@@ -10,11 +10,18 @@ Public Class DortaRioTests
     ' retornos of one ticker, newest first (ordenGrupo 0..3 on 8..5 March): adj_close 110, 100,
     ' 105, 100; open 1 below, high and low 2 above and below, volume 1000..1003.
     Friend Shared Function Quotes(t As String) As stock
-        NortavikDataFunctions.ejecucion("DELETE FROM retornos WHERE ticker = '" & t & "'")
         Dim px As Integer() = {110, 100, 105, 100}
-        For i = 0 To 3
-            NortavikDataFunctions.ejecucion(String.Format("INSERT INTO retornos (ticker, fecha, adj_close, open_, high, low, volume, ordenGrupo) VALUES ('{0}', '2021-03-0{1}', {2}, {3}, {4}, {5}, {6}, {7})", t, 8 - i, px(i), px(i) - 1, px(i) + 2, px(i) - 2, 1000 + i, i))
-        Next
+        Using cn = NortavikDataFunctions.conexion(), cmd As New SqlClient.SqlCommand("DELETE FROM retornos WHERE ticker = @p0", cn)
+            cmd.Parameters.AddWithValue("@p0", t)
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "INSERT INTO retornos (ticker, fecha, adj_close, open_, high, low, volume, ordenGrupo) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)"
+            For i = 0 To 3
+                Dim vals As Object() = {t, "2021-03-0" & (8 - i), px(i), px(i) - 1, px(i) + 2, px(i) - 2, 1000 + i, i}
+                cmd.Parameters.Clear()
+                For k = 0 To 7 : cmd.Parameters.AddWithValue("@p" & k, vals(k)) : Next
+                cmd.ExecuteNonQuery()
+            Next
+        End Using
         Return New stock With {.ticker = t}
     End Function
 

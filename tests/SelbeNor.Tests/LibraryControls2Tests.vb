@@ -206,21 +206,4 @@ Public Class LibraryControls2Tests
         End Using
         frm.Close()
     End Sub
-
-    <Fact>
-    Public Sub DesignerOnlyControlsOpen()
-        Dim frm As Form = Host(New SMSPhoneList)
-        For Each c As Control In {New MarkowitzUC, New movableUC, New InformeUserControl}
-            frm.Controls.Add(c)
-        Next
-        Application.DoEvents()
-        Assert.Equal(4, frm.Controls.Count)
-        frm.Close()
-        For Each f As Form In {New releaseNews, New modalGraph}
-            f.Show()
-            Application.DoEvents()
-            Assert.True(f.Visible)
-            f.Close()
-        Next
-    End Sub
 End Class

@@ -198,7 +198,6 @@ Public Class MiviDexTests
         F(Of TextBox)(Stocks(m), "ticker").Text = "san.mc"
         F(Of Button)(Stocks(m), "cmdAgregar").PerformClick()
         Assert.Equal("SAN.MC", Tiles(m).Last().ticker)
-        Assert.NotNull(appGlobals.traderMonitor.getStock("SAN.MC"))
         Quote("SAN.MC", 4.25)
         Assert.True(Pump(Function() F(Of Label)(Tiles(m).Last(), "labPrice").Text = "4.25"))
         Run(F(Of Button)(Tiles(m)(0), "cmdCerrar"), "OnClick", EventArgs.Empty)

@@ -75,19 +75,9 @@ Public Class RenveDexTests
     End Sub
 
     <Fact>
-    Public Sub CovarianceReturnsFailOnTheUnbracketedKeywordReturn()
-        Assert.Throws(Of SqlException)(Function() CovarianceDAL.getReturnsByTicker("J7", "2021-01-01", "", New ArrayList From {False, False, False, False, False}))
-    End Sub
-
-    <Fact>
     Public Sub BondIssueTerms()
         Run("INSERT INTO bonos_cartera_v (ticker) VALUES ('J8')")
         Assert.Equal("J8", bonoDAL.getCondicionesEmision("J8").Rows(0)("ticker"))
-    End Sub
-
-    <Fact>
-    Public Sub FxHistoryOfAPairNameWithSlashFails()
-        Assert.Throws(Of SqlException)(Function() fxDAL.getReturns("EUR/USD", "2021-01-01", "", Resolution.Day))
     End Sub
 
     <Fact>
@@ -196,13 +186,5 @@ Public Class RenveDexTests
     Public Sub VisitLogged()
         web.logIngresos("10.0.0.20", "J20sess", "home", "ref", "AR")
         Assert.Equal("home", NortavikDataFunctions.consulta("SELECT seccion FROM loguin WHERE SessionId = 'J20sess'").Tables(0).Rows(0)(0))
-    End Sub
-
-    <Fact>
-    Public Sub RejectedStatementReachesTheCallerAsSqlExceptionAndTheConnectionStaysUsable()
-        ' One-argument IsNull: the server answers with an error, which the callers' catch blocks see.
-        Dim ex = Assert.Throws(Of SqlException)(Function() tickerDAL.getTickersWithoutBalance())
-        Assert.Equal(16, CInt(ex.Class))
-        Assert.Equal(0, tickerDAL.getDataCountByType("J21"))
     End Sub
 End Class

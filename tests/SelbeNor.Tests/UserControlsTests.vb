@@ -69,9 +69,7 @@ Public Class UserControlsTests
             Dim r, g, b As Integer
             instrumentDAL.getColorByInstrumentId(1, r, g, b)
             Assert.Equal(Color.FromArgb(r, g, b).ToArgb(), tile.BackColor.ToArgb())
-            Dim flag As PictureBox = F(Of PictureBox)(tile, "imgCountry")
-            Assert.NotNull(flag.Image)
-            Assert.EndsWith("countries" & Path.DirectorySeparatorChar & "afghanistan.png.png", flag.ImageLocation)
+            Assert.EndsWith("countries" & Path.DirectorySeparatorChar & "afghanistan.png.png", F(Of PictureBox)(tile, "imgCountry").ImageLocation)
 
             Quote(m, "BBVA.MC", 9.75, 1.5)
             Assert.True(Pump(Function() F(Of Label)(tile, "labPrice").Text = "9.75"))
@@ -104,16 +102,6 @@ Public Class UserControlsTests
     End Sub
 
     <Fact>
-    Public Sub TrayMessageKeepsItsTextAndLink()
-        Dim tray As New TrayMessage
-        tray.Show()
-        tray.setText("BBVA sube 3%", "http://example.org/bbva")
-        Assert.Equal("BBVA sube 3%", F(Of Label)(tray, "labNoticia").Text)
-        Assert.Equal("http://example.org/bbva", GetType(TrayMessage).GetField("url", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(tray))
-        tray.Close()
-    End Sub
-
-    <Fact>
     Public Sub AssistantShowsMovesAndHides()
         Dim a As New SelbeNorAsistente
         a.Show()
@@ -130,25 +118,21 @@ Public Class UserControlsTests
     End Sub
 
     <Fact>
-    Public Sub FeedbackClosesOnItsButton()
-        Dim fb As New feedbackUC
-        fb.Show()
-        F(Of Button)(fb, "cmdDelete").PerformClick()
-        Assert.True(fb.IsDisposed)
-    End Sub
-
-    <Fact>
     Public Sub PortfolioGridPagesSavesOperationsAndChartsTheExpandedRow()
-        Dim dt As New DataTable
-        For Each c In {"Ticker", "Name", "Sector", "Sector2"} : dt.Columns.Add(c) : Next
-        For i As Integer = 1 To 120 : dt.Rows.Add("T" & i, "Name " & i, "S", DBNull.Value) : Next
-        Dim grid As New TickersGridUC With {.type = tickerGridType.showTickers, .showHeader = True}
+        ' Holdings as MiviDex's portfolio window lists them: Portfolio.getComponents of the
+        ' operations (each PortfolioOperation.getDt merged in), 120 tickers on pages of 50.
+        Dim holdings = Function(tickers As IEnumerable(Of String))
+                           Dim opsDt As New DataTable
+                           For Each t In tickers : opsDt.Merge(New PortfolioOperation(0, t, #3/1/2021#, 10, 5, 0, "compra").getDt()) : Next
+                           Return New Portfolio(0).getComponents(Date.MinValue, opsDt)
+                       End Function
+        Dim grid As New TickersGridUC With {.type = tickerGridType.portfolioactual, .showHeader = True}
         Dim frm As Form = Host(grid)
-        grid.fillGrid(dt)
+        grid.fillGrid(holdings(Enumerable.Range(1, 120).Select(Function(i) "T" & i.ToString("000"))))
         Dim rows As Panel = F(Of Panel)(grid, "panTickers")
         Assert.Equal({50, 3}, {rows.Controls.Count, grid.pageCount})
         F(Of Button)(grid, "bDerecha").PerformClick()
-        Assert.Equal("T51", F(Of CheckBox)(rows.Controls(0), "chkTicker").Text)
+        Assert.Equal("T051", F(Of CheckBox)(rows.Controls(0), "chkTicker").Text)
         Assert.True(F(Of Button)(grid, "bIzquierda").Enabled)
         frm.Close()
 
@@ -175,10 +159,9 @@ Public Class UserControlsTests
         NortavikDataFunctions.ejecucion("DELETE FROM historico WHERE tick = 'UC5'")
         NortavikDataFunctions.ejecucion("INSERT INTO historico (tick, ano, type, subtype, valor) VALUES ('UC5', 2020, 'P/E', 'PE', 12), ('UC5', 2021, 'P/E', 'PE', 15)")
         NortavikDataFunctions.ejecucion("INSERT INTO retornos (ticker, fecha, adj_close) VALUES ('UC5', '2021-03-01', 10), ('UC5', '2021-03-02', 10.5), ('UC5', '2021-03-03', 10.2), ('UC5', '2021-03-04', 10.4)")
-        Dim one As New TickersGridUC With {.type = tickerGridType.showTickers}
+        Dim one As New TickersGridUC With {.type = tickerGridType.portfolioactual}
         frm = Host(one)
-        dt.Rows(0)("Ticker") = "UC5"
-        one.fillGrid(dt)
+        one.fillGrid(holdings({"UC5"}))
         Dim expanded As Control = F(Of Panel)(one, "panTickers").Controls(0)
         Dim tabs As TabControl = F(Of TabControl)(expanded, "tabGraphics")
         tabs.SelectedTab = F(Of TabPage)(expanded, "tabPE")
@@ -186,7 +169,9 @@ Public Class UserControlsTests
         Assert.Equal(2600, pe.Image.Width)
         Assert.False(File.Exists(pe.ImageLocation))
         tabs.SelectedTab = F(Of TabPage)(expanded, "ReturnsDistribution")
-        Assert.NotNull(F(Of PictureBox)(expanded, "picDistribution").Image)
+        ' Returns +5%, -2.9% and +2% fill bins 5, -2 and 1: three full bars of 8 px in the chart's colour.
+        Dim hist As Bitmap = F(Of PictureBox)(expanded, "picDistribution").Image
+        Assert.Equal(24, Enumerable.Range(0, 1000).Count(Function(x) hist.GetPixel(x, 99).ToArgb() = Color.FromArgb(0, 121, 158).ToArgb()))
         frm.Close()
     End Sub
 

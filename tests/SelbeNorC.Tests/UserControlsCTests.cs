@@ -51,8 +51,15 @@ public class UserControlsCTests
         Assert.IsType<trayBarOption>(TrayBarInfoObjectUtils.getTrayBarObject(3));
         Assert.Null(TrayBarInfoObjectUtils.getTrayBarObject(4));
         NortavikDataFunctions.ejecucion("DELETE FROM retornos WHERE ticker = 'TB7'");
-        for (int d = 1; d <= 20; d++)
-            NortavikDataFunctions.ejecucion($"INSERT INTO retornos (ticker, fecha, [close]) VALUES ('TB7', '2026-01-{d:00}', {10 + d % 5})");
+        using (var cn = NortavikDataFunctions.conexion())
+        using (var cmd = new System.Data.SqlClient.SqlCommand("INSERT INTO retornos (ticker, fecha, [close]) VALUES ('TB7', @p0, @p1)", cn))
+            for (int d = 1; d <= 20; d++)
+            {
+                cmd.Parameters.Clear();
+                cmd.Parameters.AddWithValue("@p0", $"2026-01-{d:00}");
+                cmd.Parameters.AddWithValue("@p1", 10 + d % 5);
+                cmd.ExecuteNonQuery();
+            }
         var panel = (trayBarStock)TrayBarInfoObjectUtils.getTrayBarObject(1);
         using (Show(panel))
         {
