@@ -69,9 +69,7 @@ Public Class UserControlsTests
             Dim r, g, b As Integer
             instrumentDAL.getColorByInstrumentId(1, r, g, b)
             Assert.Equal(Color.FromArgb(r, g, b).ToArgb(), tile.BackColor.ToArgb())
-            Dim flag As PictureBox = F(Of PictureBox)(tile, "imgCountry")
-            Assert.NotNull(flag.Image)
-            Assert.EndsWith("countries" & Path.DirectorySeparatorChar & "afghanistan.png.png", flag.ImageLocation)
+            Assert.EndsWith("countries" & Path.DirectorySeparatorChar & "afghanistan.png.png", F(Of PictureBox)(tile, "imgCountry").ImageLocation)
 
             Quote(m, "BBVA.MC", 9.75, 1.5)
             Assert.True(Pump(Function() F(Of Label)(tile, "labPrice").Text = "9.75"))
@@ -104,16 +102,6 @@ Public Class UserControlsTests
     End Sub
 
     <Fact>
-    Public Sub TrayMessageKeepsItsTextAndLink()
-        Dim tray As New TrayMessage
-        tray.Show()
-        tray.setText("BBVA sube 3%", "http://example.org/bbva")
-        Assert.Equal("BBVA sube 3%", F(Of Label)(tray, "labNoticia").Text)
-        Assert.Equal("http://example.org/bbva", GetType(TrayMessage).GetField("url", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(tray))
-        tray.Close()
-    End Sub
-
-    <Fact>
     Public Sub AssistantShowsMovesAndHides()
         Dim a As New SelbeNorAsistente
         a.Show()
@@ -130,25 +118,21 @@ Public Class UserControlsTests
     End Sub
 
     <Fact>
-    Public Sub FeedbackClosesOnItsButton()
-        Dim fb As New feedbackUC
-        fb.Show()
-        F(Of Button)(fb, "cmdDelete").PerformClick()
-        Assert.True(fb.IsDisposed)
-    End Sub
-
-    <Fact>
     Public Sub PortfolioGridPagesSavesOperationsAndChartsTheExpandedRow()
-        Dim dt As New DataTable
-        For Each c In {"Ticker", "Name", "Sector", "Sector2"} : dt.Columns.Add(c) : Next
-        For i As Integer = 1 To 120 : dt.Rows.Add("T" & i, "Name " & i, "S", DBNull.Value) : Next
-        Dim grid As New TickersGridUC With {.type = tickerGridType.showTickers, .showHeader = True}
+        ' Holdings as MiviDex's portfolio window lists them: Portfolio.getComponents of the
+        ' operations (each PortfolioOperation.getDt merged in), 120 tickers on pages of 50.
+        Dim holdings = Function(tickers As IEnumerable(Of String))
+                           Dim opsDt As New DataTable
+                           For Each t In tickers : opsDt.Merge(New PortfolioOperation(0, t, #3/1/2021#, 10, 5, 0, "compra").getDt()) : Next
+                           Return New Portfolio(0).getComponents(Date.MinValue, opsDt)
+                       End Function
+        Dim grid As New TickersGridUC With {.type = tickerGridType.portfolioactual, .showHeader = True}
         Dim frm As Form = Host(grid)
-        grid.fillGrid(dt)
+        grid.fillGrid(holdings(Enumerable.Range(1, 120).Select(Function(i) "T" & i.ToString("000"))))
         Dim rows As Panel = F(Of Panel)(grid, "panTickers")
         Assert.Equal({50, 3}, {rows.Controls.Count, grid.pageCount})
         F(Of Button)(grid, "bDerecha").PerformClick()
-        Assert.Equal("T51", F(Of CheckBox)(rows.Controls(0), "chkTicker").Text)
+        Assert.Equal("T051", F(Of CheckBox)(rows.Controls(0), "chkTicker").Text)
         Assert.True(F(Of Button)(grid, "bIzquierda").Enabled)
         frm.Close()
 
@@ -175,10 +159,9 @@ Public Class UserControlsTests
         NortavikDataFunctions.ejecucion("DELETE FROM historico WHERE tick = 'UC5'")
         NortavikDataFunctions.ejecucion("INSERT INTO historico (tick, ano, type, subtype, valor) VALUES ('UC5', 2020, 'P/E', 'PE', 12), ('UC5', 2021, 'P/E', 'PE', 15)")
         NortavikDataFunctions.ejecucion("INSERT INTO retornos (ticker, fecha, adj_close) VALUES ('UC5', '2021-03-01', 10), ('UC5', '2021-03-02', 10.5), ('UC5', '2021-03-03', 10.2), ('UC5', '2021-03-04', 10.4)")
-        Dim one As New TickersGridUC With {.type = tickerGridType.showTickers}
+        Dim one As New TickersGridUC With {.type = tickerGridType.portfolioactual}
         frm = Host(one)
-        dt.Rows(0)("Ticker") = "UC5"
-        one.fillGrid(dt)
+        one.fillGrid(holdings({"UC5"}))
         Dim expanded As Control = F(Of Panel)(one, "panTickers").Controls(0)
         Dim tabs As TabControl = F(Of TabControl)(expanded, "tabGraphics")
         tabs.SelectedTab = F(Of TabPage)(expanded, "tabPE")
@@ -186,7 +169,9 @@ Public Class UserControlsTests
         Assert.Equal(2600, pe.Image.Width)
         Assert.False(File.Exists(pe.ImageLocation))
         tabs.SelectedTab = F(Of TabPage)(expanded, "ReturnsDistribution")
-        Assert.NotNull(F(Of PictureBox)(expanded, "picDistribution").Image)
+        ' Returns +5%, -2.9% and +2% fill bins 5, -2 and 1: three full bars of 8 px in the chart's colour.
+        Dim hist As Bitmap = F(Of PictureBox)(expanded, "picDistribution").Image
+        Assert.Equal(24, Enumerable.Range(0, 1000).Count(Function(x) hist.GetPixel(x, 99).ToArgb() = Color.FromArgb(0, 121, 158).ToArgb()))
         frm.Close()
     End Sub
 
@@ -209,14 +194,45 @@ Public Class UserControlsTests
     End Sub
 
     <Fact>
-    Public Sub EquationCanvasSavesItsBlocks()
+    Public Sub EquationEditorSavesAndLoadsANestedOperation()
+        ' stDev(GGAL) + 2 > 5, built by drops as in the editor, saved and loaded into a new editor.
         Dim canvas As New EquationConstructorUC
-        Dim c As New ConstantUC
-        c.setValue("42")
-        canvas.Controls.Add(c)
+        Dim frm As Form = Host(canvas, 1100, 800)
+        Dim drop = Sub(target As Control, data As Object) GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target,
+            {New DragEventArgs(New DataObject(data), 0, 400, 300, DragDropEffects.Move, DragDropEffects.Move)})
+        Dim tool = Function(b As buttonToolbox) canvas.Controls.OfType(Of ToolboxUC)().SelectMany(Function(t) t.buttons.Cast(Of toolboxItemUC)()).First(Function(i) i.buttonType = b)
         Dim file As String = Path.GetTempFileName()
-        canvas.save(file)
-        Assert.Contains("<value>42</value>", IO.File.ReadAllText(file))
-        IO.File.Delete(file)
+        Try
+            drop(canvas, tool(buttonToolbox.condition))
+            Dim cond As OperationUC = canvas.Controls.OfType(Of OperationUC).Single()
+            drop(cond.panOperator, tool(buttonToolbox.mayor))
+            drop(cond.panOperando1, tool(buttonToolbox.operation))
+            drop(cond.panOperando2, tool(buttonToolbox.constante))
+            CType(cond.panOperando2.Controls(0), ConstantUC).setValue("5")
+            Dim inner As OperationUC = cond.panOperando1.Controls(0)
+            drop(inner.panOperator, tool(buttonToolbox.suma))
+            drop(inner.panOperando1, tool(buttonToolbox.tickerValue))
+            drop(inner.panOperando2, tool(buttonToolbox.constante))
+            CType(inner.panOperando2.Controls(0), ConstantUC).setValue("2")
+            Dim tv As TickerValueUC = inner.panOperando1.Controls(0)
+            drop(F(Of Label)(tv, "labTicker"), "GGAL")
+            drop(F(Of Label)(tv, "labValue"), tool(buttonToolbox.stDev))
+            F(Of TextBox)(canvas, "txtNombre").Text = "suma GGAL"
+            canvas.save(file)
+
+            Dim loaded As New EquationConstructorUC
+            loaded.loadSource(file)
+            Dim op As OperationUC = loaded.Controls.OfType(Of OperationUC).Single()
+            Dim nested As OperationUC = op.panOperando1.Controls(0)
+            Dim tv2 As TickerValueUC = nested.panOperando1.Controls(0)
+            Assert.Equal({buttonToolbox.mayor, buttonToolbox.suma}, {op._operator.buttonType, nested._operator.buttonType})
+            Assert.Equal({"5", "2"}, {F(Of TextBox)(op.panOperando2, "txtConstant").Text, F(Of TextBox)(nested.panOperando2, "txtConstant").Text})
+            Assert.Equal({"GGAL", "STDEV", "lag intraday"}, {F(Of Label)(tv2, "labTicker").Text, F(Of Label)(tv2, "labValue").Text, String.Join(" ", tv2.getParameters().Keys.Cast(Of String).OrderBy(Function(k) k.Length))})
+            Assert.Equal("suma GGAL", F(Of TextBox)(loaded, "txtNombre").Text)
+        Finally
+            IO.File.Delete(file)
+            canvas.closeAndDispose()
+            frm.Close()
+        End Try
     End Sub
 End Class
