@@ -227,7 +227,7 @@ Public Class UserControlsTests
             Dim tv2 As TickerValueUC = nested.panOperando1.Controls(0)
             Assert.Equal({buttonToolbox.mayor, buttonToolbox.suma}, {op._operator.buttonType, nested._operator.buttonType})
             Assert.Equal({"5", "2"}, {F(Of TextBox)(op.panOperando2, "txtConstant").Text, F(Of TextBox)(nested.panOperando2, "txtConstant").Text})
-            Assert.Equal({"GGAL", "STDEV", "lag intraday"}, {F(Of Label)(tv2, "labTicker").Text, F(Of Label)(tv2, "labValue").Text, String.Join(" ", tv2.getParameters().Keys.Cast(Of String).OrderBy(Function(k) k.Length))})
+            Assert.Equal({"GGAL", "STDEV", "lag intraday observations"}, {F(Of Label)(tv2, "labTicker").Text, F(Of Label)(tv2, "labValue").Text, String.Join(" ", tv2.getParameters().Keys.Cast(Of String).OrderBy(Function(k) k.Length))})
             Assert.Equal("suma GGAL", F(Of TextBox)(loaded, "txtNombre").Text)
         Finally
             IO.File.Delete(file)
