@@ -22,25 +22,25 @@ Public Class Morningstar
         ' change in the page's markup or spacing returns an empty string. isString True makes
         ' getValue leave "." alone, so the swap to the current culture's decimal separator happens
         ' here: "1.25" becomes "1,25" where comma is the separator.
-        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class""rpttablerowlabel"">Dividend Yield %<SUP>2</SUP></TD><TD class""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class=""rpttablerowlabel"">Dividend Yield %<SUP>2</SUP></TD><TD class=""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
     End Function
 
     Public Function getPB(ByVal key As String) As String Implements NortavikHttpValuation.getPB
         ' Same pattern as DivYield; the label, including its &nbsp; superscript, must match the
         ' page exactly.
-        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class""rpttablerowlabel"">Price/Book <SUP>&nbsp;</SUP></TD><TD class""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class=""rpttablerowlabel"">Price/Book <SUP>&nbsp;</SUP></TD><TD class=""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
     End Function
 
     Public Function getPCF(ByVal key As String) As String Implements NortavikHttpValuation.getPCF
-        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class""rpttablerowlabel"">Price/Cash Flow <SUP>&nbsp;</SUP></TD><TD class""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class=""rpttablerowlabel"">Price/Cash Flow <SUP>&nbsp;</SUP></TD><TD class=""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
     End Function
 
     Public Function getPE(ByVal key As String) As String Implements NortavikHttpValuation.getPE
-        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class""rpttablerowlabel"">Price/Earnings % <SUP>&nbsp;</SUP></TD><TD class""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class=""rpttablerowlabel"">Price/Earnings % <SUP>&nbsp;</SUP></TD><TD class=""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
     End Function
 
     Public Function getPS(ByVal key As String) As String Implements NortavikHttpValuation.getPS
-        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class""rpttablerowlabel"">Price/Sales <SUP>&nbsp;</SUP></TD><TD class""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        Return PrileLia.nortavikHttpDataUtils.getValue(_currentValuationData, "<TD class=""rpttablerowlabel"">Price/Sales <SUP>&nbsp;</SUP></TD><TD class=""rptTableRow"" align=""NumData"" nowrap>", 0, "</TD>", True).Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
     End Function
 
     Public Sub getCurrentValuationData(ByVal ticker As String, ByVal key As String) Implements NortavikHttpValuation.getCurrentValuationData
@@ -179,7 +179,7 @@ Public Class Morningstar
             ' remaining slots are "0" as well. isString False swaps "." for the culture's decimal
             ' separator in each cell.
             For i = 0 To 10
-                myData(i) = nortavikHttpDataUtils.getValueWithOffset(tableStart, tableStart, data, "<TD nowrap align" & _
+                myData(i) = nortavikHttpDataUtils.getValueWithOffset(tableStart, tableStart, data, "<TD nowrap align=" & _
                     IIf(sup1Method, """NumData", """NumDataRoundingMark") & """>", 0, "</TD>", False)
             Next
             Return myData

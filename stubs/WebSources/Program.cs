@@ -67,17 +67,17 @@ byte[] Answer(Uri uri)
 // Page: KeyRatios, Valuation (one value a row) or a ten-year table (Financials, IncomeStatement,
 // CashFlow, Valuations10yr). Labels are written as the parser matches them: a label ending in
 // <SUP>1</SUP> gets NumData cells, any other NumDataRoundingMark cells; a label without values is
-// a heading row. The markers without "=" are the ones the parser reads (gaps/013 slip 3).
+// a heading row.
 byte[] Morningstar(string page, List<string[]> rows)
 {
     var html = new StringBuilder("<HTML><BODY><TABLE>\n");
     foreach (var r in rows.Where(r => r[0] == page))
         html.Append(page switch
         {
-            "KeyRatios" => $"<TR><TD class\"rpttablerowlabel\">{r[1]}</TD><TD class\"rptTableRow\" align=\"NumData\" nowrap>{r[2]}</TD></TR>\n",
+            "KeyRatios" => $"<TR><TD class=\"rpttablerowlabel\">{r[1]}</TD><TD class=\"rptTableRow\" align=\"NumData\" nowrap>{r[2]}</TD></TR>\n",
             "Valuation" => $"<TR><TD>{r[1]}</TD><TD align=\"right\">{r[2]}</TD></TR>\n",
             _ => $"<TR><TD class=\"rpttablerowlabel\">{r[1]}</TD>" + string.Concat(r.Skip(2).Select(v =>
-                $"<TD nowrap align\"{(r[1].EndsWith("<SUP>1</SUP>") ? "NumData" : "NumDataRoundingMark")}\">{v}</TD>")) + "</TR>\n"
+                $"<TD nowrap align=\"{(r[1].EndsWith("<SUP>1</SUP>") ? "NumData" : "NumDataRoundingMark")}\">{v}</TD>")) + "</TR>\n"
         });
     return Encoding.UTF8.GetBytes(html + "</TABLE></BODY></HTML>\n");
 }
