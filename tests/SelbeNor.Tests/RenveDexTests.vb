@@ -103,7 +103,8 @@ Public Class RenveDexTests
         Dim id As Integer = VariablesDefinidasDal.addVariableDefinida("J11 var", "serie")
         VariablesDefinidasDal.addVariableDefinidaData(id, "2021-03-07", "1.5")
         Assert.Equal(id, VariablesDefinidasDal.getIdByNombreVariable("J11 var"))
-        Assert.Equal("1.5", VariablesDefinidasDal.getVariableDefinidaData(id).Rows(0)("Valor"))
+        Dim row As DataRow = VariablesDefinidasDal.getVariableDefinidaData(id).Rows(0)
+        Assert.Equal({"2021-03-07", "1.5"}, {row("FechaDato"), row("Valor")})
     End Sub
 
     <Fact>
@@ -114,7 +115,7 @@ Public Class RenveDexTests
         IndexDAL.insertIndex("J12", "Index twelve")
         IndexDAL.insertIndexComponents("J12", dt)
         Assert.Equal("Index twelve", IndexDAL.getIndexByIndexId("J12").Rows(0)(IndexDAL.colNombre))
-        ' The loop starts at row 1 (slip 8).
+        ' insertIndexComponents starts at row 1, so the table's first ticker is not stored.
         Assert.Equal({"J12B", "J12C"}, IndexDAL.getComponentsByIndex("J12").Select("", "tickerSimb").Select(Function(r) r("tickerSimb").ToString()))
     End Sub
 
@@ -167,10 +168,18 @@ Public Class RenveDexTests
         Assert.Equal("Weekly", ENortavikReports.getReportById(rep).Tables(0).Rows(0)("title"))
         Dim tit As Integer = ENortavikTitulos.insertTitulo(17, "J17 SA", "", "MERV", "AR", "Bancos", True, "J17")
         Assert.Equal("J17 SA", ENortavikTitulos.getTituloById(tit).Tables(0).Rows(0)("nombre"))
-        Run("INSERT INTO links (brokerId, titulo, activo) VALUES (17, 'J17 link', 1)")
+        ' The row is stored; SCOPE_IDENTITY() in the next batch is NULL, which the Integer return refuses.
+        Assert.Throws(Of InvalidCastException)(Function() ENortavikLinks.insertLink(17, "J17 link", "2021-03-07", "web", True, "j17.test"))
         Assert.Equal("J17 link", ENortavikLinks.getLinksByBrokerId(17).Tables(0).Rows(0)("titulo"))
         Run("INSERT INTO mensajes (groupId, brokerId, leido, respondido) VALUES (170, 17, 0, 1)")
         Assert.Single(ENortavikSupport.getNewMessages(17).Tables(0).Rows)
+    End Sub
+
+    <Fact>
+    Public Sub TickerListsNamedTrueAndOrderedByOrFail()
+        ' SQL Server reads the bare true as a column name and refuses OR in ORDER BY.
+        Assert.Contains("'true'", Assert.Throws(Of SqlException)(Function() tickerDAL.getTickersWithoutName()).Message)
+        Assert.Throws(Of SqlException)(Function() tickerDAL.getAllTickers("", True, True, True, True, True, True, True))
     End Sub
 
     <Fact>
