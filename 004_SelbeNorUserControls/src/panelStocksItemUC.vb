@@ -261,8 +261,8 @@ Public Class panelStocksItemUC
 
     Private Sub colorByChange(ByVal change As String)
         ' This is called from the worker thread, so it re-enters itself on the UI thread through
-        ' Invoke.
-        If labChange.InvokeRequired Then
+        ' Invoke while the label has a handle (a closed tile's label is set directly, as on .NET).
+        If labChange.IsHandleCreated AndAlso labChange.InvokeRequired Then
             Dim d As New SetChangeCallback(AddressOf colorByChange)
             Call Me.labChange.Invoke(d, New Object() {change})
 

@@ -254,6 +254,32 @@ Public Class MiviDexTests
         Next
     End Sub
 
+    ' Closing the dialog disposes the tiles of its "Orden Avanzada" page while their price loops go on.
+    ' In a process of its own, as a loop that ends the program would end the test run.
+    <Fact>
+    Public Sub ClosingTheOrderDialogAfterItsAdvancedPageLeavesTheProgramRunning()
+        Dim launcher As String = Dir & "ScenarioRun.exe"
+        If Not File.Exists(launcher) Then
+            Assert.False(New Microsoft.CSharp.CSharpCodeProvider().CompileAssemblyFromSource(New CodeDom.Compiler.CompilerParameters({"System.dll"}, launcher) With {.GenerateExecutable = True},
+                "class P { [System.STAThread] static void Main(string[] a) { System.Type.GetType(""SelbeNor.Tests.MiviDexTests, SelbeNor.Tests"")" &
+                ".GetMethod(a[0], System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).Invoke(null, null); System.Environment.Exit(0); } }").Errors.HasErrors)
+        End If
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & launcher & """ " & NameOf(AdvancedScenario)) With {.UseShellExecute = False})
+        Assert.True(p.WaitForExit(90000))
+        Assert.Equal(0, p.ExitCode)
+    End Sub
+
+    Private Shared Sub AdvancedScenario()
+        Dim m As Main = Start()
+        Modal(Of Order)(Sub() Run(F(Of Button)(Tiles(m)(2), "cmdBuy"), "OnClick", EventArgs.Empty),
+                        Function(o)
+                            F(Of TabControl)(o, "TabControl1").SelectedIndex = 1
+                            Return Pump(Function() False, 3000)
+                        End Function)
+        Pump(Function() False, 6000)
+        Assert.True(m.Visible)
+    End Sub
+
     <Fact>
     Public Sub NewsAlertFromTheDatabaseOrTheFeedShowsThePopupAndTheTrayListWhichOpensNews()
         NortavikDataFunctions.ejecucion("INSERT INTO alertas (content) VALUES ('BBVA presenta resultados')")
