@@ -595,7 +595,7 @@ Partial Class TickersRowUC
         '
         Me.cmbOperacion.FormattingEnabled = True
         Me.cmbOperacion.ItemHeight = 13
-        Me.cmbOperacion.Items.AddRange(New Object() {"B", "S"})
+        Me.cmbOperacion.Items.AddRange(New Object() {"compra", "venta"})
         Me.cmbOperacion.Location = New System.Drawing.Point(81, 1)
         Me.cmbOperacion.Name = "cmbOperacion"
         Me.cmbOperacion.Size = New System.Drawing.Size(65, 21)

@@ -239,19 +239,35 @@ Public Class MiviDexTests
     End Sub
 
     <Fact>
-    Public Sub BuyAndSellOpenTheOrderDialogForTheTile()
+    Public Sub BuyAndSellOpenTheOrderDialogForTheTileWhoseSimpleOrderBooksIntoThePortfolio()
         InDomain(NameOf(OrderScenario))
     End Sub
 
     Private Shared Sub OrderScenario()
+        File.Copy(Dir & "../../../../001_DortaRio/src/Portfolio.xml", Dir & "Portfolio.xml", True)
         Dim m As Main = Start()
         Quote("GOOG", 101.5)
         Assert.True(Pump(Function() Tiles(m)(2).lastPrice = 101.5))
-        For Each b In {"cmdBuy", "cmdSell"}
-            Dim title = Modal(Of Order)(Sub() Run(F(Of Button)(Tiles(m)(2), b), "OnClick", EventArgs.Empty),
-                                        Function(o) o.Text & " " & F(Of TabPage)(o, "pageSimple").Controls.OfType(Of simpleOrderUC).Count())
-            Assert.Equal("GOOG 101.5 1", title)
-        Next
+        Assert.Equal("GOOG 101.5", Modal(Of Order)(Sub() Run(F(Of Button)(Tiles(m)(2), "cmdSell"), "OnClick", EventArgs.Empty), Function(o) o.Text))
+        ' Buy 7 from the tile's ticker and price: the booked operation closes the dialog.
+        Dim order = Modal(Of Order)(Sub() Run(F(Of Button)(Tiles(m)(2), "cmdBuy"), "OnClick", EventArgs.Empty),
+            Function(o)
+                Dim page As TabPage = F(Of TabPage)(o, "pageSimple")
+                F(Of TextBox)(page, "txtCantidadOper").Text = "7"
+                F(Of ComboBox)(page, "cmbOperacion").SelectedItem = "compra"
+                F(Of Button)(page, "cmdGuardar").PerformClick()
+                Return {F(Of TextBox)(page, "txtTotalOper").Text, o.Visible.ToString()}
+            End Function)
+        Assert.Equal({"710.5", "False"}, order)
+        ' The portfolio window lists it and values the holding at the monitor's quote.
+        Quote("GOOG", 110.5)
+        Dim seen = Modal(Of miPortfolio)(Sub() Run(m, "_show_portfolio"),
+            Function(p)
+                Dim h As DataRow = p.portActual.data.Rows(0)
+                Return New Object() {p.port.data.Rows.Count, p.portActual.data.Rows.Count, h("Ticker"), h("Cantidad"), h("Precio"), h("Valor")}.Select(Function(v) v.ToString()).ToArray()
+            End Function)
+        Assert.Equal({"1", "1", "GOOG", "7", "101.5", "110.5"}, seen)
+        File.Copy(Dir & "../../../../001_DortaRio/src/Portfolio.xml", Dir & "Portfolio.xml", True)
     End Sub
 
     ' Closing the dialog disposes the tiles of its "Orden Avanzada" page while their price loops go on.

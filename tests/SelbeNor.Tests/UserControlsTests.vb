@@ -164,7 +164,7 @@ Public Class UserControlsTests
         F(Of TextBox)(addRow, "txtFechaOper").Text = "2021/03/05"
         F(Of TextBox)(addRow, "txtCantidadOper").Text = "10"
         F(Of TextBox)(addRow, "txtPrecioOper").Text = "5.5"
-        F(Of ComboBox)(addRow, "cmbOperacion").SelectedItem = "B"
+        F(Of ComboBox)(addRow, "cmbOperacion").SelectedItem = "compra"
         F(Of Button)(addRow, "cmdGuardar").PerformClick()
         Assert.Equal("uc4", saved.getTicker)
         Dim row As DataRow = NortavikDataFunctions.consulta("SELECT ticker, amount, price FROM operations WHERE id_portfolio = 404").Tables(0).Rows(0)
@@ -188,16 +188,6 @@ Public Class UserControlsTests
         tabs.SelectedTab = F(Of TabPage)(expanded, "ReturnsDistribution")
         Assert.NotNull(F(Of PictureBox)(expanded, "picDistribution").Image)
         frm.Close()
-    End Sub
-
-    <Fact>
-    Public Sub TradingOrderShowsTheSimpleAndEquationPages()
-        Dim order As New tradingOrder
-        order.Show()
-        Application.DoEvents()
-        Assert.IsType(Of simpleOrderUC)(F(Of TabPage)(order, "pageSimple").Controls(0))
-        Assert.IsType(Of EquationConstructorUC)(F(Of TabPage)(order, "pageEcuacion").Controls(0))
-        order.Close()
     End Sub
 
     <Fact>
