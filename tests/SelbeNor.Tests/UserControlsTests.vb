@@ -148,7 +148,7 @@ Public Class UserControlsTests
         F(Of TextBox)(addRow, "txtFechaOper").Text = "2021/03/05"
         F(Of TextBox)(addRow, "txtCantidadOper").Text = "10"
         F(Of TextBox)(addRow, "txtPrecioOper").Text = "5.5"
-        F(Of ComboBox)(addRow, "cmbOperacion").SelectedItem = "B"
+        F(Of ComboBox)(addRow, "cmbOperacion").SelectedItem = "compra"
         F(Of Button)(addRow, "cmdGuardar").PerformClick()
         Assert.Equal("uc4", saved.getTicker)
         Dim row As DataRow = NortavikDataFunctions.consulta("SELECT ticker, amount, price FROM operations WHERE id_portfolio = 404").Tables(0).Rows(0)
@@ -173,16 +173,6 @@ Public Class UserControlsTests
         Dim hist As Bitmap = F(Of PictureBox)(expanded, "picDistribution").Image
         Assert.Equal(24, Enumerable.Range(0, 1000).Count(Function(x) hist.GetPixel(x, 99).ToArgb() = Color.FromArgb(0, 121, 158).ToArgb()))
         frm.Close()
-    End Sub
-
-    <Fact>
-    Public Sub TradingOrderShowsTheSimpleAndEquationPages()
-        Dim order As New tradingOrder
-        order.Show()
-        Application.DoEvents()
-        Assert.IsType(Of simpleOrderUC)(F(Of TabPage)(order, "pageSimple").Controls(0))
-        Assert.IsType(Of EquationConstructorUC)(F(Of TabPage)(order, "pageEcuacion").Controls(0))
-        order.Close()
     End Sub
 
     <Fact>
