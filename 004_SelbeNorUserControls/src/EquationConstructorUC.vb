@@ -501,7 +501,7 @@ Public Class EquationConstructorUC
                 Me.addOperation(objDestiny)
                 Dim objSapOper As NortavikOperation = DirectCast(objSource, NortavikOperation)
                 DirectCast(objDestiny, OperationUC).addOperator(objSapOper.getOperador)
-                DirectCast(objDestiny, OperationUC).nombre = CStr(objSource.nombre)
+                DirectCast(objDestiny, OperationUC).nombre = CStr(objSource.nombreVariable)
 
                 Dim objOper1 As Object = addOperObject(objSapOper.operando1)
                 Dim objOper2 As Object = addOperObject(objSapOper.operando2)
