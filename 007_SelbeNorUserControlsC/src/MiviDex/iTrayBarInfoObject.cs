@@ -211,7 +211,7 @@ namespace SelbeNorUserControlsC.MiviDex
             this.lbl_ICorridosText.Name = "lbl_ICorridosText";
             this.lbl_ICorridosText.Size = new System.Drawing.Size(62, 13);
             this.lbl_ICorridosText.TabIndex = 12;
-            this.lbl_ICorridosText.Text = "VT:";
+            this.lbl_ICorridosText.Text = "I. Corridos:";
             // 
             // trayBarBond
             // 
