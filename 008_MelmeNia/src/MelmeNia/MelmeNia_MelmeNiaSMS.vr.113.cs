@@ -50,11 +50,12 @@ namespace MelmeNia
             this.smsTable.Columns.Add("response");
             while (!this.stopped)
             {
-                // A new poll thread starts every 2 s whether or not the previous one finished, so
-                // slow polls can run side by side.
+                // A new poll thread starts once the previous one has finished, then waits 2 s, so
+                // polls never run side by side.
                 Thread thread1 = new Thread(new ThreadStart(this.monitorSMS));
                 thread1.Name = "buscaSMS";
                 thread1.Start();
+                thread1.Join();
                 Thread.Sleep(0x7d0);
             }
         }
@@ -107,7 +108,7 @@ namespace MelmeNia
             {
                 row1["response"] = string.Empty;
             }
-            // smsTable is shared by concurrent poll threads and grows by one row per message for
+            // smsTable is shared by poll threads and grows by one row per message for
             // the life of the process.
             this.smsTable.Rows.Add(row1);
             // Marked replied before the handler runs, so a handler failure never causes a resend.
