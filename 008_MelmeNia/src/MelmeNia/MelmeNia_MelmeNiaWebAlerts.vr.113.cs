@@ -68,9 +68,10 @@ namespace MelmeNia
                     table1.Columns.Add("id", typeof(int));
                     table1.Columns.Add("content", typeof(string));
                     table1.Columns.Add("response", typeof(bool));
-                    // Only an id above the last one seen is forwarded; a non-numeric id makes
-                    // int.Parse throw on this thread.
-                    if (int.Parse(textArray2[0]) > this.lastAlertId)
+                    // Only an id above the last one seen is forwarded; a non-numeric id or a
+                    // record without a separator is skipped.
+                    int alertId;
+                    if (textArray2.Length > 1 && int.TryParse(textArray2[0], out alertId) && alertId > this.lastAlertId)
                     {
                         row1 = table1.NewRow();
                         row1["id"] = textArray2[0];
