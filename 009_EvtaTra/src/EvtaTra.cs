@@ -175,6 +175,10 @@ namespace EvtaTra
                 {
                     foreach (NortavikTradingInstruction logica in item.tradingInstructions)
                     {
+                        if (!this.config.strategyItems.Contains(item))
+                        {
+                            break;
+                        }
                         try
                         {
                             // Conditions and actions always run against the shared cartera field,
@@ -189,9 +193,9 @@ namespace EvtaTra
                                 // removed.
                                 if (item.ejecuciones == item.maxEjecuciones)
                                 {
-                                    // The removed item stays in pendingItems, so its remaining
-                                    // instructions are still evaluated on this tick. Each one that
-                                    // fires calls addEjecucion again.
+                                    // The removed item stays in pendingItems, but its remaining
+                                    // instructions are skipped on this tick once it is gone from
+                                    // config.strategyItems.
                                     this.config.strategyItems.Remove(item);
                                     // Raised without a null check. With no subscriber, this throws
                                     // inside the try and is swallowed, after the strategy has
