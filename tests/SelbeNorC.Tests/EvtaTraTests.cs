@@ -22,7 +22,7 @@ public class EvtaTraTests
         var instruction = new NortavikTradingInstruction();
         instruction.conditions.Add(OnGoog("100", TEIOperadorOperacion.mayor));
         instruction.actions.Add(new NortavikAction("GOOG", 10, NortavikActionType.buy, 0));
-        var strategy = new AutomatedTraderStrategyItem { tradingInstructions = new ArrayList { instruction }, cartera = new CarteraTradingDinamico(carteraType.automatedTrading), maxEjecuciones = 1 };
+        var strategy = new AutomatedTraderStrategyItem { tradingInstructions = new ArrayList { instruction, instruction }, cartera = new CarteraTradingDinamico(carteraType.automatedTrading), maxEjecuciones = 1 };
         var trader = new EvtaTra.EvtaTra();
         trader.config.tickersToMonitorize.Add(new stock(0) { ticker = "GOOG" });
         trader.config.strategyItems.Add(strategy);
@@ -35,7 +35,7 @@ public class EvtaTraTests
         trader.stopTrader();
         Assert.True(tradedAndClosed);
         Assert.Equal("10|1|1505", trader.getVariable("accionesCompradasDoDos") + "|" + trader.getVariable("operacionesCompraDoDos") + "|" + trader.getVariable("montoTotalDoDos"));
-        Assert.Empty(trader.config.strategyItems); // done after its one execution
+        Assert.Empty(trader.config.strategyItems); // done after its one execution; its second instruction no longer runs
     }
 
     [Fact]

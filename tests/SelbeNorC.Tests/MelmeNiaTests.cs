@@ -42,19 +42,21 @@ public class MelmeNiaTests
         smsDAL.SMSMessageConfigAdd("SALDO", "Su saldo es 100");
         NortavikDataFunctions.ejecucion("INSERT INTO sms (sms_message, sms_number, sms_sent_date) VALUES ('SALDO', 'movistar 1155550000', GETDATE())");
         NortavikDataFunctions.ejecucion("INSERT INTO sms (sms_message, sms_number, sms_sent_date) VALUES ('COMPRAR GOOG 10', 'claro 1166660000', GETDATE())");
+        NortavikDataFunctions.ejecucion("INSERT INTO sms (sms_message, sms_number, sms_sent_date) VALUES ('VENDER IBM 5', 'claro 1188880000', GETDATE())");
         smsDAL.sendSMS("NO ENVIADO", "claro 1177770000"); // not sent: not pending
         var rows = new List<DataRow>();
         var poller = new MelmeNia.MelmeNiaSMS();
-        poller.smsEntered += dr => { lock (rows) rows.Add(dr); };
+        poller.smsEntered += dr => { lock (rows) rows.Add(dr); if (rows.Count == 1) Thread.Sleep(2500); }; // the poll outlasts the 2 s pause
         poller.startMonitor();
-        for (int i = 0; i < 100 && rows.Count < 2; i++) Thread.Sleep(100);
+        for (int i = 0; i < 100 && rows.Count < 3; i++) Thread.Sleep(100);
         Thread.Sleep(2500); // one more poll
         poller.stopMonitor();
-        Assert.Equal(2, rows.Count);
+        Assert.Equal(3, rows.Count); // the second order raised once
         Func<DataRow, string> sms = r => string.Join("|", r["content"], r["addressIdentifier"], r["addressNumber"], r["response"]);
         Assert.Equal("COMPRAR GOOG 10|claro| 1166660000|", sms(rows[0])); // an order: no reply rule
-        Assert.Equal("SALDO|movistar| 1155550000|Su saldo es 100", sms(rows[1]));
-        Assert.True(smsDAL.isSMSReplied(Convert.ToInt32(rows[0]["id"])) && smsDAL.isSMSReplied(Convert.ToInt32(rows[1]["id"])));
+        Assert.Equal("VENDER IBM 5|claro| 1188880000|", sms(rows[1]));
+        Assert.Equal("SALDO|movistar| 1155550000|Su saldo es 100", sms(rows[2]));
+        Assert.True(smsDAL.isSMSReplied(Convert.ToInt32(rows[0]["id"])) && smsDAL.isSMSReplied(Convert.ToInt32(rows[2]["id"])));
     }
 
     [Fact]
@@ -73,12 +75,22 @@ public class MelmeNiaTests
             fromFeed = Poll2();
         }
         finally { File.WriteAllText(config, text); }
+        File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA"), "203.0.113.10_810", "alertas.php"), "sin alertas\n");
+        List<string> fromBadFeed;
+        try
+        {
+            File.WriteAllText(config, text.Replace("<useDB>True</useDB>", "<useDB>False</useDB>"));
+            fromBadFeed = Poll2();
+        }
+        finally { File.WriteAllText(config, text); }
         Assert.Equal(new[] { "BBVA sube 3%" }, fromDb);
         Assert.Equal(new[] { "GOOG baja 2%" }, fromFeed);
+        Assert.Empty(fromBadFeed); // a record without id# is skipped
     }
 
     // Two polls of one poller, each on its own thread as the 5-minute loop starts them (a poll
-    // ends by aborting its thread); gives the texts of the alerts raised.
+    // ends by aborting its thread); gives the texts of the alerts raised, and the type of what a poll
+    // throws.
     static List<string> Poll2()
     {
         var texts = new List<string>();
@@ -86,7 +98,7 @@ public class MelmeNiaTests
         alerts.webAlertEntered += dr => texts.Add((string)dr[MelmeNia.MelmeNiaWebAlerts.NEWS]);
         for (int i = 0; i < 2; i++)
         {
-            var poll = new Thread(alerts.monitorWebAlerts);
+            var poll = new Thread(() => { try { alerts.monitorWebAlerts(); } catch (Exception e) when (!(e is ThreadAbortException)) { texts.Add(e.GetType().Name); } });
             poll.Start();
             poll.Join();
         }
