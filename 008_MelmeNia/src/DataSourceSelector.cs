@@ -7,7 +7,7 @@ internal sealed partial class DataSourceSelector
 
     // Where MelmeNiaWebAlerts reads the alerts: true = the database (RenveDex.alertasWeb), as the
     // <useDB> tag of the config file named alertas says; false, or no such file or tag = the HTTP feed.
-    internal static bool e()
+    internal static bool useDB()
     {
         try
         {

@@ -50,7 +50,7 @@ namespace MelmeNia
         {
             DataTable table1 = null;
             // Picks between the data-object source and the HTTP feed.
-            if (DataSourceSelector.e())
+            if (DataSourceSelector.useDB())
             {
                 table1 = RenveDex.alertasWeb.getAlerts(this.lastAlertId, true);
             }
