@@ -30,10 +30,9 @@ namespace MelmeNia
         // Methods
         public void startMonitor()
         {
-            TimerCallback callback1 = new TimerCallback(this._startMonitor);
             // First round runs after 1000 ms, then every config.interval ms; a round slower than
             // the interval overlaps the next one.
-            this.timer = new Timer(callback1, null, 0x3e8L, (long)this.config.interval);
+            this.timer = new Timer(new TimerCallback(this._startMonitor), null, 1000L, this.config.interval);
             this.isStarted = true;
             activeMonitor = this;
         }
@@ -50,36 +49,35 @@ namespace MelmeNia
 
         public void _startMonitor(object stateInfo)
         {
-            long num1;
             try
             {
-                long num2 = DateTime.Now.Ticks;
-                ArrayList list2 = new ArrayList();
+                long roundStart = DateTime.Now.Ticks;
+                ArrayList workers = new ArrayList();
 
                 this.tickerFailed = false;
                 // Works on a clone, so tickers added during a round wait for the next round and do
                 // not disturb this enumeration.
-                ArrayList list1 = (ArrayList)this.tickersToMonitorize.Clone();
-                IEnumerator enumerator1 = list1.GetEnumerator();
-                while (enumerator1.MoveNext())
+                ArrayList tickers = (ArrayList)this.tickersToMonitorize.Clone();
+                IEnumerator tickerEnumerator = tickers.GetEnumerator();
+                while (tickerEnumerator.MoveNext())
                 {
-                    DortaRio.stock current = (DortaRio.stock)enumerator1.Current;
+                    DortaRio.stock current = (DortaRio.stock)tickerEnumerator.Current;
                     this.tickerThread = new Thread(new ThreadStart(this.monitorTicker));
                     // The worker learns its ticker only from the thread name, so the name must be
                     // the exact ticker string.
                     this.tickerThread.Name = current.ticker ;
-                    list2.Add(this.tickerThread);
+                    workers.Add(this.tickerThread);
                     this.tickerThread.Start();
                     this.threadsOnline++;
                 }
-                list1.Clear();
-                list1 = null;
-                IEnumerator enumerator2 = list2.GetEnumerator();
-                while (enumerator2.MoveNext())
+                tickers.Clear();
+                tickers = null;
+                IEnumerator workerEnumerator = workers.GetEnumerator();
+                while (workerEnumerator.MoveNext())
                 {
-                    Thread current2 = (Thread)enumerator2.Current;
+                    Thread worker = (Thread)workerEnumerator.Current;
                     // Waits for every worker, so tick and the timing below cover the whole round.
-                    current2.Join();
+                    worker.Join();
                 }
                 // One ticker with a zero or missing price suppresses tick for the whole round and
                 // counts a single error instead.
@@ -99,20 +97,15 @@ namespace MelmeNia
                 {
                     this.errorsOnThreads++;
                 }
-                long num3 = DateTime.Now.Ticks;
                 // DateTime ticks are 100 ns units, so a 2 second round adds 20,000,000 to
                 // timePass.
-                num1 = num3 - num2;
-                long num4 = this.timePass + num1;
-                this.timePass = num4;
+                this.timePass += DateTime.Now.Ticks - roundStart;
                 this.ticks++;
-                list2.Clear();
-                list2 = null;
+                workers.Clear();
+                workers = null;
             }
-            catch (ThreadAbortException exception2)
+            catch (ThreadAbortException)
             {
-                string text1 = null;
-                text1 = exception2.Message;
             }
         }
 
@@ -122,37 +115,37 @@ namespace MelmeNia
         /// </summary>
         public void monitorTicker()
         {
-            string text1 = Thread.CurrentThread.Name;
-            SelbeNorGetDataGateway.SelbeNorGetDataGateway gateway1 = new SelbeNorGetDataGateway.SelbeNorGetDataGateway();
-            gateway1.getData(text1);
-            double num2 = 0.0;
-            double num4 = 0.0;
-            double num3 = 0.0;
-            double num5 = 0.0;
-            if ((gateway1.price != null) && (gateway1.price != string.Empty))
+            string ticker = Thread.CurrentThread.Name;
+            SelbeNorGetDataGateway.SelbeNorGetDataGateway gateway = new SelbeNorGetDataGateway.SelbeNorGetDataGateway();
+            gateway.getData(ticker);
+            double price = 0.0;
+            double volume = 0.0;
+            double change = 0.0;
+            double open = 0.0;
+            if ((gateway.price != null) && (gateway.price != string.Empty))
             {
                 // A leading dollar sign is stripped before parsing; other non-numeric text makes
                 // Convert throw on this worker thread.
-                num2 = Convert.ToDouble(gateway1.price.Replace("$", ""));
+                price = Convert.ToDouble(gateway.price.Replace("$", ""));
             }
-            if ((gateway1.volume != null) && (gateway1.volume != string.Empty))
+            if ((gateway.volume != null) && (gateway.volume != string.Empty))
             {
-                num4 = Convert.ToDouble(gateway1.volume);
+                volume = Convert.ToDouble(gateway.volume);
             }
-            if ((gateway1.change != null) && (gateway1.change != string.Empty))
+            if ((gateway.change != null) && (gateway.change != string.Empty))
             {
-                num3 = Convert.ToDouble(gateway1.change.Replace("$", ""));
+                change = Convert.ToDouble(gateway.change.Replace("$", ""));
             }
-            if ((gateway1.open != null) && (gateway1.open != string.Empty))
+            if ((gateway.open != null) && (gateway.open != string.Empty))
             {
-                num5 = Convert.ToDouble(gateway1.open.Replace("$", ""));
+                open = Convert.ToDouble(gateway.open.Replace("$", ""));
             }
             // A price of zero is treated as a failed fetch rather than a real quote.
-            if (num2 != 0.0)
+            if (price != 0.0)
             {
                 // The price is passed as both close and adjClose.
-                DortaRio.stockReturn priceData = new DortaRio.stockReturn(num2, num2, num5, 0.0, 0.0, DateTime.Now, num4, num3);
-                this.addReturn(text1, priceData);
+                DortaRio.stockReturn priceData = new DortaRio.stockReturn(price, price, open, 0.0, 0.0, DateTime.Now, volume, change);
+                this.addReturn(ticker, priceData);
             }
             else
             {
@@ -161,16 +154,16 @@ namespace MelmeNia
             // Plain decrement from many threads, so threadsOnline can drift and is only
             // approximate.
             this.threadsOnline--;
-            gateway1 = null;
+            gateway = null;
             Thread.CurrentThread.Abort();
         }
 
         private void addReturn(string ticker, DortaRio.stockReturn priceData)
         {
-            DortaRio.stock stock1 = this.getStock(ticker);
-            if (stock1 != null)
+            DortaRio.stock monitored = this.getStock(ticker);
+            if (monitored != null)
             {
-                stock1.AutomatedTradingMonitorAddReturn(priceData);
+                monitored.AutomatedTradingMonitorAddReturn(priceData);
             }
         }
 
@@ -179,23 +172,23 @@ namespace MelmeNia
         /// </summary>
         public DortaRio.stock getStock(string ticker)
         {
-            DortaRio.stock stock1 = null;
+            DortaRio.stock monitored = null;
             if (this.tickersToMonitorize != null)
             {
-                ArrayList list1 = (ArrayList)this.tickersToMonitorize.Clone();
-                IEnumerator enumerator1 = list1.GetEnumerator();
-                while (enumerator1.MoveNext())
+                ArrayList tickers = (ArrayList)this.tickersToMonitorize.Clone();
+                IEnumerator tickerEnumerator = tickers.GetEnumerator();
+                while (tickerEnumerator.MoveNext())
                 {
-                    DortaRio.stock stock2 = (DortaRio.stock)enumerator1.Current;
-                    if (stock2.ticker.ToLower() == ticker.ToLower())
+                    DortaRio.stock candidate = (DortaRio.stock)tickerEnumerator.Current;
+                    if (candidate.ticker.ToLower() == ticker.ToLower())
                     {
-                        stock1 = stock2;
+                        monitored = candidate;
                     }
                 }
-                list1.Clear();
-                list1 = null;
+                tickers.Clear();
+                tickers = null;
             }
-            return stock1;
+            return monitored;
         }
 
 
@@ -205,21 +198,21 @@ namespace MelmeNia
         /// </summary>
         public void addTickerToMonitor(string ticker)
         {
-            DortaRio.stock stock1 = this.getStock(ticker);
-            if (stock1 == null)
+            DortaRio.stock monitored = this.getStock(ticker);
+            if (monitored == null)
             {
-                stock1 = new DortaRio.stock(0);
-                stock1.ticker = ticker;
-                this.tickersToMonitorize.Add(stock1);
+                monitored = new DortaRio.stock(0);
+                monitored.ticker = ticker;
+                this.tickersToMonitorize.Add(monitored);
             }
         }
 
         public void addTickersToMonitor(ArrayList tickers)
         {
-            IEnumerator enumerator1 = tickers.GetEnumerator();
-            while (enumerator1.MoveNext())
+            IEnumerator tickerEnumerator = tickers.GetEnumerator();
+            while (tickerEnumerator.MoveNext())
             {
-                DortaRio.stock current = (DortaRio.stock)enumerator1.Current;
+                DortaRio.stock current = (DortaRio.stock)tickerEnumerator.Current;
                 this.addTickerToMonitor(current.ticker);
             }
         }
@@ -227,32 +220,32 @@ namespace MelmeNia
 
         public DortaRio.stockReturn getLastReturn(string ticker)
         {
-            DortaRio.stock stock1 = this.getStock(ticker);
-            if (stock1 != null)
+            DortaRio.stock monitored = this.getStock(ticker);
+            if (monitored != null)
             {
-                return stock1.AutomatedTradingMonitorGetLastReturn();
+                return monitored.AutomatedTradingMonitorGetLastReturn();
             }
             return null;
         }
 
         public Hashtable getHtQuotes()
         {
-            Hashtable hashtable1 = new Hashtable();
+            Hashtable quotes = new Hashtable();
             if (this.tickersToMonitorize != null)
             {
-                ArrayList list1 = (ArrayList)this.tickersToMonitorize.Clone();
-                IEnumerator enumerator1 = list1.GetEnumerator();
-                while (enumerator1.MoveNext())
+                ArrayList tickers = (ArrayList)this.tickersToMonitorize.Clone();
+                IEnumerator tickerEnumerator = tickers.GetEnumerator();
+                while (tickerEnumerator.MoveNext())
                 {
-                    DortaRio.stock current = (DortaRio.stock)enumerator1.Current;
+                    DortaRio.stock current = (DortaRio.stock)tickerEnumerator.Current;
                     // Keys are lower-cased; two tickers differing only in case would make Add
                     // throw.
-                    hashtable1.Add(current.ticker.ToString().ToLower(), current.AutomatedTradingMonitorGetLastReturn());
+                    quotes.Add(current.ticker.ToString().ToLower(), current.AutomatedTradingMonitorGetLastReturn());
                 }
-                list1.Clear();
-                list1 = null;
+                tickers.Clear();
+                tickers = null;
             }
-            return hashtable1;
+            return quotes;
         }
 
 

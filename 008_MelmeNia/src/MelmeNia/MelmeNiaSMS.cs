@@ -52,71 +52,68 @@ namespace MelmeNia
             {
                 // A new poll thread starts once the previous one has finished, then waits 2 s, so
                 // polls never run side by side.
-                Thread thread1 = new Thread(new ThreadStart(this.monitorSMS));
-                thread1.Name = "buscaSMS";
-                thread1.Start();
-                thread1.Join();
-                Thread.Sleep(0x7d0);
+                Thread poll = new Thread(new ThreadStart(this.monitorSMS));
+                poll.Name = "buscaSMS";
+                poll.Start();
+                poll.Join();
+                Thread.Sleep(2000);
             }
         }
 
         public void monitorSMS()
         {
-            IEnumerator enumerator1;
-            IEnumerator enumerator2;
+            IEnumerator orderEnumerator;
+            IEnumerator requestEnumerator;
 
-            DataTable table1 = SelbeNorSMSbll.SelbeNorSMSbll.getAutomatedTraderOrders();
-            enumerator1 = table1.Rows.GetEnumerator();
-            while (enumerator1.MoveNext())
+            DataTable pending = SelbeNorSMSbll.SelbeNorSMSbll.getAutomatedTraderOrders();
+            orderEnumerator = pending.Rows.GetEnumerator();
+            while (orderEnumerator.MoveNext())
             {
-                DataRow row1 = (DataRow)enumerator1.Current;
-                this.processSMS(row1, false);
+                DataRow sms = (DataRow)orderEnumerator.Current;
+                this.processSMS(sms, false);
 
             }
-            table1 = SelbeNorSMSbll.SelbeNorSMSbll.getRequests();
-            enumerator2 = table1.Rows.GetEnumerator();
+            pending = SelbeNorSMSbll.SelbeNorSMSbll.getRequests();
+            requestEnumerator = pending.Rows.GetEnumerator();
 
-            while (enumerator2.MoveNext())
+            while (requestEnumerator.MoveNext())
             {
-                DataRow row2 = (DataRow)enumerator2.Current;
+                DataRow request = (DataRow)requestEnumerator.Current;
                 // Requests carry their stored response; orders get an empty one.
-                this.processSMS(row2, true);
+                this.processSMS(request, true);
 
             }
         }
 
         private void processSMS(DataRow row, bool directRequest)
         {
-            DataRow row1 = this.smsTable.NewRow();
-            string text1 = null;
-            string text4 = (string)row["addressNumber"];
-            string text3 = text4;
-            char[] chArray1 = new char[] { ' ' };
+            DataRow sms = this.smsTable.NewRow();
+            string addressNumber = (string)row["addressNumber"];
             // The first space-separated token of addressNumber is the identifier; the remainder,
             // with its leading space, is kept as the number.
-            text1 = text3.Split(chArray1)[0];
-            row1["addressIdentifier"] = text1;
-            text4 = text4.Substring(text1.Length, text4.Length - text1.Length);
-            row1["addressNumber"] = text4;
-            row1["content"] = (string)row["content"];
-            row1["id"] = (int)row["id"];
+            string addressIdentifier = addressNumber.Split(' ')[0];
+            sms["addressIdentifier"] = addressIdentifier;
+            addressNumber = addressNumber.Substring(addressIdentifier.Length, addressNumber.Length - addressIdentifier.Length);
+            sms["addressNumber"] = addressNumber;
+            sms["content"] = (string)row["content"];
+            sms["id"] = (int)row["id"];
             if (directRequest)
             {
-                row1["response"] = row["response"];
+                sms["response"] = row["response"];
             }
             else
             {
-                row1["response"] = string.Empty;
+                sms["response"] = string.Empty;
             }
             // smsTable is shared by poll threads and grows by one row per message for
             // the life of the process.
-            this.smsTable.Rows.Add(row1);
+            this.smsTable.Rows.Add(sms);
             // Marked replied before the handler runs, so a handler failure never causes a resend.
             RenveDex.smsDAL.markSMSasReplied((int)row["id"]);
 
             try
             {
-                this.smsHandler(row1);
+                this.smsHandler(sms);
             }
             catch
             {

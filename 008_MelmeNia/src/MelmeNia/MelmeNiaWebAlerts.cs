@@ -39,68 +39,68 @@ namespace MelmeNia
 
             while (true)
             {
-                Thread thread1 = new Thread(new ThreadStart(this.monitorWebAlerts));
-                thread1.Name = "buscaAlertasWeb";
-                thread1.Start();
+                Thread poll = new Thread(new ThreadStart(this.monitorWebAlerts));
+                poll.Name = "buscaAlertasWeb";
+                poll.Start();
                 Thread.Sleep(300000);
             }
         }
 
         public void monitorWebAlerts()
         {
-            DataTable table1 = null;
+            DataTable alerts = null;
             // Picks between the data-object source and the HTTP feed.
             if (DataSourceSelector.useDB())
             {
-                table1 = RenveDex.alertasWeb.getAlerts(this.lastAlertId, true);
+                alerts = RenveDex.alertasWeb.getAlerts(this.lastAlertId, true);
             }
             else
             {
-                string text1 = PrileLia.nortavikHttpDataUtils.getWeb("http://203.0.113.10:810/alertas.php");
+                string feed = PrileLia.nortavikHttpDataUtils.getWeb("http://203.0.113.10:810/alertas.php");
 
-                table1 = new DataTable();
-                if (text1 != string.Empty)
+                alerts = new DataTable();
+                if (feed != string.Empty)
                 {
                     // The feed is read as a single id#content record; only one alert per poll can
                     // come from this path.
-                    string[] textArray2 = text1.Split('#');
-                    DataRow row1 = null;
-                    table1.Columns.Add("id", typeof(int));
-                    table1.Columns.Add("content", typeof(string));
-                    table1.Columns.Add("response", typeof(bool));
+                    string[] record = feed.Split('#');
+                    DataRow alert = null;
+                    alerts.Columns.Add("id", typeof(int));
+                    alerts.Columns.Add("content", typeof(string));
+                    alerts.Columns.Add("response", typeof(bool));
                     // Only an id above the last one seen is forwarded; a non-numeric id or a
                     // record without a separator is skipped.
                     int alertId;
-                    if (textArray2.Length > 1 && int.TryParse(textArray2[0], out alertId) && alertId > this.lastAlertId)
+                    if (record.Length > 1 && int.TryParse(record[0], out alertId) && alertId > this.lastAlertId)
                     {
-                        row1 = table1.NewRow();
-                        row1["id"] = textArray2[0];
-                        row1["content"] = textArray2[1];
-                        row1["response"] = false;
-                        table1.Rows.Add(row1);
+                        alert = alerts.NewRow();
+                        alert["id"] = record[0];
+                        alert["content"] = record[1];
+                        alert["response"] = false;
+                        alerts.Rows.Add(alert);
                     }
                 }
             }
 
-            IEnumerator enumerator1 = table1.Rows.GetEnumerator();
-            while (enumerator1.MoveNext())
+            IEnumerator alertEnumerator = alerts.Rows.GetEnumerator();
+            while (alertEnumerator.MoveNext())
             {
-                DataRow row2 = (DataRow)enumerator1.Current;
+                DataRow raised = (DataRow)alertEnumerator.Current;
 
                 try
                 {
                     // lastAlertId advances before the handler runs, so a failing handler does not
                     // cause the alert to be re-raised.
-                    this.lastAlertId = (int)row2["id"];
-                    this.webAlertHandler(row2);
+                    this.lastAlertId = (int)raised["id"];
+                    this.webAlertHandler(raised);
 
                 }
                 catch (Exception)
                 {
                 }
             }
-           table1.Dispose();
-            table1 = null;
+           alerts.Dispose();
+            alerts = null;
             Thread.CurrentThread.Abort();
         }
 

@@ -5,7 +5,7 @@ namespace MelmeNia
     public class SelbeNorMonitorConfiguration
     {
         // Fields
-        public int interval = 0x4e20;
+        public int interval = 20000;
 
     }
 }
