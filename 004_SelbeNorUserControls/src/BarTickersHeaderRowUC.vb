@@ -22,12 +22,12 @@ Public Class BarTickersHeaderRowUC
         End Set
     End Property
 
-    Private Sub objeto_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BarTickersHeaderRowUC_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
 
-    Private Sub objeto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCerrar.Click
+    Private Sub cmdCerrar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCerrar.Click
         ' Passes the current ticker; the host does the removal.
         RaiseEvent deleteItem(Me._tick)
     End Sub

@@ -22,7 +22,7 @@ Public Class BarTickersHeaderUC
         End Set
     End Property
 
-    Private Sub objeto_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BarTickersHeaderUC_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
     Public Function fillGrid() As Object

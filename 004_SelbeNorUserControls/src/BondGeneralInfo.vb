@@ -81,7 +81,7 @@ Public Class BondGeneralInfo
 
     End Sub
 
-    Private Sub txtFechaEmision_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles labPrecio.Click
+    Private Sub labPrecio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles labPrecio.Click
 
     End Sub
 

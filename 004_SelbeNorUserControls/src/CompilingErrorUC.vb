@@ -6,15 +6,15 @@ Public Class CompilingErrorUC
 
     Public Event delete(ByVal uc As Control)
 
-    Private Sub PanTracker_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CompilingErrorUC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     End Sub
     Public Sub fill(ByVal errors As ArrayList)
         Dim i As Integer = 0
         For Each er As SelbeNorErrorCompiling In errors
-            Dim cxr As New CompilingErrorRowUC(er)
+            Dim errorRow As New CompilingErrorRowUC(er)
             ' Rows stack by index; at the 47-pixel designer height the third row sits at 94.
-            cxr.Top = i * cxr.Height
-            panErrors.Controls.Add(cxr)
+            errorRow.Top = i * errorRow.Height
+            panErrors.Controls.Add(errorRow)
             i = i + 1
         Next
     End Sub
@@ -57,7 +57,7 @@ Public Class CompilingErrorUC
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+    Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         ' The control does not remove itself; the delete handler decides.
         RaiseEvent delete(Me)
     End Sub

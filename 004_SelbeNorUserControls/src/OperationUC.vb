@@ -319,7 +319,7 @@ Public Class OperationUC
     Private reforiginMouseX As Int32
     Private reforiginMouseY As Int32
 
-    Private Sub perragudaPanelPadre(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panMove.MouseDown
+    Private Sub panMove_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panMove.MouseDown
         isMovingMe = True
 
         ' The grab point is stored in panMove coordinates. panMove moves with the block, so later
@@ -327,7 +327,7 @@ Public Class OperationUC
         reforiginMouseX = e.Location.X
         reforiginMouseY = e.Location.Y
     End Sub
-    Private Sub isMovilMe(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panMove.MouseMove
+    Private Sub panMove_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panMove.MouseMove
         If isMovingMe Then
 
             Dim newY, newX As Int32

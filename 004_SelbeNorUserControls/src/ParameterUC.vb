@@ -26,7 +26,7 @@ Public Class ParameterUC
     End Function
 
 
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub ParameterUC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 

@@ -6,7 +6,7 @@ Public Class TimeLineItemUC
     Public Event clickNews(ByVal idNoticia As Integer)
     Public Event removeNews(ByVal idNoticia As Integer)
 
-    Private Sub reaorder(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub TimeLineItemUC_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Rows copy the template coordinates, so the panel must sit at the origin for them to line
         ' up with VerticalLine.
         Me.panItems.Location = New Point(0, 0)
@@ -111,10 +111,10 @@ Public Class TimeLineItemUC
         RaiseEvent clickNews(sender.tag)
     End Sub
 
-    Private Sub draw(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles panItems.Paint
+    Private Sub panItems_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles panItems.Paint
     End Sub
 
-    Private Sub pan(sender As System.Object, e As System.EventArgs) Handles labTitle.Click
+    Private Sub labTitle_Click(sender As System.Object, e As System.EventArgs) Handles labTitle.Click
     End Sub
 
     ''' <summary>

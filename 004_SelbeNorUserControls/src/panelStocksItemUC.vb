@@ -13,7 +13,7 @@ Public Class panelStocksItemUC
     Public oper As NortavikOperation = Nothing
 
     Dim finish As Boolean
-    Dim ag As SelbeNorGetDataGateway.SelbeNorGetDataGateway = New SelbeNorGetDataGateway.SelbeNorGetDataGateway
+    Dim dataGateway As SelbeNorGetDataGateway.SelbeNorGetDataGateway = New SelbeNorGetDataGateway.SelbeNorGetDataGateway
 
     Public selected As Boolean = False
 
@@ -46,7 +46,6 @@ Public Class panelStocksItemUC
     End Property
 
     Public monitor As MelmeNia.MelmeNia
-    Dim tg As Thread
     Dim loaded As Boolean = False
 
     Public Sub New()
@@ -71,7 +70,7 @@ Public Class panelStocksItemUC
     ''' A double-click on the outer control raises showItem without marking the tile selected. A
     ''' double-click on the inner panel does mark it.
     ''' </summary>
-    Private Sub ag_load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
+    Private Sub panelStocksItemUC_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
 
         RaiseEvent showItem(Me)
     End Sub
@@ -106,10 +105,10 @@ Public Class panelStocksItemUC
             reset()
 
             If ticker <> "" Then
-                ag.getInfoTicker(ticker)
-                instrument_ = ag.instrument
-                countryImage = ag.countryImg
-                colorByInstrument(ag.countryImg, ag.instrument)
+                dataGateway.getInfoTicker(ticker)
+                instrument_ = dataGateway.instrument
+                countryImage = dataGateway.countryImg
+                colorByInstrument(dataGateway.countryImg, dataGateway.instrument)
             Else
                 colorByInstrument(String.Empty, 0)
             End If
@@ -122,7 +121,7 @@ Public Class panelStocksItemUC
             End If
 
             loaded = True
-            System.Threading.ThreadPool.QueueUserWorkItem(New System.Threading.WaitCallback(AddressOf ag_updatePrice))
+            System.Threading.ThreadPool.QueueUserWorkItem(New System.Threading.WaitCallback(AddressOf updatePriceLoop))
 
             If Not monitor Is Nothing AndAlso ticker <> String.Empty Then
                 Dim s As stock = New stock(0)
@@ -131,7 +130,7 @@ Public Class panelStocksItemUC
             End If
         End If
     End Sub
-    Private Sub ag_updatePrice(ByVal state As Object)
+    Private Sub updatePriceLoop(ByVal state As Object)
         ' "RRRR" marks "no price yet". It is shown as "-" and keeps the first cycle from flashing,
         ' because IsNumeric fails on the starting oldPrice.
         Dim price As String = "RRRR"
@@ -167,12 +166,12 @@ Public Class panelStocksItemUC
                 oper.monitor = Me.monitor
                 price = oper.evaluarOperacion(Me.oper)
 
-                Me.ag.instrument = 1
+                Me.dataGateway.instrument = 1
             End If
 
             If IsNumeric(price) Then lastPrice_ = price
 
-            ag_updatePrice(IIf(price <> "RRRR", price, "-"), IIf(change <> -1, change, "-"), IIf(open <> -1, open, "-"), countryImage, ag.instrument)
+            showPrice(IIf(price <> "RRRR", price, "-"), IIf(change <> -1, change, "-"), IIf(open <> -1, open, "-"), countryImage, dataGateway.instrument)
 
             ' Flashes only when the previous price was a positive number. Green means the price
             ' rose and red means it fell. An unchanged price does not flash.
@@ -237,7 +236,7 @@ Public Class panelStocksItemUC
 
     Delegate Sub SetChangeCallback(ByVal [change] As String)
 
-    Private Sub ag_updatePrice(ByVal precio As String, ByVal change As String, ByVal open As String, ByVal countryImage As String, ByVal instrument As Integer)
+    Private Sub showPrice(ByVal precio As String, ByVal change As String, ByVal open As String, ByVal countryImage As String, ByVal instrument As Integer)
 
         Threads.SetProperty(labPrice, "Text", precio)
 
