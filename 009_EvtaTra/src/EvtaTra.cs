@@ -96,7 +96,7 @@ namespace EvtaTra
             }
 
             // The flag keeps a repeated start from subscribing tickOnEval twice, which would run
-            // operateOnTick2 twice per tick.
+            // operateOnTick twice per tick.
             if (!isStartedEventsOnMonitor)
             {
                 monitor.tick += this.tickOnEval;
@@ -121,7 +121,7 @@ namespace EvtaTra
 
         private void tickOnEval()
         {
-            operateOnTick2();
+            operateOnTick();
         }
 
 
@@ -158,7 +158,7 @@ namespace EvtaTra
         /// Runs once per monitor tick. The order is: evaluate and act on every active strategy,
         /// then update all portfolios with the tick, then close the day on each portfolio.
         /// </summary>
-        private void operateOnTick2()
+        private void operateOnTick()
         {
             DateTime now = DateTime.Now;
             ArrayList logItems = new ArrayList();

@@ -66,13 +66,13 @@ public class MelmeNiaTests
         NortavikDataFunctions.ejecucion("INSERT INTO alertas (stl, content) VALUES ('BBVA', 'BBVA sube 3%')", "alertas");
         NortavikDataFunctions.ejecucion("INSERT INTO alertas (stl, content, isEnd) VALUES ('BBVA', 'cerrada', 1)", "alertas");
         File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA"), "203.0.113.10_810", "alertas.php"), "7#GOOG baja 2%\n");
-        var fromDb = Poll2();
+        var fromDb = PollTwice();
         string config = AppDomain.CurrentDomain.BaseDirectory + "alertas", text = File.ReadAllText(config);
         List<string> fromFeed;
         try
         {
             File.WriteAllText(config, text.Replace("<useDB>True</useDB>", "<useDB>False</useDB>"));
-            fromFeed = Poll2();
+            fromFeed = PollTwice();
         }
         finally { File.WriteAllText(config, text); }
         File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA"), "203.0.113.10_810", "alertas.php"), "sin alertas\n");
@@ -80,7 +80,7 @@ public class MelmeNiaTests
         try
         {
             File.WriteAllText(config, text.Replace("<useDB>True</useDB>", "<useDB>False</useDB>"));
-            fromBadFeed = Poll2();
+            fromBadFeed = PollTwice();
         }
         finally { File.WriteAllText(config, text); }
         Assert.Equal(new[] { "BBVA sube 3%" }, fromDb);
@@ -91,7 +91,7 @@ public class MelmeNiaTests
     // Two polls of one poller, each on its own thread as the 5-minute loop starts them (a poll
     // ends by aborting its thread); gives the texts of the alerts raised, and the type of what a poll
     // throws.
-    static List<string> Poll2()
+    static List<string> PollTwice()
     {
         var texts = new List<string>();
         var alerts = new MelmeNia.MelmeNiaWebAlerts();

@@ -7,9 +7,10 @@ Imports RenveDex
 Imports SelbeNorOperatorManager
 Imports SelbeNorUserControls
 
-' 004's library controls for the larger host, each on a form under Xvfb; database rows go through
-' the SQL Server stand-in.
-Public Class LibraryControls2Tests
+' 004's data, news and account controls (data report, timeline, FX, index, ticker tree, account,
+' support grid, progress dialog, web block, tab), each on a form under Xvfb; database rows go
+' through the SQL Server stand-in.
+Public Class DataAndAccountControlsTests
     Private Shared Sub Run(sql As String)
         NortavikDataFunctions.ejecucion(sql)
     End Sub
