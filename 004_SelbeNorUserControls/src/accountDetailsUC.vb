@@ -25,7 +25,7 @@ Public Class accountDetailsUC
         setProperty(Me.labResultWithComisions, txt, Format(cartera.getMoneyWithComisions, "#,##0.00"))
     End Sub
 
-    Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub accountDetailsUC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 End Class

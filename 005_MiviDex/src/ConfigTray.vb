@@ -61,7 +61,7 @@ Public Class ConfigTray
         Me.Hide()
     End Sub
 
-    Private Sub panHeader_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub ConfigTray_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         '// Set the boolean value to true if mouse is down.
         isMouseDown = True
 
@@ -71,7 +71,7 @@ Public Class ConfigTray
 
     End Sub
 
-    Private Sub panHeader_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub ConfigTray_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If isMouseDown Then
             '// Get the current values of Y and X.
             Dim cur_y_coordinate As Integer = Me.Top + e.Location.Y - MouseDownY
@@ -88,7 +88,7 @@ Public Class ConfigTray
 
     End Sub
 
-    Private Sub panHeader_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub ConfigTray_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         isMouseDown = False '// Set the boolean value to false on mouse up.
     End Sub
 
@@ -96,7 +96,7 @@ Public Class ConfigTray
     ''' The header panel sits at X=-520, so it keeps its own press point. Both handler pairs share
     ''' isMouseDown.
     ''' </summary>
-    Private Sub panHeader_MouseDown_2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseDown
+    Private Sub panHeader_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseDown
         '// Set the boolean value to true if mouse is down.
         isMouseDown = True
 
@@ -105,7 +105,7 @@ Public Class ConfigTray
         MouseDownY = e.Location.Y
     End Sub
 
-    Private Sub panHeader_MouseMove_2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseMove
+    Private Sub panHeader_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseMove
         If isMouseDown Then
             '// Get the current values of Y and X.
             Dim cur_y_coordinate As Integer = Me.Top + e.Location.Y - MouseDownY
@@ -117,7 +117,7 @@ Public Class ConfigTray
         End If
     End Sub
 
-    Private Sub panHeader_MouseUp_2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseUp
+    Private Sub panHeader_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseUp
         isMouseDown = False '// Set the boolean value to false on mouse up.
     End Sub
 End Class

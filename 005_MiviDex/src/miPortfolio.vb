@@ -110,53 +110,52 @@ Public Class miPortfolio
     Private Sub fillDataActual()
         portActual.fillGrid(p.getComponents(DateTime.MinValue, p.getOperations.Tables(0), Me.mon.getHtQuotes))
     End Sub
-    Private Sub Panel1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub miPortfolio_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         moveForm = True
         iniX = e.Location.X
         iniY = e.Location.Y
     End Sub
 
-    Private Sub Panel1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub miPortfolio_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If moveForm Then
 
-            ' tx is the new Top and ty the new Left. The form moves by the cursor's shift from the
-            ' grab point. For example, Top 100, grabbed at Y 10, cursor now at Y 25 gives Top 115.
-            ' A move past the screen's top or left edge is dropped.
-            Dim tx As Integer = Me.Top + e.Location.Y - iniY
+            ' The form moves by the cursor's shift from the grab point. For example, Top 100, grabbed at
+            ' Y 10, cursor now at Y 25 gives Top 115. A move past the screen's top or left edge is dropped.
+            Dim newTop As Integer = Me.Top + e.Location.Y - iniY
 
-            Dim ty As Integer = Me.Left + e.Location.X - iniX
+            Dim newLeft As Integer = Me.Left + e.Location.X - iniX
 
-            If (ty >= 0) Then Me.Left = ty
-            If (tx >= 0) Then Me.Top = tx
+            If (newLeft >= 0) Then Me.Left = newLeft
+            If (newTop >= 0) Then Me.Top = newTop
 
         End If
     End Sub
 
-    Private Sub Panel1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub miPortfolio_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         moveForm = False
     End Sub
 
-    Private Sub Panel1_MouseDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseDown
+    Private Sub panHeader_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseDown
         moveForm = True
         iniX = e.Location.X
         iniY = e.Location.Y
     End Sub
 
-    Private Sub Panel1_MouseMove1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseMove
+    Private Sub panHeader_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseMove
         If moveForm Then
 
             ' Same drag as the form-level handler, with offsets taken relative to the header.
-            Dim tx As Integer = Me.Top + e.Location.Y - iniY
+            Dim newTop As Integer = Me.Top + e.Location.Y - iniY
 
-            Dim ty As Integer = Me.Left + e.Location.X - iniX
+            Dim newLeft As Integer = Me.Left + e.Location.X - iniX
 
-            If (ty >= 0) Then Me.Left = ty
-            If (tx >= 0) Then Me.Top = tx
+            If (newLeft >= 0) Then Me.Left = newLeft
+            If (newTop >= 0) Then Me.Top = newTop
 
         End If
     End Sub
 
-    Private Sub Panel1_MouseUp1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseUp
+    Private Sub panHeader_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panHeader.MouseUp
         moveForm = False
     End Sub
 

@@ -22,8 +22,8 @@ Public Class Form1
 
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
         For Each file As String In System.IO.Directory.GetFiles(dir)
-            Dim lineReaderFileNAme As String() = file.Split("\"c, "/"c)
-            Dim fileName As String = lineReaderFileNAme(lineReaderFileNAme.Length - 1)
+            Dim pathParts As String() = file.Split("\"c, "/"c)
+            Dim fileName As String = pathParts(pathParts.Length - 1)
             ' The prefix match is case-sensitive: "newApp.exe" becomes "App.exe", but "NewApp.exe"
             ' is skipped.
             If fileName.Length >= 3 AndAlso fileName.Substring(0, 3) = "new" Then

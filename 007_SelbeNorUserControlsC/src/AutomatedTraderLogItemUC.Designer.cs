@@ -91,7 +91,7 @@ namespace SelbeNorUserControlsC
             this.tickerLabel.Size = new System.Drawing.Size(43, 17);
             this.tickerLabel.TabIndex = 10;
             this.tickerLabel.Text = "13:34";
-            this.tickerLabel.Click += new System.EventHandler(this.label8_Click);
+            this.tickerLabel.Click += new System.EventHandler(this.tickerLabel_Click);
             // 
             // volumeLabel
             // 

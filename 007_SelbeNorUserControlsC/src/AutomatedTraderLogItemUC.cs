@@ -28,7 +28,7 @@ namespace SelbeNorUserControlsC
             actionLabel.Text = volumeLabel.Text = string.Empty;
         }
 
-        private void label8_Click(object sender, EventArgs e)
+        private void tickerLabel_Click(object sender, EventArgs e)
         {
 
         }

@@ -11,18 +11,18 @@ namespace SelbeNorUserControlsC
 	public class frmLog : System.Windows.Forms.Form
 	{
 		private System.ComponentModel.Container components = null;
-		private System.Data.DataTable makeDT;
+		private System.Data.DataTable logTable;
 		/// <summary>
 		/// The log control is created with the form but added only on Load, and only when a table
 		/// was supplied.
 		/// </summary>
-		private AutomatedTraderLogUC AutoTraderLog1 = new AutomatedTraderLogUC();
+		private AutomatedTraderLogUC logView = new AutomatedTraderLogUC();
 		public frmLog(System.Data.DataTable dt)
 		{
 			InitializeComponent();
 
 			// Stored here and used at Load, after the constructor returns.
-			makeDT = dt;
+			logTable = dt;
 		}
 
 		/// <summary>
@@ -71,11 +71,11 @@ namespace SelbeNorUserControlsC
 		private void frmLog_Load(object sender, System.EventArgs e)
 		{
 			// With a null table the form opens empty.
-			if (makeDT != null)
+			if (logTable != null)
 			{
-				AutoTraderLog1.fill(makeDT);
+				logView.fill(logTable);
 	
-				this.Controls.Add(AutoTraderLog1);
+				this.Controls.Add(logView);
 			}
 		}
 	}

@@ -28,7 +28,7 @@ namespace SelbeNorUserControlsC
         public System.Data.DataTable results;
         public simulationResultsByDate()
         {
-            this.Load += new System.EventHandler(this.UserControl1_Load);
+            this.Load += new System.EventHandler(this.simulationResultsByDate_Load);
             InitializeComponent();
         }
         

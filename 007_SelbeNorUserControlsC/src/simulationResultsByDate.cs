@@ -35,7 +35,7 @@ System.Collections;
 
 
 
-        private void UserControl1_Load(object sender, EventArgs e)
+        private void simulationResultsByDate_Load(object sender, EventArgs e)
         {
             cmbYield.Items.Add("YIELD (absoluto)");
             cmbYield.Items.Add("YIELD (anual)");
