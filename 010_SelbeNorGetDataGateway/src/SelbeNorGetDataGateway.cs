@@ -53,8 +53,8 @@ namespace SelbeNorGetDataGateway
                         // The casts require the columns to come back as smallint. Any other type
                         // throws InvalidCastException, which is handled as if the fetch had
                         // failed.
-                        Int16 c = (Int16)dtInfo.Rows[0]["countryId"];
-                        Int16 i = (Int16)dtInfo.Rows[0]["instrument"];
+                        Int16 countryId = (Int16)dtInfo.Rows[0]["countryId"];
+                        Int16 instrumentId = (Int16)dtInfo.Rows[0]["instrument"];
 
                         // Cleared before every fetch so the loop condition can detect that no
                         // price has arrived yet. volume, date and priceAsk are not cleared and can
@@ -63,38 +63,38 @@ namespace SelbeNorGetDataGateway
                         change = "";
                         open ="";
                             
-                        int cant = 0;
+                        int attempts = 0;
 
                         // Retries only while price is still exactly "". A null or "N/A" result
                         // ends the loop at once, so at most three fetches run per call.
-                        while (price == "" && cant < 3) // ciclo para traer los datos, en caso de fallar sigue ciclando, maximo intentos es 3
+                        while (price == "" && attempts < 3) // ciclo para traer los datos, en caso de fallar sigue ciclando, maximo intentos es 3
                         {
                             // Both fields are set here, inside the loop, so they keep their
                             // earlier values if the row lookup or the casts fail and execution
                             // jumps to the catch.
-                            instrument = i;
-                            country = c;
+                            instrument = instrumentId;
+                            country = countryId;
                             // When the instrument or country code has no case, price stays "" and
                             // all three passes do nothing, which ends in the stored-price
                             // fallback.
-                            switch (i)
+                            switch (instrumentId)
                             {
                                 case 1: // acciones
-                                    switch (c)
+                                    switch (countryId)
                                     {
                                         case 1: //yhahoo 
 
-                                            PrileLia.yahoo obj = new PrileLia.yahoo();
-                                            obj.getData(ticker, isDr.ToString());
-                                            price = Convert.ToString(obj.getPrice(isDr.ToString()));
-                                            volume = Convert.ToString(obj.getVolume(isDr.ToString()));
-                                            change = Convert.ToString(obj.getChange(isDr.ToString()));
-                                            open = Convert.ToString(obj.getOpen(isDr.ToString()));
+                                            PrileLia.yahoo yahooSource = new PrileLia.yahoo();
+                                            yahooSource.getData(ticker, isDr.ToString());
+                                            price = Convert.ToString(yahooSource.getPrice(isDr.ToString()));
+                                            volume = Convert.ToString(yahooSource.getVolume(isDr.ToString()));
+                                            change = Convert.ToString(yahooSource.getChange(isDr.ToString()));
+                                            open = Convert.ToString(yahooSource.getOpen(isDr.ToString()));
                                             // The date has no zero padding, for example 2024-3-5,
                                             // and this is the format given to
                                             // insertIntraDayReturn.
                                             date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;
-                                            obj = null;
+                                            yahooSource = null;
                                             break;
 
                                         case 2: // intraday la nacion
@@ -137,7 +137,7 @@ namespace SelbeNorGetDataGateway
                                     break;
                                 case 4: // bonos bloomberg y ambito
 
-                                    if (c == 1) // bloomber
+                                    if (countryId == 1) // bloomber
                                     {
                                         PrileLia.Bloomberg objBB = new PrileLia.Bloomberg();
                                         objBB.getDataRates(isDr.ToString());
@@ -187,14 +187,14 @@ namespace SelbeNorGetDataGateway
                                 // This branch never sets date, so a country-risk quote is saved
                                 // with whatever date an earlier call left behind.
                                 case 7: //riesgo pais
-                                    PrileLia.ambito objRiePJ = new PrileLia.ambito();
-                                    objRiePJ.getDataRiesgoPais(isDr.ToString());
-                                    price = (objRiePJ.getPrice(ticker, isDr.ToString())).ToString();
-                                    change = (objRiePJ.getChange(ticker, isDr.ToString()));
-                                    objRiePJ = null;
+                                    PrileLia.ambito riesgoPaisSource = new PrileLia.ambito();
+                                    riesgoPaisSource.getDataRiesgoPais(isDr.ToString());
+                                    price = (riesgoPaisSource.getPrice(ticker, isDr.ToString())).ToString();
+                                    change = (riesgoPaisSource.getChange(ticker, isDr.ToString()));
+                                    riesgoPaisSource = null;
                                     break;
                             }
-                            cant++;
+                            attempts++;
                         }//fin ciclo while
                         // A price counts as usable only when it is neither empty, "N/A" nor null,
                         // and the ticker is not empty. Otherwise the last stored intraday price
