@@ -6,20 +6,19 @@ Partial Public Class Stats
     ''' untouched.
     ''' </summary>
     Shared Sub getCovariance(ByVal dtReturns1 As DataTable, ByVal dtReturns2 As DataTable, ByRef corr As covarianceStructure)
-        Dim colName As String = "ret"
         Dim retMean1 As Double = 0
         Dim retMean2 As Double = 0
-        Dim Isum As Integer = 0
-        Dim Jsum As Integer = 0
+        Dim endRow1 As Integer = 0
+        Dim endRow2 As Integer = 0
         Dim t0Stock, t0Benchmark As Integer
         If dtReturns1.Rows.Count > 0 And dtReturns2.Rows.Count > 0 Then
             AlignRows(dtReturns1, dtReturns2, t0Stock, t0Benchmark, corr)
             corr.startIndex1 = t0Stock
             corr.startIndex2 = t0Benchmark
-            ' Isum and Jsum start at 0 and come back as the rows where counting stopped; they
+            ' endRow1 and endRow2 start at 0 and come back as the rows where counting stopped; they
             ' bound the ranges used next.
-            CountReturnTransitions(dtReturns1, dtReturns2, corr, Isum, Jsum)
-            ComputeCovarianceSums(dtReturns1, dtReturns2, corr, t0Stock, t0Benchmark, Isum, Jsum)
+            CountReturnTransitions(dtReturns1, dtReturns2, corr, endRow1, endRow2)
+            ComputeCovarianceSums(dtReturns1, dtReturns2, corr, t0Stock, t0Benchmark, endRow1, endRow2)
         End If
     End Sub
     ''' <summary>
@@ -56,11 +55,11 @@ Partial Public Class Stats
     End Sub
     Private Shared Sub CountReturnTransitions(ByRef x As DataTable, ByRef y As DataTable, ByVal corr As covarianceStructure, ByRef i As Integer, ByRef j As Integer)
         If Not x.Columns.Contains("ret") Then
-            Dim retx = x.Columns.Add("ret")
+            x.Columns.Add("ret")
         End If
         If Not y Is Nothing Then
             If Not y.Columns.Contains("ret") Then
-                Dim rety = y.Columns.Add("ret")
+                y.Columns.Add("ret")
             End If
         End If
         corr.matrixSubas(0, 0) = 0
@@ -103,26 +102,26 @@ Partial Public Class Stats
         End While
     End Sub
     Private Shared Sub ComputeCovarianceSums(ByRef x As DataTable, ByRef y As DataTable, ByRef corr As covarianceStructure, ByVal t0Stock As Integer, ByVal t0Benchmark As Integer, ByVal rows1 As Integer, ByVal rows2 As Integer)
-        Dim mid1 As Double
+        Dim mean1 As Double
         Dim std1 As Double
-        Dim mid2 As Double
+        Dim mean2 As Double
         Dim std2 As Double
         Dim colName As String = "ret"
         ' Only series 1's mean and deviation are reused, keyed by start row, end bound and column;
         ' the benchmark's are always recomputed.
         If memoryCovariance.startIndex1 = t0Stock And memoryCovariance.indice1 = rows1 And memoryCovariance.value = colName Then
-            mid1 = memoryCovariance.mean1
+            mean1 = memoryCovariance.mean1
             std1 = memoryCovariance.stDev1
         Else
-            mid1 = getMean(x, t0Stock, rows1 - 1, colName)
+            mean1 = getMean(x, t0Stock, rows1 - 1, colName)
             std1 = getStDev(x, t0Stock, rows1 - 1, colName)
         End If
         If Not y Is Nothing Then
-            mid2 = getMean(y, t0Benchmark, rows2 - 1, colName)
+            mean2 = getMean(y, t0Benchmark, rows2 - 1, colName)
             std2 = getStDev(y, t0Benchmark, rows2 - 1, colName)
         End If
         memoryCovariance.indice1 = rows1
-        memoryCovariance.mean1 = mid1
+        memoryCovariance.mean1 = mean1
         memoryCovariance.startIndex1 = t0Stock
         memoryCovariance.stDev1 = std1
         memoryCovariance.value = colName
@@ -130,23 +129,23 @@ Partial Public Class Stats
         Dim j1 = t0Benchmark
         Dim dataCount1 As Integer = 0
         Dim dataCount2 As Integer = 0
-        Dim val As Double = 0
-        Dim val2 As Double = 0
-        Dim val3 As Double = 0
+        Dim covarianceSum As Double = 0
+        Dim indexShortfallSquares As Double = 0
+        Dim valueShortfallSquares As Double = 0
         While x.Rows.Count > i1 And (y Is Nothing OrElse y.Rows.Count > j1)
             If Not y Is Nothing Then
                 ' Pairs with either return missing are skipped, so dataCount1 can be below the
                 ' rows visited.
                 If Not IsDBNull(x.Rows(i1).Item(colName)) And Not IsDBNull(y.Rows(j1).Item(colName)) Then
-                    val += (x.Rows(i1).Item(colName) - mid1) * (y.Rows(j1).Item(colName) - mid2)
+                    covarianceSum += (x.Rows(i1).Item(colName) - mean1) * (y.Rows(j1).Item(colName) - mean2)
                     ' Only underperformance counts: 0.01 against 0.03 adds 0.0004, while beating
                     ' the benchmark adds 0.
-                    val2 += Math.Min(x.Rows(i1).Item(colName) - y.Rows(j1).Item(colName), 0) ^ 2
+                    indexShortfallSquares += Math.Min(x.Rows(i1).Item(colName) - y.Rows(j1).Item(colName), 0) ^ 2
                     dataCount1 += 1
                 End If
             End If
             If Not IsDBNull(x.Rows(i1).Item(colName)) Then
-                val3 += Math.Min(x.Rows(i1).Item(colName) - corr.benchMarkValue, 0) ^ 2
+                valueShortfallSquares += Math.Min(x.Rows(i1).Item(colName) - corr.benchMarkValue, 0) ^ 2
                 dataCount2 += 1
             End If
             i1 += 1
@@ -157,13 +156,13 @@ Partial Public Class Stats
         corr.endIndex2 = j1 - 1
         If dataCount1 > 0 Then
             ' Divides by n, not n - 1.
-            corr.covariance = val / dataCount1
+            corr.covariance = covarianceSum / dataCount1
             ' A zero deviation gives Infinity or NaN here rather than an exception.
             corr.correlation = corr.covariance / (std1 * std2)
-            corr.semideviationBenchMarkIndex = Math.Sqrt(val2 * (1 / dataCount1))
+            corr.semideviationBenchMarkIndex = Math.Sqrt(indexShortfallSquares * (1 / dataCount1))
         End If
         If dataCount2 > 0 Then
-            corr.semideviationBenchMarkValue = Math.Sqrt(val3 * (1 / dataCount2))
+            corr.semideviationBenchMarkValue = Math.Sqrt(valueShortfallSquares * (1 / dataCount2))
         End If
 
     End Sub

@@ -172,17 +172,17 @@ Public Class YahooDataSource
             Dim i As Integer
             Dim j As Integer
             Dim k As Integer
-            Dim iiif As Integer
+            Dim markerPos As Integer
             k = nortavikHttpDataUtils.getPosLabel(data, EncodedStrings.DecodeString(1589973173), 1)
             ' Substring(k, 300) throws when fewer than 300 characters follow k; the Catch then
             ' returns 0. When the marker occurs inside that window, the fixed prefix string is
             ' put in front of the number before conversion.
-            iiif = InStr(1, data.Substring(k, 300), EncodedStrings.DecodeString(1589973063))
+            markerPos = InStr(1, data.Substring(k, 300), EncodedStrings.DecodeString(1589973063))
             j = InStr(k, data, EncodedStrings.DecodeString(1589983497))
             i = InStr(j, data, EncodedStrings.DecodeString(1589983489))
             ' The length i - j - 2 stops two characters before the end marker, one less than
             ' the other getters take.
-            getChange = IIf(iiif > 0, EncodedStrings.DecodeString(1589985141), String.Empty) & data.Substring(j, i - j - 2).Replace(EncodedStrings.DecodeString(1589981564), Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+            getChange = IIf(markerPos > 0, EncodedStrings.DecodeString(1589985141), String.Empty) & data.Substring(j, i - j - 2).Replace(EncodedStrings.DecodeString(1589981564), Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
         Catch
             Return 0
         End Try
