@@ -144,23 +144,23 @@ Public Class CovarianceUC
     End Sub
 
     Private Sub cmdCalcularStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCalcularStats.Click
-        Dim _dr As covarianceStructure
+        Dim statsRange As covarianceStructure
         Dim _elStock As stock
 
-        _dr = New covarianceStructure
+        statsRange = New covarianceStructure
 
-        _dr.startDate = Me.txtFechaStartStats.Text
-        _dr.endDate = Me.txtFechaEndStats.Text
+        statsRange.startDate = Me.txtFechaStartStats.Text
+        statsRange.endDate = Me.txtFechaEndStats.Text
         _elStock = New stock(0)
         _elStock.ticker = Me.tickerStats.ticker.Text
-        Me.labSemidesviacion0.Text = _elStock.getSemiDesviacion0(_dr)
+        Me.labSemidesviacion0.Text = _elStock.getSemiDesviacion0(statsRange)
 
-        ' The benchmark is set after the zero-based semideviation. Because _dr is reused, the
+        ' The benchmark is set after the zero-based semideviation. Because statsRange is reused, the
         ' market semideviation and getStDev both see it.
-        _dr.benchMarkIndex = Me.tickerIndex.ticker.Text
-        Me.labSemidesviacionMarket.Text = _elStock.getSemiDesviacionMarket(_dr)
+        statsRange.benchMarkIndex = Me.tickerIndex.ticker.Text
+        Me.labSemidesviacionMarket.Text = _elStock.getSemiDesviacionMarket(statsRange)
 
-        Me.labStdDev.Text = _elStock.getStDev(_dr)
+        Me.labStdDev.Text = _elStock.getStDev(statsRange)
     End Sub
 
 

@@ -4,10 +4,10 @@ Public Class EquationConstructorObjectSerializable
 
     Public typename As String
     Public Function getControl() As Object
-        Dim g As System.Reflection.Assembly
+        Dim typeAssembly As System.Reflection.Assembly
         ' Unqualified type names resolve only in this assembly or mscorlib.
-        g = System.Reflection.Assembly.GetAssembly(System.Type.GetType(typename))
-        Return g.CreateInstance(typename, True, Reflection.BindingFlags.CreateInstance, Nothing, getParams, Nothing, Nothing)
+        typeAssembly = System.Reflection.Assembly.GetAssembly(System.Type.GetType(typename))
+        Return typeAssembly.CreateInstance(typename, True, Reflection.BindingFlags.CreateInstance, Nothing, getParams, Nothing, Nothing)
     End Function
 
     ''' <summary>

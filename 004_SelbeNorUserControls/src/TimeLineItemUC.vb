@@ -123,7 +123,7 @@ Public Class TimeLineItemUC
     ''' </summary>
     Public Sub cerrar(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'seleciono el origen
-        Me.selectorigin(sender.tag)
+        Me.removeNewsById(sender.tag)
 
         'reordeno los objetos
         Me.fill()
@@ -131,7 +131,7 @@ Public Class TimeLineItemUC
         RaiseEvent removeNews(sender.tag)
     End Sub
 
-    Private Sub selectorigin(ByVal id As Object)
+    Private Sub removeNewsById(ByVal id As Object)
         Dim noticia As timeLineItem
         ' Exit For is needed because removing from the ArrayList during For Each would make the
         ' next iteration throw. Only the first item with a matching id is removed.

@@ -25,13 +25,13 @@ Public Class ForexReturnsUC
     End Sub
 
     Private Sub BarTickers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles BarTickers.DragDrop
-        Dim tbox2 As SelbeNorUserControls.buttonToolbox = CType(e.Data.GetData(GetType(toolboxItemUC)).buttonType, SelbeNorUserControls.buttonToolbox)
+        Dim droppedButton As SelbeNorUserControls.buttonToolbox = CType(e.Data.GetData(GetType(toolboxItemUC)).buttonType, SelbeNorUserControls.buttonToolbox)
 
         Dim symbol As String = String.Empty
         Dim fxId As Integer = 0
         Dim title As String = String.Empty
 
-        Select Case tbox2
+        Select Case droppedButton
             Case SelbeNorUserControls.buttonToolbox.ema
                 'consutlar la periodicidad del sma
                 title = InputBox("Introduce periodo de tiempo en número de barras")
@@ -42,7 +42,7 @@ Public Class ForexReturnsUC
                 symbol = "SMA"
             Case Else
                 ' Any button other than EMA and SMA is treated as a currency pair here.
-                fxId = tbox2
+                fxId = droppedButton
         End Select
 
         If symbol <> String.Empty Then

@@ -238,9 +238,9 @@ Public Class panelStocksUC
 
     Private Sub agregar(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAgregar.Click
         ' The ticker is uppercased, and empty input is ignored.
-        Dim __ticker As String = UCase(Me.TickerSelectionUC1.ticker.Text)
-        If __ticker <> String.Empty Then
-            addTicker(__ticker)
+        Dim ticker As String = UCase(Me.TickerSelectionUC1.ticker.Text)
+        If ticker <> String.Empty Then
+            addTicker(ticker)
         End If
 
 
@@ -306,7 +306,7 @@ Public Class panelStocksUC
         Me.BackColor = Color.Transparent
     End Sub
 
-    Private Sub filPanStocks2(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdListado.Click
+    Private Sub cmdListado_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdListado.Click
         panStocks.Controls.Clear()
         ' The type is only applied to items created afterwards or on reDraw. filPanStocks does not
         ' reconfigure existing items.
@@ -318,7 +318,7 @@ Public Class panelStocksUC
 
     End Sub
 
-    Private Sub filPanStocks1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDetalles.Click
+    Private Sub cmdDetalles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDetalles.Click
         panStocks.Controls.Clear()
         type = panelStockItemType.detail
         colsPerRow = 6

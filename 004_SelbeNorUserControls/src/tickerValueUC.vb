@@ -30,7 +30,7 @@ Public Class TickerValueUC
         labTicker.Text = ticker
         labValue.Text = value
         ' Rebuild the parameter rows first; setParameters can only fill rows that already exist.
-        tickerValueUC_Load(value)
+        buildParameterRows(value)
 
         setParameters(parameters)
 
@@ -99,13 +99,13 @@ Public Class TickerValueUC
         labValue.Text = UCase(name)
 
 
-        tickerValueUC_Load(name)
+        buildParameterRows(name)
 
     End Sub
     ''' <summary>
     ''' Overload of the Load handler, told apart only by its String parameter.
     ''' </summary>
-    Private Sub tickerValueUC_Load(ByVal name As String)
+    Private Sub buildParameterRows(ByVal name As String)
 
         'Construye el formulario de parametros que pertenecen a la variable seleccionada
         Dim tick As Object = getClassFromTickerValueType()
