@@ -40,27 +40,27 @@ Public Class Markowitz
     ''' calls.
     ''' </summary>
     Public Shared Sub iterar(ByRef covar(,) As Double, ByVal medias As Double(), ByRef mat(,) As Double, ByRef vec() As Double, ByVal n As Integer, ByVal nActual As Integer, ByVal i As Integer, ByRef dt As DataTable, ByVal suma As Integer, ByRef min As Double, ByRef max As Double, ByRef condicionesMayor As Hashtable, ByRef condicionesMenor As Hashtable)
-        Dim max0 As Integer
+        Dim weight As Integer
 
-        Dim max1, min1 As Double
-        max1 = 0
-        min1 = 0
+        Dim lowerBound, upperBound As Double
+        lowerBound = 0
+        upperBound = 0
         ' A bound of 0 means unbounded. condicionesMayor gives the lower bound and
         ' condicionesMenor the upper.
         If condicionesMayor.Contains("KEY_PREFIX" & nActual) Then
-            max1 = CDbl(condicionesMayor("KEY_PREFIX" & nActual))
+            lowerBound = CDbl(condicionesMayor("KEY_PREFIX" & nActual))
         End If
         If condicionesMenor.Contains("KEY_PREFIX" & nActual) Then
-            min1 = CDbl(condicionesMenor("KEY_PREFIX" & nActual))
+            upperBound = CDbl(condicionesMenor("KEY_PREFIX" & nActual))
         End If
         Dim idx As Integer
         ' Weights step by 5, from 0 up to 5 × (20 - i).
         For idx = i To 20
             ' The last weight is set only when the running sum is exactly 100.
             If (nActual = 1 And suma = 100) OrElse nActual <> 1 Then
-                If (max0 <= min1 Or min1 = 0) And (max0 >= max1 Or max1 = 0) Then
+                If (weight <= upperBound Or upperBound = 0) And (weight >= lowerBound Or lowerBound = 0) Then
 
-                    vec(n - nActual) = max0
+                    vec(n - nActual) = weight
 
                     ' Fills row n - nActual from column 0 to the diagonal with weight × weight ×
                     ' covariance, off-diagonal cells twice, as each stands for both cross terms.
@@ -73,7 +73,7 @@ Public Class Markowitz
                 End If
             End If
             suma += 5
-            max0 += 5
+            weight += 5
         Next
         ' Runs once per last-level call, on whatever weights vec then holds.
         If nActual = 1 Then

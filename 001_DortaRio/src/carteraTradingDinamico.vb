@@ -238,18 +238,13 @@ Public Class CarteraTradingDinamico
 
         'bring it from db
         If tickers Is Nothing Then
-            Dim start As Long = DateTime.Now.Ticks
-
             Dim dt As DataTable = getMemoryReturnsFromSameTicker(st.ticker)
 
-            Dim finish As Long = DateTime.Now.Ticks
             If Not dt Is Nothing Then
                 st._returnsOnMemory = dt
             End If
 
-            start = DateTime.Now.Ticks
             st.precioCompra = st.getOpen(dateNow, 0, 0)
-            finish = DateTime.Now.Ticks
         Else
             ' With a tickers list, it must contain action.ticker, and the price is the adjclose of
             ' the first row of that ticker's returns.
@@ -532,9 +527,7 @@ Public Class CarteraTradingDinamico
         Return dt
     End Function
     Public Sub closeDay(ByVal dateNow As Date)
-        Dim watch As Long = DateTime.Now.Ticks
         Me.calculateResults(dateNow)
-        Dim watch2 As Long = DateTime.Now.Ticks
         ' The next day's commissions start from zero.
         Me.withoutComisions = 0
     End Sub

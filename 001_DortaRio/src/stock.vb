@@ -229,7 +229,6 @@ Public Class stock
     ''' </summary>
     Public Function getChange(ByVal dateNow As Date, ByVal lag As Integer, ByVal intraDay As Byte) As Double
         Dim lagRow As DataRow()
-        Dim t1 As Double = Date.Now.Ticks
         Dim plazoInferiorInt As Integer, plazoSuperiorInt As Integer
         Dim fechaOperar As Date = dateNow
         Dim lagValue As Double, lastValue As Double
@@ -539,34 +538,34 @@ Public Class stock
     Private Shared Function fillBinStructure(ByVal table As DataTable) As DataTable
         '    -5,-4,-3,-2,-1,1,2,3,4,5
         Dim rows = table.Select("", My.Resources.binFunctionTableBin)
-        Dim table2 As New DataTable
+        Dim binTable As New DataTable
 
-        Dim newColumn As DataColumn = table2.Columns.Add(My.Resources.binFunctionTableBin)
+        binTable.Columns.Add(My.Resources.binFunctionTableBin)
 
 
-        table2.Columns.Add(My.Resources.binFunctionTableCount)
+        binTable.Columns.Add(My.Resources.binFunctionTableCount)
         ' Integer.MinValue marks that no bin has been written yet, so the first sorted bin is
         ' taken as it is.
         Dim count As Integer = Integer.MinValue
         Dim j As Integer = 0
         While (j < rows.Length)
-            Dim row1 As DataRow = rows(j)
-            Dim row2 As DataRow = table2.NewRow
-            If count = Integer.MinValue Or row1(My.Resources.binFunctionTableBin) = count + 1 Then
-                row2(My.Resources.binFunctionTableBin) = row1(My.Resources.binFunctionTableBin)
-                row2(My.Resources.binFunctionTableCount) = row1(My.Resources.binFunctionTableCount)
-                count = CType(row1(My.Resources.binFunctionTableBin), Integer)
+            Dim sourceRow As DataRow = rows(j)
+            Dim binRow As DataRow = binTable.NewRow
+            If count = Integer.MinValue Or sourceRow(My.Resources.binFunctionTableBin) = count + 1 Then
+                binRow(My.Resources.binFunctionTableBin) = sourceRow(My.Resources.binFunctionTableBin)
+                binRow(My.Resources.binFunctionTableCount) = sourceRow(My.Resources.binFunctionTableCount)
+                count = CType(sourceRow(My.Resources.binFunctionTableBin), Integer)
                 j = j + 1
             Else
                 ' A gap: writes the next bin with count 0 without advancing j, so the same
                 ' source row is tested again.
-                row2(My.Resources.binFunctionTableBin) = count + 1
-                row2(My.Resources.binFunctionTableCount) = 0
+                binRow(My.Resources.binFunctionTableBin) = count + 1
+                binRow(My.Resources.binFunctionTableCount) = 0
                 count = count + 1
             End If
-            table2.Rows.Add(row2)
+            binTable.Rows.Add(binRow)
         End While
-        Return table2
+        Return binTable
     End Function
 #End Region
 
