@@ -388,18 +388,12 @@ Public Class NortavikOperation
         ' other operator runs CDbl or CBool on it and throws InvalidCastException.
         Dim v1 As String = "no data"
         Dim v2 As String = "no data"
-        Dim tini, tini2, tfin, tfin2 As Long
-        tini = Date.Now.Ticks
         If Not Me._operando1 Is Nothing Then
-
-            tini2 = Date.Now.Ticks
             v1 = Me.getValue(Me._operando1, Me._func1, Me._params1, environmentalParams, results)
-            tfin2 = Date.Now.Ticks
         End If
         If Not Me._operando2 Is Nothing Then
             v2 = Me.getValue(Me._operando2, Me._func2, _params2, environmentalParams, results)
         End If
-        Dim t0, t1 As Long
         Select Case Me._operador
             Case TEIOperadorOperacion.division
                 strRes = CDbl(v1) / CDbl(v2)
@@ -424,7 +418,6 @@ Public Class NortavikOperation
             Case TEIOperadorOperacion.evaluar
                 strRes = v1
             Case TEIOperadorOperacion.mayor
-                t0 = Date.Now.Ticks
                 If CDbl(v1) > CDbl(v2) Then
                     ' Assigning a Boolean to the String stores "True" or "False". IsNumeric
                     ' rejects those, so comparison results skip the numeric formatting below.
@@ -432,7 +425,6 @@ Public Class NortavikOperation
                 Else
                     strRes = False
                 End If
-                t1 = Date.Now.Ticks
                 If Not results Is Nothing Then
                     results.Add(Me.getDescription(1) & " : " & strRes.ToString)
                 End If
@@ -458,8 +450,6 @@ Public Class NortavikOperation
                     results.Add(Me.getDescription(1) & " : " & strRes.ToString)
                 End If
         End Select
-        Dim t2 As Long
-        t2 = Date.Now.Ticks
         ' The markers "no data", "N/A" and "N/E" and empty results are returned as they are,
         ' before any formatting.
         If strRes = "no data" Then Return "no data"
@@ -468,19 +458,11 @@ Public Class NortavikOperation
         ElseIf strRes = "N/A" Or strRes = "N/E" Then
             Return strRes
         Else
-            Dim t0_format, t1_format As Long
-            Dim strResult_fomat As String
-            t0 = Date.Now.Ticks
             If IsNumeric(strRes) Then
-                t0_format = Date.Now.Ticks
                 ' Two decimals with group separators: 1234.5 becomes "1,234.50", using the current
                 ' culture's separators.
-                strResult_fomat = Format(CDbl(strRes), "#,##0.00")
-                t1_format = Date.Now.Ticks
-
                 Return Format(CDbl(strRes), "#,##0.00")
             Else
-                Dim t2_format As Object = Date.Now.Ticks
                 Return strRes
             End If
         End If
