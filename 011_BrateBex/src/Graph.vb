@@ -84,8 +84,7 @@ Public Class Graph
         Return comienzo_X + (x / precioMaximo) * Xtotal
     End Function
     Private Shared Function getPriceLocation(ByVal x As Double) As Double
-        ' 170 here is comienzo_X.
-        Return ((x - 170) / Xtotal) * precioMaximo
+        Return ((x - comienzo_X) / Xtotal) * precioMaximo
     End Function
     Private Shared Function getCashFlowLocation(ByVal x As Double) As Integer
         Return ceroY - (x / cashflowMaximo) * Ytotal
@@ -247,7 +246,7 @@ Public Class Graph
 #End Region
 #Region "Dibujar Axis"
     Public Shared Function dibujarCuadricula(ByVal mostrarValores As Boolean, ByRef gr As Graphics)
-        Dim startX = 171
+        Dim startX = comienzo_X + 1
         While startX <= Fin_X
             ' yDescEjeY, a label position, also sets the 25-pixel major grid spacing, so changing
             ' it moves both. Starting at 171 leaves the axis column at 170 undrawn. Beige minor
@@ -266,7 +265,7 @@ Public Class Graph
             startX = startX + 1
         End While
 
-        Dim startY = 22
+        Dim startY = fin_Y + 1
         While startY <= comienzo_Y
             If (startY - fin_Y) Mod yDescEjeY = 0 Then
                 Dim myPen As New Pen(Drawing.Color.Black)
@@ -281,7 +280,7 @@ Public Class Graph
         End While
     End Function
     Public Shared Function dibujarValoresEjes(ByVal mostrarValores As Boolean, ByRef gr As Graphics)
-        Dim startX = 171
+        Dim startX = comienzo_X + 1
         While startX <= Fin_X
             ' Labels are placed every 50 pixels, from 220 to 670. Example: with precioMaximo 100
             ' the label at 220 reads 9.62.

@@ -27,7 +27,7 @@ Public Module dibujar
         Dim Graficos As Graphics = Graphics.FromImage(imagen)
         ' The grid goes down first so instruments, curves and axes drawn afterwards stay visible
         ' over it.
-        If cuadricula Then Dim sreturn = Graph.dibujarCuadricula(True, Graficos)
+        If cuadricula Then Graph.dibujarCuadricula(True, Graficos)
 
         dibujarCarteraEnImagen(Graficos, payoff)
         If cuadricula Then Graph.dibujarValoresEjes(True, Graficos)

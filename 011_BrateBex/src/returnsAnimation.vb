@@ -29,47 +29,47 @@ Public Class returnsAnimation
         Next
     End Sub
     Public Sub animateThread()
-        Dim temp As Bitmap
-        Dim img2 As Bitmap
+        Dim frame As Bitmap
+        Dim sourceImage As Bitmap
         Dim oldImg As Bitmap
-        Dim gr1 As Graphics
-        img2 = New Bitmap(Me.FileSource)
-        oldImg = img2.Clone
+        Dim frameGraphics As Graphics
+        sourceImage = New Bitmap(Me.FileSource)
+        oldImg = sourceImage.Clone
         Dim arrColor As ArrayList
-        gr1 = Graphics.FromImage(img2)
+        frameGraphics = Graphics.FromImage(sourceImage)
         arrColor = Me.findColors(oldImg)
         Dim ReturnIncrement = 2
         Dim size = 5
         ' A 400-pixel-wide image gives 200 frames with a 15 ms sleep each, at least 3 s.
-        For i As Integer = 1 To img2.Width / ReturnIncrement
+        For i As Integer = 1 To sourceImage.Width / ReturnIncrement
             ' A fresh copy is made on odd steps only. The next even step draws onto that same
             ' copy.
             If i Mod 2 = 1 Then
-                temp = img2.Clone
-                gr1 = Graphics.FromImage(temp)
+                frame = sourceImage.Clone
+                frameGraphics = Graphics.FromImage(frame)
             End If
-            Dim ide As Integer = 0
+            Dim colorIndex As Integer = 0
             For Each color As Object In arrColor
                 Dim x1, y1 As Integer
                 ' Even-indexed colours move left to right, odd ones right to left. At width 400
                 ' with i=10, x1 is 20 or 380.
-                If ide Mod 2 = 0 Then
+                If colorIndex Mod 2 = 0 Then
                     x1 = i * ReturnIncrement
                 Else
-                    x1 = (img2.Width / ReturnIncrement - i) * ReturnIncrement
+                    x1 = (sourceImage.Width / ReturnIncrement - i) * ReturnIncrement
                 End If
                 y1 = findPixelSame(oldImg, x1, color)
                 ' Zero means the colour was not found at x1, so nothing is drawn.
                 If y1 > 0 Then
-                    Dim pen1 As New Pen(img2.GetPixel(x1, y1))
-                    pen1.Width = 1
-                    gr1.DrawEllipse(pen1, x1, y1 - size, size * 2, size * 2)
-                    gr1.DrawLine(pen1, 0, y1, 1000, y1)
-                    gr1.DrawLine(pen1, x1 + size, 0, x1 + size, 1000)
+                    Dim markerPen As New Pen(sourceImage.GetPixel(x1, y1))
+                    markerPen.Width = 1
+                    frameGraphics.DrawEllipse(markerPen, x1, y1 - size, size * 2, size * 2)
+                    frameGraphics.DrawLine(markerPen, 0, y1, 1000, y1)
+                    frameGraphics.DrawLine(markerPen, x1 + size, 0, x1 + size, 1000)
                 End If
-                ide += 1
+                colorIndex += 1
             Next
-            RaiseEvent animateTic(temp)
+            RaiseEvent animateTic(frame)
             Thread.Sleep(15)
         Next
     End Sub
