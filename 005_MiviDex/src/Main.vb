@@ -43,7 +43,6 @@ Public Class Main
 
     Private Sub _keyUpEvent(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
-        Dim _value As Integer = 1
 
         If e.KeyCode = Keys.F1 Or e.KeyCode = Keys.F2 Or e.KeyCode = Keys.F3 Or e.KeyCode = Keys.F4 Or e.KeyCode = Keys.F5 Or e.KeyCode = Keys.F6 Or e.KeyCode = Keys.F7 Then
             ' Keys.F1 has key value 112, so subtracting 111 maps F1..F7 to 1..7, and the number
@@ -617,7 +616,7 @@ Public Class Main
 
     End Sub
 
-    Private Sub _configTery(sender As Object, e As EventArgs) Handles cmdConfig.Click
+    Private Sub cmdConfig_Click(sender As Object, e As EventArgs) Handles cmdConfig.Click
 
         Call _configTray()
 
@@ -643,11 +642,11 @@ Public Class Main
 
         cNortavikAsistente.setMessage("Bienvenidos al simulador Nortavik.")
 
-        Dim _thre1 As New Threading.Thread(AddressOf _simulation)
+        Dim simulationThread As New Threading.Thread(AddressOf _simulation)
 
-        _thre1.Name = "asdadda"
+        simulationThread.Name = "asdadda"
 
-        _thre1.Start()
+        simulationThread.Start()
 
 
     End Sub
@@ -658,11 +657,11 @@ Public Class Main
 
         cNortavikAsistente.Show()
 
-        Dim th1 As New Threading.Thread(AddressOf _llamadaTh)
+        Dim assistantThread As New Threading.Thread(AddressOf _llamadaTh)
 
-        th1.Name = "asdadda"
+        assistantThread.Name = "asdadda"
 
-        th1.Start()
+        assistantThread.Start()
 
     End Sub
 

@@ -21,7 +21,7 @@ Public Class miPortfolio
 
 
 #Region "PrivateMEthods"
-    Private Sub Me_load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub miPortfolio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' mon must be set before fillDataActual, which reads its quotes.
         Me.mon = miFabrica.getMonitor()
         Me.TopMost = True
