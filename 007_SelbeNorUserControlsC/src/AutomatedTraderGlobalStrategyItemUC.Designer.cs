@@ -117,7 +117,7 @@ namespace SelbeNorUserControlsC
             this.deleteButton.Size = new System.Drawing.Size(22, 20);
             this.deleteButton.TabIndex = 79;
             this.deleteButton.UseVisualStyleBackColor = true;
-            this.deleteButton.Click += new System.EventHandler(this.btnDelete_Click);
+            this.deleteButton.Click += new System.EventHandler(this.deleteButton_Click);
             // 
             // lblTamano
             // 

@@ -165,7 +165,7 @@ namespace SelbeNorUserControlsC
             return ret;
         }
 
-        private void btnDelete_Click(object sender, EventArgs e)
+        private void deleteButton_Click(object sender, EventArgs e)
         {
             deleteEvent(id);
         }

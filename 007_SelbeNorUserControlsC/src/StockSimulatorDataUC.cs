@@ -151,17 +151,17 @@ System.Collections;
 
         private void configLimitYearTotalReturnDates(stock _stock, int index)
         {
-            string date1 = "2011";
-            panelTickers.Controls.Add(getCover(ref Label20, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
-            panelTickers.Controls.Add(getCover(ref lblYearReturn, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, date1), index));
+            string year = "2011";
+            panelTickers.Controls.Add(getCover(ref Label20, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, year), index));
+            panelTickers.Controls.Add(getCover(ref lblYearReturn, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, year), index));
 
-            date1 = "2012";
-            panelTickers.Controls.Add(getCover(ref Label22, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
-            panelTickers.Controls.Add(getCover(ref Label21, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, date1), index));
+            year = "2012";
+            panelTickers.Controls.Add(getCover(ref Label22, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, year), index));
+            panelTickers.Controls.Add(getCover(ref Label21, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, year), index));
 
-            date1 = "2013";
-            panelTickers.Controls.Add(getCover(ref Label24, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, date1), index));
-            panelTickers.Controls.Add(getCover(ref Label23, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, date1), index));
+            year = "2013";
+            panelTickers.Controls.Add(getCover(ref Label24, RenveDex.StockSimulatorDAL.getMinDateDataByTicker(_stock.ticker, year), index));
+            panelTickers.Controls.Add(getCover(ref Label23, RenveDex.StockSimulatorDAL.getMaxDateDataByTicker(_stock.ticker, year), index));
         }
         #endregion
     }

@@ -238,7 +238,7 @@ namespace SelbeNorUserControlsC
             this.panelReturns.Name = "panelReturns";
             this.panelReturns.Size = new System.Drawing.Size(584, 318);
             this.panelReturns.TabIndex = 78;
-            this.panelReturns.Paint += new System.Windows.Forms.PaintEventHandler(this.panelResults_Paint);
+            this.panelReturns.Paint += new System.Windows.Forms.PaintEventHandler(this.panelReturns_Paint);
             // 
             // cmbYield
             // 

@@ -22,7 +22,7 @@ System.Collections;
         /// <summary>
         /// Left empty; the day grid is built from child labels rather than painted.
         /// </summary>
-        private void panelResults_Paint(object sender, PaintEventArgs e)
+        private void panelReturns_Paint(object sender, PaintEventArgs e)
         {
 
         }
