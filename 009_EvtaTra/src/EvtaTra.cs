@@ -255,8 +255,7 @@ namespace EvtaTra
                     return cartera.actualShort.ToString();
                 case "saldoOperativoDoDos":
                     {
-                        double dineroDisponible = cartera.getMoney();
-                        return dineroDisponible.ToString();
+                        return cartera.getMoney().ToString();
                     }
                 case "errorsOnThreads":
                     {
@@ -291,8 +290,7 @@ namespace EvtaTra
                     }
                 case "averageShort":
                     {
-                        double averageShort = this.cartera.getAverageShortDolars();
-                        return averageShort.ToString();
+                        return this.cartera.getAverageShortDolars().ToString();
                     }
                 case "averageLong":
                     {
