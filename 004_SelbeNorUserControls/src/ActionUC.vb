@@ -46,7 +46,7 @@ Public Class ActionUC
         ' Converts the type name with getTypeByString, then uses the typed overload.
         setValues(ticker, cant, comision, alertParam, SelbeNorOperatorManager.NortavikAction.getTypeByString(_type), actionOper)
     End Sub
-    Private Sub picAction_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panMove.Paint
+    Private Sub panMove_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panMove.Paint
     End Sub
 
     ''' <summary>
@@ -136,7 +136,7 @@ Public Class ActionUC
         labTicker.Text = e.Data.GetData(GetType(System.String))
     End Sub
 
-    Private Sub labTicker_DragEnter1(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panAction.DragEnter
+    Private Sub panAction_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panAction.DragEnter
         e.Effect = DragDropEffects.Move
         Me.BorderStyle = BorderStyle.FixedSingle
     End Sub
@@ -251,7 +251,7 @@ Public Class ActionUC
         Return act
     End Function
 
-    Private Sub picAction_Click(sender As Object, e As EventArgs) Handles picType.Click
+    Private Sub picType_Click(sender As Object, e As EventArgs) Handles picType.Click
 
     End Sub
 End Class

@@ -11,7 +11,7 @@ Public Class BondRatesCurve
     Private y3 As Double = 0
     Private minY = 15
     Private minX = 10
-    Private Sub DragDropLabel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BondRatesCurve_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
     Private Sub BondRatesCurve_DragEnter(ByVal sender As Object, _

@@ -127,7 +127,7 @@ Public Class CovarianceUC
 
     End Sub
 
-    Private Sub TickersGridUC1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdTickers.Load
+    Private Sub grdTickers_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdTickers.Load
 
     End Sub
 

@@ -284,7 +284,7 @@ Public Class EquationConstructorUC
     End Sub
 
 
-    Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCargar.Click
+    Private Sub cmdCargar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCargar.Click
         OpenFileDialog1.DefaultExt = "dr"
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim strFileName As String

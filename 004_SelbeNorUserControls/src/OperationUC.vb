@@ -72,13 +72,13 @@ Public Class OperationUC
     End Sub
 
 
-    Private Sub OperationUC_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panOperator.DragEnter
+    Private Sub panOperator_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panOperator.DragEnter
 
         e.Effect = DragDropEffects.Move
         Me.BackColor = Color.Beige
     End Sub
 
-    Private Sub OperationUC_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles panOperator.DragLeave
+    Private Sub panOperator_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles panOperator.DragLeave
 
         Me.BackColor = Color.Transparent
     End Sub

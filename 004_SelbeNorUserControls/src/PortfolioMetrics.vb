@@ -80,7 +80,7 @@ Public Class PortfolioMetrics
     End Sub
 
    
-    Private Sub PortfolioMetrics_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panMetrics.Paint
+    Private Sub panMetrics_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panMetrics.Paint
 
     End Sub
 End Class

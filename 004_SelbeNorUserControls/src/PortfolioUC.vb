@@ -110,7 +110,7 @@ Public Class PortfolioUC
         refreshMetrics()
     End Sub
 
-    Private Sub tabControlMain_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabPortfolio.SelectedIndexChanged
+    Private Sub tabPortfolio_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabPortfolio.SelectedIndexChanged
         refreshMetrics()
     End Sub
 

@@ -157,26 +157,26 @@ Public Class TickersRowUC
 
                 ' Rounds to a whole number with a group separator and two trailing spaces. For
                 ' example, 1234.56 becomes "1,235  " under an English culture.
-                labPrecioComponents.Text = CStr(Format(CDbl(Me.data("Precio")), "#0,###  "))
+                labPrecioComponents.Text = Format(CDbl(Me.data("Precio")), "#0,###  ")
 
                 labCantComponents.Text = data("Cantidad")
 
 
-                labPorcentajeComponents.Text = CStr(Format(CDbl(Me.data("Ponderacion")), "#0,###  "))
+                labPorcentajeComponents.Text = Format(CDbl(Me.data("Ponderacion")), "#0,###  ")
 
                 ' If either value is null, these labels keep their designer text. Ganancia is
                 ' read only inside this branch.
                 If Not IsDBNull(data("Valor")) And Not IsDBNull(data("Chg%")) Then
-                    labPrecioActual.Text = CStr(Format(CDbl(Me.data("Valor")), "#0,###  "))
+                    labPrecioActual.Text = Format(CDbl(Me.data("Valor")), "#0,###  ")
 
-                    labChange.Text = CStr(Format(CDbl(Me.data("Chg%")), "#0,###  ")) & " %"
+                    labChange.Text = Format(CDbl(Me.data("Chg%")), "#0,###  ") & " %"
 
                     setColorByPositiveOrNegative(Me.data("Chg%"), Me.labChange)
 
 
                     ' Only positive values get a "+". Negative values already carry their own
                     ' minus sign.
-                    labRenta.Text = CType(IIf(Me.data("Ganancia") > 0, "+", String.Empty), String) & CType(CStr(Format(CDbl(Me.data("Ganancia")), "#0,###  ")), String) & " %"
+                    labRenta.Text = CType(IIf(Me.data("Ganancia") > 0, "+", String.Empty), String) & Format(CDbl(Me.data("Ganancia")), "#0,###  ") & " %"
 
                     setColorByPositiveOrNegative(Me.data("Ganancia"), Me.labRenta)
 
@@ -369,7 +369,7 @@ Public Class TickersRowUC
 
 #Region "componentes"
 
-    Private Sub cmdMostrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdShowIndex.Click
+    Private Sub cmdShowIndex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdShowIndex.Click
         ' Index rows report their ticker, portfolio rows their idPortfolio, and free rows the
         ' value of their first column.
         RaiseEvent showItem(data("Ticker"))
@@ -416,7 +416,7 @@ Public Class TickersRowUC
         RaiseEvent showItem(Me.data("idPortfolio"))
     End Sub
 
-    Private Sub cmdNothing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMostrarFree.Click
+    Private Sub cmdMostrarFree_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMostrarFree.Click
         RaiseEvent showItem(Me.data(0))
     End Sub
 
@@ -529,7 +529,7 @@ Public Class TickersRowUC
     ''' Mueve el gráfico
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picReturns.MouseDown
+    Private Sub picReturns_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picReturns.MouseDown
         Dim _Data As New DataObject
         ' ImageLocation is the file path given to picReturns.Load. It is empty until the Returns
         ' chart has been loaded.

@@ -11,7 +11,7 @@ Public Class TimeLineUC
     Public endDate As Date
     Dim hashNews As New Hashtable
 
-    Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TimeLineUC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
@@ -101,12 +101,12 @@ Public Class TimeLineUC
     End Function
 
 
-    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNoticia.Click
+    Private Sub cmdNoticia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNoticia.Click
         panNoticia.Visible = False
     End Sub
 
 
-    Private Sub tlGraph_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panNewsUp.Paint
+    Private Sub panNewsUp_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panNewsUp.Paint
 
     End Sub
 End Class

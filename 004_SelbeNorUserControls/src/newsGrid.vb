@@ -1,6 +1,6 @@
 Public Class newsGrid
 
-    Private Sub newsGrid_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panelNews.Paint
+    Private Sub panelNews_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panelNews.Paint
 
     End Sub
 

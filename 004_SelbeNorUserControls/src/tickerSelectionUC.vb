@@ -55,7 +55,7 @@ Public Class tickerSelectionUC
         End Set
     End Property
 
-    Private Sub userVariableSelectionUC_load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub tickerSelectionUC_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -14,7 +14,7 @@ Public Class tickerTreeForm
 
     Protected WithEvents tree As tickerTreeUC
 
-    Private Sub form_load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub tickerTreeForm_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         Me.TopMost = True
         Me.Controls.Add(tree)

@@ -246,7 +246,7 @@ Public Class TickerValueUC
         Return tvus
     End Function
 #End Region
-    Private Sub Panel1_Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panParameters.Paint
+    Private Sub panParameters_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panParameters.Paint
 
     End Sub
 
@@ -257,7 +257,7 @@ Public Class TickerValueUC
         RaiseEvent setSize()
     End Sub
 
-    Private Sub cmdMax_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdMaximize.Click
+    Private Sub cmdMaximize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdMaximize.Click
         setSizeOnChildren()
         cmdMaximize.Visible = False
 

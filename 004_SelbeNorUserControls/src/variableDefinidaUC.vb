@@ -15,7 +15,7 @@ Public Class variableDefinidaUC
     Public Sub fill()
 
     End Sub
-    Private Sub varduc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub variableDefinidaUC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
