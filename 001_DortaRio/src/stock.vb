@@ -258,7 +258,7 @@ Public Class stock
                 lastValue = CType(lagRow(0)(My.Resources.PxAdjClose), Double)
             End If
             If Not lagValue = 0 And Not lastValue = 0 Then
-                Return CType(lagValue / lastValue, Double)
+                Return lagValue / lastValue
             Else
                 Return 0
             End If

@@ -197,7 +197,7 @@ Public Class NortavikOperation
             ' must hold at least four fields (from, to, count, name), or the index reads below
             ' throw IndexOutOfRangeException.
             Dim fullStrValues As String = Mid(obj, 5, obj.ToString.Length - 5)
-            Dim arrayValues() As String = fullStrValues.ToString.Split("|")
+            Dim arrayValues() As String = fullStrValues.Split("|")
             nortavikInterrogationV.fromValue = arrayValues(0)
             nortavikInterrogationV.toValue = arrayValues(1)
             nortavikInterrogationV.cantValues = arrayValues(2)

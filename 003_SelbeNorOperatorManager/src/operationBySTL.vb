@@ -44,8 +44,8 @@ Public Class operationBySTL
                     ' text left of "=" is the key and the text right of it is the value. A
                     ' repeated key makes Hashtable.Add throw, so the call returns Nothing.
                     Dim variableReading As String = tValue.Replace("<-", String.Empty)
-                    tVariable = Trim(variableReading.Split("=")(1)).ToString
-                    tKey = Trim(variableReading.Split("=")(0)).ToString
+                    tVariable = Trim(variableReading.Split("=")(1))
+                    tKey = Trim(variableReading.Split("=")(0))
                     htVariables.Add(tKey, tVariable)
                 End If
             Next
@@ -69,7 +69,7 @@ Public Class operationBySTL
                     ' braces.
                     For ID_PATTERN = 0 To INDEX_PATTERN.Length - 1
                         If htVariables.Contains(INDEX_PATTERN(ID_PATTERN)) Then
-                            tValue = tValue.Replace(INDEX_PATTERN(ID_PATTERN), "{" & htVariables(CType(INDEX_PATTERN(ID_PATTERN), Object)) & "}")
+                            tValue = tValue.Replace(INDEX_PATTERN(ID_PATTERN), "{" & htVariables(INDEX_PATTERN(ID_PATTERN)) & "}")
                         End If
                     Next
 

@@ -177,7 +177,7 @@ namespace SelbeNorGetDataGateway
                                     // "=" is removed from the ticker before the FX lookup. The bid
                                     // becomes the price and the ask goes into priceAsk, while
                                     // change is left as "".
-                                    obFX.getFXData(ticker.Replace("=", string.Empty).ToString(), isDr.ToString());
+                                    obFX.getFXData(ticker.Replace("=", string.Empty), isDr.ToString());
                                     price = obFX.getFXBid(isDr.ToString());
                                     priceAsk = obFX.getFXAsk(isDr.ToString());
                                     date = DateTime.Now.Year + "-" + DateTime.Now.Month + "-" + DateTime.Now.Day;

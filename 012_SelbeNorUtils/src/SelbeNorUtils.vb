@@ -235,7 +235,7 @@ Public Class SelbeNorUtils
     ''' </summary>
     Public Shared Function getBase100(ByVal dt As DataTable, ByVal fieldDate As String, ByVal fieldPrice As String, Optional ByVal reorder As Boolean = False)
         Dim dtReturn As DataTable = New DataTable
-        Dim row, row0, row1 As DataRow
+        Dim row, referenceRow, sourceRow As DataRow
         ' Columns added by name alone are String typed, so the results are stored as text. The
         ' price column is always named "precio", whatever fieldPrice is.
         dtReturn.Columns.Add(fieldDate)
@@ -243,19 +243,19 @@ Public Class SelbeNorUtils
         If Not reorder Then
             ' Without reorder, the last row is the reference and rows keep their order. With
             ' reorder, the first row is the reference and the output is reversed.
-            row0 = dt.Rows(dt.Rows.Count - 1)
+            referenceRow = dt.Rows(dt.Rows.Count - 1)
         Else
-            row0 = dt.Rows(0)
+            referenceRow = dt.Rows(0)
         End If
         For x = 0 To dt.Rows.Count - 1
             If Not reorder Then
-                row1 = dt.Rows(x)
+                sourceRow = dt.Rows(x)
             Else
-                row1 = dt.Rows(dt.Rows.Count - 1 - x)
+                sourceRow = dt.Rows(dt.Rows.Count - 1 - x)
             End If
             row = dtReturn.NewRow
-            row(fieldDate) = row1.Item(fieldDate)
-            row("precio") = (row1.Item(fieldPrice) / row0.Item(fieldPrice)) * 100
+            row(fieldDate) = sourceRow.Item(fieldDate)
+            row("precio") = (sourceRow.Item(fieldPrice) / referenceRow.Item(fieldPrice)) * 100
             dtReturn.Rows.Add(row)
         Next
         Return dtReturn
