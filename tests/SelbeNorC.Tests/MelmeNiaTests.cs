@@ -65,21 +65,16 @@ public class MelmeNiaTests
         NortavikDataFunctions.ejecucion("DELETE FROM alertas", "alertas");
         NortavikDataFunctions.ejecucion("INSERT INTO alertas (stl, content) VALUES ('BBVA', 'BBVA sube 3%')", "alertas");
         NortavikDataFunctions.ejecucion("INSERT INTO alertas (stl, content, isEnd) VALUES ('BBVA', 'cerrada', 1)", "alertas");
-        File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA"), "203.0.113.10_810", "alertas.php"), "7#GOOG baja 2%\n");
+        string feed = Path.Combine(Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA"), "203.0.113.10_810", "alertas.php");
+        File.WriteAllText(feed, "7#GOOG baja 2%\n");
         var fromDb = PollTwice();
         string config = AppDomain.CurrentDomain.BaseDirectory + "alertas", text = File.ReadAllText(config);
-        List<string> fromFeed;
+        List<string> fromFeed, fromBadFeed;
         try
         {
             File.WriteAllText(config, text.Replace("<useDB>True</useDB>", "<useDB>False</useDB>"));
             fromFeed = PollTwice();
-        }
-        finally { File.WriteAllText(config, text); }
-        File.WriteAllText(Path.Combine(Environment.GetEnvironmentVariable("SELBENOR_WEB_DATA"), "203.0.113.10_810", "alertas.php"), "sin alertas\n");
-        List<string> fromBadFeed;
-        try
-        {
-            File.WriteAllText(config, text.Replace("<useDB>True</useDB>", "<useDB>False</useDB>"));
+            File.WriteAllText(feed, "sin alertas\n");
             fromBadFeed = PollTwice();
         }
         finally { File.WriteAllText(config, text); }
