@@ -211,7 +211,7 @@ Partial Public Class Bono : Inherits instrumento
         Dim anteriorNegativo As Double
 
         Dim dat As Object = Date.Now.ToShortDateString
-        Dim dale As Boolean = False
+        Dim dale As Boolean = (_precio = 0 AndAlso Me.price = 0)
         Dim penultimaVez, desfase As Double
         desfase = 0.01
         penultimaVez = 0
@@ -240,6 +240,7 @@ Partial Public Class Bono : Inherits instrumento
             End If
             anterior = interes
             interes = 0
+            dale = intervalo <= -1 OrElse intervalo = penultimaVez
         Loop
         Return -1
     End Function
@@ -298,7 +299,7 @@ Partial Public Class Bono : Inherits instrumento
     End Function
 
     Public Function getPrecioClean()
-        Return Me.price - Me.getInteresesCorridos
+        Return Me.price - Me.getInteresesCorridos * IIf(Me.pesos, 1, Me.tipoCambio)
     End Function
 
     Public Function getHistoricalPriceDirty() As DataTable
@@ -320,9 +321,9 @@ Partial Public Class Bono : Inherits instrumento
         Dim dt As DataTable
         Dim dias As Short
         dt = RenveDex.tickerDAL.getReturns(ticker)
-        ' Daily accrual per 100 nominal on a 360-day year, scaled by tipoCambio. For example, tasa
+        ' Daily accrual per 100 nominal on a 360-day year, scaled by tipoCambio when not in pesos. For example, tasa
         ' 0.09 gives 9/360 = 0.025 before scaling.
-        Dim interesHoy As Double = (Me.tasa * 100 * Me.tipoCambio) / 360
+        Dim interesHoy As Double = (Me.tasa * 100 * IIf(Me.pesos, 1, Me.tipoCambio)) / 360
         For Each dr As DataRow In dt.Rows
             Dim nextcupon As Date = Me.getNextCuponDate(dr(ResourceLookup.ah(2098137459)))
             ' Days elapsed in the current period, counted the same way as in getInteresesCorridos.
@@ -336,7 +337,7 @@ Partial Public Class Bono : Inherits instrumento
         Dim dt As DataTable
         Dim dias As Short
         dt = RenveDex.tickerDAL.getReturns(ticker)
-        Dim interesHoy As Double = (Me.tasa * 100 * Me.tipoCambio) / 360
+        Dim interesHoy As Double = (Me.tasa * 100 * IIf(Me.pesos, 1, Me.tipoCambio)) / 360
         For Each dr As DataRow In dt.Rows
             Dim nextcupon As Date = Me.getNextCuponDate(dr(ResourceLookup.ah(2098137459)))
             dias = 360 / cuponesXano - DateDiff(Microsoft.VisualBasic.DateInterval.Day, dr(ResourceLookup.ah(2098137459)), nextcupon)
