@@ -119,7 +119,7 @@ Public MustInherit Class EstadoContable
     End Function
 
     ''' <summary>
-    ''' Without year or book, tokens are "row name@column". With year, the column is lastYear - year
+    ''' Without year or book, tokens are "row name@column". With year, the column is |lastYear - year| + 1
     ''' and the row is token 2. With book, that ticker's grid is read at token 1, token 2. Book wins
     ''' when both are given.
     ''' </summary>
@@ -141,7 +141,7 @@ Public MustInherit Class EstadoContable
 
             If year <> String.Empty Then
 
-                j = lastYear - CInt(year)
+                j = Math.Abs(lastYear - CInt(year)) + 1
                 i = CInt(tokens(2))
                 mat = matrix
 
