@@ -182,7 +182,7 @@ Public Class FXPair
             ema_loss = smoothingFactorA * loss + (1 - smoothingFactorA) * ema_loss
             row.Item("pcy_value_gain") = gain
             row.Item("pcy_value_loss") = loss
-            row.Item("pcy_value") = 100 - 100 * (1 / (1 + ema_gain / ema_loss))
+            row.Item("pcy_value") = If(ema_gain = ema_loss, 50.0, 100 - 100 * (1 / (1 + ema_gain / ema_loss)))
             row.Item("zdatetime") = date1
 
             result.Rows.Add(row)
@@ -193,7 +193,7 @@ Public Class FXPair
         ro = result.NewRow
         ro.Item("pcy_value_gain") = gain
         ro.Item("pcy_value_loss") = loss
-        ro.Item("pcy_value") = 100 - 100 * (1 / (1 + ema_gain / ema_loss))
+        ro.Item("pcy_value") = If(ema_gain = ema_loss, 50.0, 100 - 100 * (1 / (1 + ema_gain / ema_loss)))
         ro.Item("zdatetime") = date1
 
         result.Rows.Add(ro)
