@@ -26,7 +26,7 @@ Public Class Derivado
         Dim der As New Derivado(0)
         ' Ticker layout: characters 1-3 are the underlying, the fourth sets the option type, and
         ' characters 5-8 are the strike.
-        der._call = IIf(ticker.Chars(3) = "C", False, True)
+        der._call = IIf(ticker.Chars(3) = "C", True, False)
         der.strike = convertNumber(Mid(ticker, 5, 4))
         der._long = True
         der.contratos = 1

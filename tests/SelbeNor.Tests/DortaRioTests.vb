@@ -173,4 +173,10 @@ Public Class DortaRioTests
         Assert.Equal("1.5", g.Rows(1)("kReal"))
         Assert.False(variableDefinida.existe("K9 none"))
     End Sub
+
+    <Fact>
+    Public Sub OptionFromItsTickerIsACallOrAPut()
+        ' The fourth character sets the type (C call, V put) and characters 5-8 the strike.
+        Assert.Equal({"OC 30 p/1c CI", "OP 32 p/1c CI"}, {"GFGC30.0JU", "GFGV32.0JU"}.Select(Function(t) Derivado.getDerivadoByTicker(t).getInstrumentType()))
+    End Sub
 End Class
