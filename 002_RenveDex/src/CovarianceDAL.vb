@@ -10,12 +10,15 @@ Public Class CovarianceDAL
         Dim selectedDays As String = String.Empty
         If Not days Is Nothing AndAlso days.Count > 0 Then
             selectedDays = "and ("
-            For i As Integer = 0 To 4
+            For i As Integer = 0 To Math.Min(4, days.Count - 1)
                 If days(i) = True Then
+                    If Not selectedDays.EndsWith("(") Then selectedDays = selectedDays & " or "
                     selectedDays = selectedDays & "wd =" & (i + 2)
                 End If
             Next
-            strSql = strSql & " " & selectedDays & ")"
+            If Not selectedDays.EndsWith("(") Then
+                strSql = strSql & " " & selectedDays & ")"
+            End If
         End If
 
         strSql = strSql + " order by year,month,day"
