@@ -6,9 +6,7 @@ Public Class ENortavikLinks
     Public Shared Function insertLink(ByVal brokerId As Integer, ByVal titulo As String, ByVal fecha As String, ByVal medio As String, ByVal activo As Boolean, ByVal link As String) As Integer
         Dim strSql As String = "insert into links (brokerId,titulo , fecha , medio, activo, bandera_link)" &
                                 " values (" & brokerId & ",'" & Replace(titulo, "'", "''") & "','" & Replace(fecha, "'", "''") & "','" & Replace(medio, "'", "''") & "'," & IIf(activo, 1, 0) & ",'" & Replace(link, "'", "''") & "')"
-        ejecucion(strSql, "NortavikICM", Nothing)
-
-        strSql = "select top 1 SCOPE_IDENTITY() from links where brokerId=" & brokerId & " order by SCOPE_IDENTITY() desc"
+        strSql = strSql & "; select SCOPE_IDENTITY()"
         Return consulta(strSql, "NortavikICM", Nothing).Tables(0).Rows(0).Item(0)
     End Function
 

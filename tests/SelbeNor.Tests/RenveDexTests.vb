@@ -160,9 +160,8 @@ Public Class RenveDexTests
         Assert.Equal("Weekly", ENortavikReports.getReportById(rep).Tables(0).Rows(0)("title"))
         Dim tit As Integer = ENortavikTitulos.insertTitulo(17, "J17 SA", "", "MERV", "AR", "Bancos", True, "J17")
         Assert.Equal("J17 SA", ENortavikTitulos.getTituloById(tit).Tables(0).Rows(0)("nombre"))
-        ' The row is stored; SCOPE_IDENTITY() in the next batch is NULL, which the Integer return refuses.
-        Assert.Throws(Of InvalidCastException)(Function() ENortavikLinks.insertLink(17, "J17 link", "2021-03-07", "web", True, "j17.test"))
-        Assert.Equal("J17 link", ENortavikLinks.getLinksByBrokerId(17).Tables(0).Rows(0)("titulo"))
+        Dim link As Integer = ENortavikLinks.insertLink(17, "J17 link", "2021-03-07", "web", True, "j17.test")
+        Assert.Equal("J17 link", ENortavikLinks.getLinkById(link).Tables(0).Rows(0)("titulo"))
         Run("INSERT INTO mensajes (groupId, brokerId, leido, respondido) VALUES (170, 17, 0, 1)")
         Assert.Single(ENortavikSupport.getNewMessages(17).Tables(0).Rows)
     End Sub
