@@ -158,6 +158,8 @@ Public Class RenveDexTests
         Assert.Equal({"ana@j17.test"}, ENortavikInvestors.getMailInvestorsByBrokerId(17).ToArray())
         Dim rep As Integer = ENortavikReports.insertReport(17, "Weekly", "2021-03-07", "text", "", True)
         Assert.Equal("Weekly", ENortavikReports.getReportById(rep).Tables(0).Rows(0)("title"))
+        ENortavikReports.updateReport(rep, "Analyst's weekly", "2021-03-08", "text", "", True)
+        Assert.Equal("Analyst's weekly", ENortavikReports.getReportById(rep).Tables(0).Rows(0)("title"))
         Dim tit As Integer = ENortavikTitulos.insertTitulo(17, "J17 SA", "", "MERV", "AR", "Bancos", True, "J17")
         Assert.Equal("J17 SA", ENortavikTitulos.getTituloById(tit).Tables(0).Rows(0)("nombre"))
         Dim link As Integer = ENortavikLinks.insertLink(17, "J17 link", "2021-03-07", "web", True, "j17.test")
