@@ -15,7 +15,7 @@ Public Class ENortavikTitulos
     ''' <param name="activo">Activo (true) / innactivo (false)</param>
     ''' <remarks>Insert global</remarks>
     Public Shared Function insertTitulo(idBroker As Integer, nombre As String, descripcion As String, indice As String, pais As String, sector As String, activo As Boolean, ticker As String) As Integer
-        Dim sql As String = "INSERT INTO Tickers (idBroker, ticker, nombre, descripcion, indice, pais, sector, activo) VALUES (" & idBroker & ",'" & ticker & "','" & nombre & "','" & descripcion & "','" & indice & "','" & pais & "','" & sector & "'," & IIf(activo, 1, 0) & ")"
+        Dim sql As String = "INSERT INTO Tickers (idBroker, ticker, nombre, descripcion, indice, pais, sector, activo) VALUES (" & idBroker & ",'" & Replace(ticker, "'", "''") & "','" & Replace(nombre, "'", "''") & "','" & Replace(descripcion, "'", "''") & "','" & Replace(indice, "'", "''") & "','" & Replace(pais, "'", "''") & "','" & Replace(sector, "'", "''") & "'," & IIf(activo, 1, 0) & ")"
         NortavikDataFunctions.ejecucion(sql)
         sql = "SELECT max(id) from tickers where idBroker = " & idBroker & ";"
         Return NortavikDataFunctions.consulta(sql).Tables(0).Rows(0)(0)
@@ -33,7 +33,7 @@ Public Class ENortavikTitulos
     ''' <param name="activo">Activo (true) Inactivo (false)</param>
     ''' <remarks>Update global</remarks>
     Public Shared Sub updateTitulo(id As Integer, nombre As String, descripcion As String, indice As String, pais As String, sector As String, activo As Boolean, ticker As String)
-        Dim sql As String = "UPDATE Tickers SET ticker=" & ticker & ", nombre = " & nombre & ",descripcion=" & descripcion & ", indice=" & indice & ",pais=" & pais & ", sector=" & sector & "," & IIf(activo, 1, 0) & " WHERE id = " & id
+        Dim sql As String = "UPDATE Tickers SET ticker='" & Replace(ticker, "'", "''") & "', nombre = '" & Replace(nombre, "'", "''") & "',descripcion='" & Replace(descripcion, "'", "''") & "', indice='" & Replace(indice, "'", "''") & "',pais='" & Replace(pais, "'", "''") & "', sector='" & Replace(sector, "'", "''") & "', activo=" & IIf(activo, 1, 0) & " WHERE id = " & id
         NortavikDataFunctions.ejecucion(sql)
     End Sub
 

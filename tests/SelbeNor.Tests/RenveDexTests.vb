@@ -162,6 +162,8 @@ Public Class RenveDexTests
         Assert.Equal("Analyst's weekly", ENortavikReports.getReportById(rep).Tables(0).Rows(0)("title"))
         Dim tit As Integer = ENortavikTitulos.insertTitulo(17, "J17 SA", "", "MERV", "AR", "Bancos", True, "J17")
         Assert.Equal("J17 SA", ENortavikTitulos.getTituloById(tit).Tables(0).Rows(0)("nombre"))
+        ENortavikTitulos.updateTitulo(tit, "J17 Holding SA", "", "MERV", "AR", "Bancos", True, "J17")
+        Assert.Equal("J17 Holding SA", ENortavikTitulos.getTituloById(tit).Tables(0).Rows(0)("nombre"))
         Dim link As Integer = ENortavikLinks.insertLink(17, "J17 link", "2021-03-07", "web", True, "j17.test")
         Assert.Equal("J17 link", ENortavikLinks.getLinkById(link).Tables(0).Rows(0)("titulo"))
         Run("INSERT INTO mensajes (groupId, brokerId, leido, respondido) VALUES (170, 17, 0, 1)")
