@@ -9,7 +9,7 @@ Public Class IndexDAL
         sql = "DELETE FROM indices WHERE ticker = '" + ticker + "';"
         NortavikDataFunctions.ejecucion(sql)
 
-        sql = "INSERT INTO indices VALUES ('" & ticker & "','" & description & "');"
+        sql = "INSERT INTO indices VALUES ('" & ticker & "','" & description.Replace("'", "''") & "');"
         NortavikDataFunctions.ejecucion(sql)
     End Sub
 
@@ -17,7 +17,7 @@ Public Class IndexDAL
         Dim sql = "DELETE FROM componentesIndice WHERE tickerIndice = '" + ticker + "';"
         NortavikDataFunctions.ejecucion(sql)
 
-        For yr = 1 To dt.Rows.Count - 1
+        For yr = 0 To dt.Rows.Count - 1
             Dim onerow As DataRow = dt.Rows(yr)
             sql = "INSERT INTO componentesIndice VALUES ('" & ticker & "','" & onerow("Ticker") & "');"
             NortavikDataFunctions.ejecucion(sql)

@@ -63,7 +63,7 @@ Public Module SampleData
         IndexDAL.insertIndex("^IBEX", "Ibex 35")
         Dim components As New DataTable
         components.Columns.Add("Ticker")
-        For Each t In {"Ticker", "SAN.MC", "BBVA.MC", "ITX.MC"} : components.Rows.Add(t) : Next
+        For Each t In {"SAN.MC", "BBVA.MC", "ITX.MC"} : components.Rows.Add(t) : Next
         IndexDAL.insertIndexComponents("^IBEX", components)
         Run("DELETE FROM ticker WHERE SIMBOLO IN ('SAN.MC', 'BBVA.MC', 'ITX.MC')")
         Run("INSERT INTO ticker (SIMBOLO, code, value) VALUES ('SAN.MC', 'Banca', 40), ('BBVA.MC', 'Banca', 35), ('ITX.MC', 'Textil', 25)")

@@ -108,7 +108,7 @@ Public Class DataAndAccountControlsTests
         IndexDAL.insertIndex("^II1", "Indice Uno")
         Dim comps As New DataTable
         comps.Columns.Add("Ticker")
-        For Each t In {"Ticker", "II1A", "II1B", "II1C"} : comps.Rows.Add(t) : Next
+        For Each t In {"II1A", "II1B", "II1C"} : comps.Rows.Add(t) : Next
         IndexDAL.insertIndexComponents("^II1", comps)
         Dim ii As New indexInfo With {.indexId = "^II1"}
         Dim frm As Form = Host(ii)

@@ -107,8 +107,7 @@ Public Class RenveDexTests
         IndexDAL.insertIndex("J12", "Index twelve")
         IndexDAL.insertIndexComponents("J12", dt)
         Assert.Equal("Index twelve", IndexDAL.getIndexByIndexId("J12").Rows(0)(IndexDAL.colNombre))
-        ' insertIndexComponents starts at row 1, so the table's first ticker is not stored.
-        Assert.Equal({"J12B", "J12C"}, IndexDAL.getComponentsByIndex("J12").Select("", "tickerSimb").Select(Function(r) r("tickerSimb").ToString()))
+        Assert.Equal({"J12A", "J12B", "J12C"}, IndexDAL.getComponentsByIndex("J12").Select("", "tickerSimb").Select(Function(r) r("tickerSimb").ToString()))
     End Sub
 
     <Fact>
