@@ -86,23 +86,32 @@ Public Class NortavikDataFunctions
     ''' </summary>
     ''' <param name="strConsulta">Consulta a ejecutar </param>
     Public Shared Function consulta(ByVal strConsulta As String, Optional ByVal configFile As String = "config.xml", Optional ByVal confData As conexionData = Nothing) As DataSet
-        Dim conx As SqlConnection = conexion(False, configFile)
+        Dim conx As SqlConnection = conexion(False, configFile, confData)
         Dim dt As SqlDataAdapter
         dt = New SqlDataAdapter(strConsulta, conx)
         Dim ds As DataSet = New DataSet
-        dt.Fill(ds)
-        conx.Close()
-        conx.Dispose()
-        dt.Dispose()
+        Try
+            dt.Fill(ds)
+        Finally
+            conx.Close()
+            conx.Dispose()
+            dt.Dispose()
+        End Try
         Return ds
     End Function
 
     Public Shared Function consultaReader(ByVal strConsulta As String, Optional ByVal configFile As String = "config.xml", Optional ByVal confData As conexionData = Nothing) As DataTableReader
-        Dim conx As SqlConnection = conexion(False, configFile)
+        Dim conx As SqlConnection = conexion(False, configFile, confData)
         Dim dt As SqlDataAdapter
         dt = New SqlDataAdapter(strConsulta, conx)
         Dim ds As New Data.DataTable
-        dt.Fill(ds)
+        Try
+            dt.Fill(ds)
+        Finally
+            conx.Close()
+            conx.Dispose()
+            dt.Dispose()
+        End Try
         Return New DataTableReader(ds)
     End Function
 
@@ -114,13 +123,16 @@ Public Class NortavikDataFunctions
         Dim cn As SqlConnection
         Dim cms As SqlCommand
 
-        cn = conexion(False, configFile)
+        cn = conexion(False, configFile, confData)
         cms = New System.Data.SqlClient.SqlCommand(strConsulta, cn)
-        cms.ExecuteNonQuery()
-        cms.Dispose()
-        cms = Nothing
-        cn.Dispose()
-        cn.Close()
+        Try
+            cms.ExecuteNonQuery()
+        Finally
+            cms.Dispose()
+            cms = Nothing
+            cn.Dispose()
+            cn.Close()
+        End Try
     End Sub
 
     ''' <summary>Number of rows in config_alertas (Alertas.saveConfig keeps one).</summary>

@@ -136,7 +136,11 @@ Public Class RenveDexTests
         Run("CREATE TABLE usuariosJ15 (id int NOT NULL, telefono nvarchar(50) NULL)")
         Run("INSERT INTO usuariosJ15 (id, telefono) VALUES (7, '555')")
         Alertas.saveConfig("old", "db", "x", "u", "p", "id", "tel")
-        Alertas.saveConfig("127.0.0.1", "SelbeNor", "usuariosJ15", "u", "p", "id", "telefono")
+        ' The user table is read through the connection that the stored row names.
+        Dim cfg As New Xml.XmlDocument
+        cfg.Load(AppDomain.CurrentDomain.BaseDirectory & "config.xml")
+        Dim tag = Function(name As String) cfg.GetElementsByTagName(name)(0).InnerText
+        Alertas.saveConfig(tag("servidor"), tag("baseDeDatos"), "usuariosJ15", tag("Usuario"), tag("Password"), "id", "telefono")
         Assert.Single(Alertas.getConfig().Tables(0).Rows)
         Assert.Equal("7", Alertas.getIdByNumber("555"))
     End Sub
