@@ -9,19 +9,19 @@ Public Class fxDAL
     ''' <param name="endDate">End date time</param>
     ''' <param name="periodicity">Periodicity</param>
     Public Shared Function getReturns(ByVal pair As String, ByVal startDate As String, ByVal endDate As String, ByVal periodicity As Integer) As Data.DataTable
-        Dim sql As String = "SELECT * from " + pair
+        Dim sql As String = "SELECT * from [" & Replace(pair, "]", "]]") & "]"
         sql &= " " & getWhere(pair, startDate, endDate, periodicity) & ")"
         sql &= " ORDER BY TIME "
         Return NortavikDataFunctions.consulta(sql).Tables(0)
     End Function
 
     Private Shared Function getWhere(pair As String, startDate As String, endDate As String, periodicity As Integer)
-        Dim where As String = " where (PAIR = '" & pair & "'"
+        Dim where As String = " where (PAIR = '" & Replace(pair, "'", "''") & "'"
         If startDate <> String.Empty Then
-            where &= " AND TIME > '" & startDate & "'"
+            where &= " AND TIME > '" & Replace(startDate, "'", "''") & "'"
         End If
         If endDate <> String.Empty Then
-            where &= " AND TIME < '" & endDate & "'"
+            where &= " AND TIME < '" & Replace(endDate, "'", "''") & "'"
         End If
         If periodicity = Resolution.Month Then
             where &= " AND dayofmonth(time) = 1"
