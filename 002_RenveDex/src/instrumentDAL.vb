@@ -49,9 +49,9 @@ Public Class instrumentDAL
             oResultado = Nothing
             Return img
         Catch ex As Exception
-            If countryId <> 0 Then
+            If countryId > 0 Then
                 Dim imgNames As String() = {"afghanistan.png", "argentina.png", "australia.png", "austria.png", "bahamas.png", "belgium.png", "brazil.png", "canada.png", "denmark.png", "euro.png", "finland.png", "france.png", "germany.png", "greenland.png", "hongKong.png", "korea.png", "Japan.png", "mexico.png", "newZealand.png", "norway.png"}
-                Return imgNames(countryId - 1)
+                Return If(countryId <= imgNames.Length, imgNames(countryId - 1), "noflag.png")
             Else
                 Return "noflag.png"
             End If
