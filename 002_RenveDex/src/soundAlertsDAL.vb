@@ -4,8 +4,8 @@ Imports SelbeNorUtils
 Public Class soundAlertsDAL
     Public Shared Sub addAlert()
         Dim sqlString As String
-        ' The values are positional and must follow the column order of dc_alerts.
-        sqlString = "insert into dc_alerts values (GETDATE(),1,0)"
+        ' The values must follow the order of the column list named in the insert.
+        sqlString = "insert into dc_alerts (alert_created_date, alert_level, alert_received) values (GETDATE(),1,0)"
         ejecucion(sqlString)
     End Sub
     Public Shared Sub alertReceived(ByVal id As Integer)

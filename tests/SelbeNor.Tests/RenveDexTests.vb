@@ -147,8 +147,8 @@ Public Class RenveDexTests
 
     <Fact>
     Public Sub SoundAlerts()
-        ' 3 values against 4 columns.
-        Assert.Throws(Of SqlException)(Sub() soundAlertsDAL.addAlert())
+        soundAlertsDAL.addAlert()
+        Assert.Single(soundAlertsDAL.getAlerts().Tables(0).Select("alert_level = 1"))
         Run("INSERT INTO dc_alerts (alert_created_date, alert_level, alert_received) VALUES ('2021-03-07', 16, 0)")
         Dim id As Integer = soundAlertsDAL.getAlerts().Tables(0).Select("alert_level = 16")(0)("alert_id")
         soundAlertsDAL.alertReceived(id)
