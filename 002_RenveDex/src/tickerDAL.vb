@@ -298,18 +298,18 @@ Public Class tickerDAL
     End Function
     Public Shared Function saveNews(ByVal ticker As String, ByVal title As String, ByVal source As String, ByVal dat As String, ByVal note As String, ByVal html As String)
         Dim strSQL(12) As String
-        strSQL(0) = "INSERT INTO news (Tick, fecha, cabecera, fuente, resumen, contenido, leida) VALUES ('"
+        strSQL(0) = "INSERT INTO news (Tick, fecha, cabecera, fuente, resumen, contenido) VALUES ('"
         For i As Integer = 1 To 1
             strSQL(i) = ticker.Replace("'", "''")
         Next
         strSQL(2) = "', '"
         strSQL(3) = Replace(dat, "'", "''")
         strSQL(4) = "', '"
-        strSQL(5) = source.Replace("'", "''")
+        strSQL(5) = title.Replace("'", "''")
         strSQL(6) = "', '"
-        strSQL(7) = note.Replace("'", "''")
+        strSQL(7) = source.Replace("'", "''")
         strSQL(8) = "', '"
-        strSQL(9) = title.Replace("'", "''")
+        strSQL(9) = note.Replace("'", "''")
         strSQL(10) = "', '"
         strSQL(11) = html.Replace("'", "''")
         strSQL(12) = "')"
@@ -362,7 +362,7 @@ Public Class tickerDAL
     Public Shared Function insertIntraDayReturn(ByVal ticker As String, ByVal price As String, ByVal fecha As String)
         If Not fecha Is Nothing And Not price Is Nothing Then
             Dim strCom As String = "INSERT INTO intraday_returns (ticker, price, dat) VALUES ("
-            strCom = strCom & "'" & Replace(ticker, "'", "''") & "', " & numericLiteral(price.Replace(",", ".")) & ")"
+            strCom = strCom & "'" & Replace(ticker, "'", "''") & "', " & numericLiteral(price.Replace(",", ".")) & ", '" & Replace(fecha, "'", "''") & "')"
             NortavikDataFunctions.ejecucion(strCom)
         End If
 
@@ -391,12 +391,12 @@ Public Class tickerDAL
         If filter <> String.Empty Then
             Dim strnt As String
             strnt = " AND tickers.tick LIKE '"
-            strSQL = strSQL & strnt & Replace(filter, "'", "''") & "%')"
+            strSQL = strSQL & strnt & Replace(filter, "'", "''") & "%'"
         End If
         If instrumento <> 0 Then
             strSQL = strSQL + " AND instruments.Idinstrument=" + CStr(instrumento)
         End If
-        strSQL = strSQL & " AND (instruments.instrument='Accion'"
+        strSQL = strSQL & " AND (1=0"
         If acciones = True Then
             strSQL = strSQL & " OR instruments.instrument='Accion'"
         End If
@@ -416,10 +416,10 @@ Public Class tickerDAL
             strSQL = strSQL & " OR instruments.instrument='Divisa'"
         End If
         If otros = True Then
-            strSQL = strSQL & " OR instruments.instrument='Otro')"
+            strSQL = strSQL & " OR instruments.instrument='Otro'"
         End If
+        strSQL = strSQL + " OR tickers.tickers_activo = 0)"
         strSQL = strSQL & " ORDER BY tickers_activo"
-        strSQL = strSQL + " OR tickers.tickers_activo = 0"
         Return NortavikDataFunctions.consulta(strSQL).Tables(0)
 
     End Function

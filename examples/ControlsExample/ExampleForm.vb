@@ -31,7 +31,10 @@ Public Class ExampleForm
         AddTab("Timeline", AddressOf MakeTimeLine)
         AddTab("FX", Function() New ForexReturnsUC)
         AddTab("Indice", Function() New indexInfo With {.indexId = "^IBEX"}, Sub(c) CType(c, indexInfo).fill())
-        AddTab("Arbol", Function() New tickerTreeUC, Sub(c) FindIn(Of Button)(c, "cmdBuscar").PerformClick())
+        AddTab("Arbol", Function() New tickerTreeUC, Sub(c)
+                                                         FindIn(Of TextBox)(c, "txtTicker").Text = String.Empty
+                                                         FindIn(Of Button)(c, "cmdBuscar").PerformClick()
+                                                     End Sub)
         AddTab("ArbolForm", Function() Opener("Abrir tickerTreeForm", Sub(b) b.Text = "Elegido: " & ShowTree()))
         Dim cuenta As New CarteraTradingDinamico(carteraType.automatedTrading)
         AddTab("Cuenta", Function() New accountDetailsUC("Cuenta ejemplo", "0001", cuenta), Sub(c) SampleData.Cartera(cuenta))

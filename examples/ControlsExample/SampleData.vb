@@ -56,9 +56,9 @@ Public Module SampleData
         Next
 
         Run("DELETE FROM news WHERE Tick = 'GOOG'")
-        ' tickerDAL.saveNews lists 7 columns for 6 values, so the news go in with plain SQL.
-        Run("INSERT INTO news (Tick, fecha, cabecera, fuente, resumen) VALUES ('GOOG', '2021-03-04', 'Resultados trimestrales', 'Ejemplo', 'Beneficio por encima de lo esperado'), " &
-            "('GOOG', '2021-03-15', 'Nuevo producto', 'Ejemplo', 'Presenta un servicio nuevo'), ('GOOG', '2021-03-26', 'Dividendo', 'Ejemplo', 'Anuncia su primer dividendo')")
+        tickerDAL.saveNews("GOOG", "Resultados trimestrales", "Ejemplo", "2021-03-04", "Beneficio por encima de lo esperado", "")
+        tickerDAL.saveNews("GOOG", "Nuevo producto", "Ejemplo", "2021-03-15", "Presenta un servicio nuevo", "")
+        tickerDAL.saveNews("GOOG", "Dividendo", "Ejemplo", "2021-03-26", "Anuncia su primer dividendo", "")
 
         IndexDAL.insertIndex("^IBEX", "Ibex 35")
         Dim components As New DataTable

@@ -19,10 +19,10 @@ Public Class ControlsExampleTests
         Dim t As Date = Now.AddSeconds(3.5) ' the editor's tile loop ends
         While Now < t : Application.DoEvents() : Threading.Thread.Sleep(20) : End While
         ' Portfolio's chart stops at getReturnsByComponents, Markowitz and Covarianza at the returns_view
-        ' keyword return, FX at fxDAL's pair table names, Arbol at getAllTickers.
+        ' keyword return, FX at fxDAL's pair table names.
         Assert.Equal({"Estrategia EquationConstructorUC", "Ratio Button", "Portfolio PortfolioUC!SqlException", "Retornos returnsGraphUC",
                       "Markowitz !SqlException", "Covarianza CovarianceUC!SqlException", "Datos DataReportUC", "Timeline TimeLineUC",
-                      "FX ForexReturnsUC!SqlException", "Indice indexInfo", "Arbol !SqlException", "ArbolForm Button", "Cuenta accountDetailsUC",
+                      "FX ForexReturnsUC!SqlException", "Indice indexInfo", "Arbol tickerTreeUC", "ArbolForm Button", "Cuenta accountDetailsUC",
                       "Soporte SupportGridUC", "Progreso Button", "Web webUc", "selbeNorTab selbeNorTab", "Diseño FlowLayoutPanel",
                       "TrayBar FlowLayoutPanel", "Estrategias AutomatedTraderGlobalStrategyUC", "Log AutomatedTraderLogUC",
                       "SMS AlertasMessageUC", "Simulador StockSimulatorDataUC", "Resultados simulationResultsByDate"}, shown)

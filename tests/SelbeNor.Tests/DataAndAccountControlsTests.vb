@@ -124,15 +124,26 @@ Public Class DataAndAccountControlsTests
     End Sub
 
     <Fact>
-    Public Sub TickerTreeColoursItsInstrumentsAndStopsAtTheGivenTickerListSql()
+    Public Sub TickerTreeColoursItsInstrumentsAndListsEachGroupsTickers()
         Run("DELETE FROM tickers_instrument WHERE ticker = 'TT1'")
         Run("INSERT INTO tickers_instrument (ticker, instrument) VALUES ('TT1', 2)")
         Run("DELETE FROM instruments WHERE Idinstrument = 2")
         Run("INSERT INTO instruments (Idinstrument, instrument) VALUES (2, 'Bono Soberano')")
+        Run("DELETE FROM tickers WHERE tick = 'TT1'")
+        Run("INSERT INTO tickers (tick, countryId, tickers_activo) VALUES ('TT1', 2, 1)")
         ' The designer's checked boxes build the tree while it is made: the instrument colours, a
-        ' group per ticker and instrument, then each group's list, whose given SQL SQL Server refuses.
-        Dim ex As SqlException = Assert.Throws(Of SqlException)(Function() New tickerTreeUC)
-        Assert.Contains("getAllTickers", ex.StackTrace)
+        ' group per ticker and instrument, then each group's list with its country flags, here of
+        ' the tickers that start with the searched text.
+        Dim uc As New tickerTreeUC
+        Dim frm As Form = Host(uc)
+        F(Of TextBox)(uc, "txtTicker").Text = "TT1"
+        F(Of Button)(uc, "cmdBuscar").PerformClick()
+        Dim tree As TreeView = F(Of TreeView)(uc, "tree")
+        Dim group As TreeNode = tree.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "TT1")
+        Assert.Equal("InstrumentId2", group.ImageKey)
+        Assert.Contains("TT1", group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.True(tree.ImageList.Images.ContainsKey("2"))
+        frm.Close()
     End Sub
 
     <Fact>

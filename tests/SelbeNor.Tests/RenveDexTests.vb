@@ -26,14 +26,13 @@ Public Class RenveDexTests
     End Sub
 
     <Fact>
-    Public Sub IntradayQuoteInsertFailsAndTheLastStoredOneIsRead()
+    Public Sub IntradayQuoteIsStoredAndTheLastStoredOneIsRead()
         Run("INSERT INTO intraday_returns (ticker, price, dat) VALUES ('J3', 10.5, '2021-03-07 10:00:00'), ('J3', 11.25, '2021-03-07 15:30:00')")
-        ' 3 columns, 2 values: the gateway's catch then calls getIntraDayReturn.
-        Assert.Throws(Of SqlException)(Sub() tickerDAL.insertIntraDayReturn("J3", "12", "2021-03-08"))
+        tickerDAL.insertIntraDayReturn("J3", "12,5", "2021-03-08")
         Dim price As String = "", fecha As String = ""
         tickerDAL.getIntraDayReturn("J3", price, fecha)
-        Assert.Equal(11.25, CDbl(price))
-        Assert.Equal(#3/7/2021 3:30:00 PM#, CDate(fecha))
+        Assert.Equal(12.5, CDbl(price))
+        Assert.Equal(#3/8/2021#, CDate(fecha))
     End Sub
 
     <Fact>
@@ -56,8 +55,9 @@ Public Class RenveDexTests
         Run("INSERT INTO retornos (ticker, fecha, [close]) VALUES ('J5', '2021-03-05', 9.5), ('J5', '2021-03-08', 10)")
         Assert.Equal(10.0, CDbl(tickerDAL.getReturns("J5").Rows(0)("close")))
         Assert.True(tickerDAL.hasTickerReturns("J5"))
-        ' 7 columns, 6 values.
-        Assert.Throws(Of SqlException)(Sub() tickerDAL.saveNews("J5", "title", "source", "2021-03-08", "note", "<p/>"))
+        tickerDAL.saveNews("J5", "title", "source", "2021-03-08", "note", "<p/>")
+        Dim news As DataRow = tickerDAL.getNews("J5", "", "", "").Rows(0)
+        Assert.Equal({"title", "source", "note", "<p/>"}, {news("cabecera"), news("fuente"), news("resumen"), news("contenido")})
     End Sub
 
     <Fact>
@@ -174,10 +174,16 @@ Public Class RenveDexTests
     End Sub
 
     <Fact>
-    Public Sub TickerListsNamedTrueAndOrderedByOrFail()
-        ' SQL Server reads the bare true as a column name and refuses OR in ORDER BY.
+    Public Sub TickerListNamedTrueFailsAndAllTickersFollowTheInstrumentBoxes()
+        ' SQL Server reads the bare true as a column name.
         Assert.Contains("'true'", Assert.Throws(Of SqlException)(Function() tickerDAL.getTickersWithoutName()).Message)
-        Assert.Throws(Of SqlException)(Function() tickerDAL.getAllTickers("", True, True, True, True, True, True, True))
+        Run("DELETE FROM instruments WHERE Idinstrument IN (1, 2)")
+        Run("INSERT INTO instruments (Idinstrument, instrument) VALUES (1, 'Accion'), (2, 'Bono Soberano')")
+        Run("INSERT INTO tickers (tick, countryId, tickers_activo) VALUES ('J16A', 2, 1), ('J16B', 2, 1)")
+        Run("INSERT INTO tickers_instrument (ticker, instrument) VALUES ('J16A', 1), ('J16B', 2)")
+        Dim ticks = Function(acciones As Boolean) tickerDAL.getAllTickers("J16", acciones, True, False, False, False, False, False).Select("", "tick").Select(Function(r) r("tick").ToString())
+        Assert.Equal({"J16A", "J16B"}, ticks(True))
+        Assert.Equal({"J16B"}, ticks(False))
     End Sub
 
     <Fact>
