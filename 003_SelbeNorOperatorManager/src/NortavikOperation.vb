@@ -142,12 +142,13 @@ Public Class NortavikOperation
     Private Function getParams(ByVal params As Hashtable) As Object
         Dim strParams As String = String.Empty
         Dim strEntreparentesis As String = String.Empty
+        If params Is Nothing Then Return String.Empty
         For Each key As String In params.Keys
             strParams += key & " = { " & params.Item(key) & " }, "
         Next
-        ' Trims only the trailing space, so one key gives "a = { 1 },". Empty params makes the
-        ' length -1, and Left throws ArgumentException. Nothing throws on the For Each above.
-        strEntreparentesis = Left(strParams, strParams.Length - 1)
+        ' Trims the trailing ", ", so one key gives "a = { 1 }". Empty or missing params give an
+        ' empty string.
+        If strParams.Length >= 2 Then strEntreparentesis = Left(strParams, strParams.Length - 2)
         Return strEntreparentesis
     End Function
 #End Region
@@ -377,7 +378,7 @@ Public Class NortavikOperation
                 strVal += key + " : " & "" & params.Item(key) & ""
                 If cont < params.Keys.Count Then strVal += ";"
             Next
-            strVal += "}"
+            strVal += ")"
         End If
         Return strVal
     End Function
@@ -475,7 +476,11 @@ Public Class NortavikOperation
         Dim v2 As String = String.Empty
         Dim result As String = String.Empty
         v1 = Me.getValue(Me._operando1, objetoOperable, objetoOperable2, dynamicOperandos1, dynamicOperandos2, autoValue)
-        v2 = Me.getValue(Me._operando2, objetoOperable, objetoOperable2, dynamicOperandos1, dynamicOperandos2, autoValue)
+        If TypeName(Me._operando2) = "String" Then
+            v2 = Me.getValue(Me._operando2, objetoOperable2, objetoOperable, dynamicOperandos2, dynamicOperandos1, autoValue)
+        Else
+            v2 = Me.getValue(Me._operando2, objetoOperable, objetoOperable2, dynamicOperandos1, dynamicOperandos2, autoValue)
+        End If
         Select Case Me._operador
             Case TEIOperadorOperacion.division
                 result = CDbl(v1) / CDbl(v2)
@@ -509,9 +514,9 @@ Public Class NortavikOperation
         If result = String.Empty Or result = "no data" Then
             Return "no data"
         ElseIf IsNumeric(result) Then
-            ' No decimals, rounded: 1234.5 becomes "1,235". Because the pattern has no required
-            ' digit, 0 formats as an empty string.
-            Return Format(CDbl(result), "##,##")
+            ' No decimals, rounded: 1234.5 becomes "1,235". The pattern has one required digit,
+            ' so 0 formats as "0".
+            Return Format(CDbl(result), "#,##0")
         Else
             Return result
         End If

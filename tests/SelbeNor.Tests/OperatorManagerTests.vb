@@ -35,7 +35,7 @@ Public Class OperatorManagerTests
         Assert.Equal(99.0, CDbl(open.operar(env)))
         Dim steps As New ArrayList
         Assert.Equal("False", New NortavikOperation("", s, "100", TO_.mayor, "open_", "", lag, Nothing).operar(env, steps))
-        Assert.Equal("{Func:nortavikWS.getData}.open_(lag : -1} : 99", steps(0))
+        Assert.Equal("{Func:nortavikWS.getData}.open_(lag : -1) : 99", steps(0))
     End Sub
 
     <Fact>
