@@ -56,8 +56,8 @@ Public Class operationBySTL
                 ' read.
                 tValue = directivas(d)
                 tValue = tValue.Replace(" ", String.Empty)
-                If tValue.Contains("=") Then
-                    processEquations(tValue)
+                If tValue.Contains("=") AndAlso Not tValue.Contains("<-") Then
+                    processEquations(Trim(directivas(d)))
                 ElseIf Not tValue.Contains("<-") Then
                     'Analizo comparaciones.
                     ' --  Patron a reemplazar
