@@ -104,8 +104,8 @@ Public Class ActionUC
     End Function
 
     Public Function getCant() As Double
-        ' An empty count box counts as 0 shares.
-        If txtCant.Text <> String.Empty Then
+        ' An empty or non-numeric count box counts as 0 shares.
+        If IsNumeric(txtCant.Text) Then
             Return CDbl(txtCant.Text)
         Else
             Return 0
@@ -134,6 +134,7 @@ Public Class ActionUC
 
     Private Sub labTicker_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles labTicker.DragDrop
         labTicker.Text = e.Data.GetData(GetType(System.String))
+        Me.BackColor = Color.Transparent
     End Sub
 
     Private Sub panAction_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panAction.DragEnter
@@ -148,6 +149,10 @@ Public Class ActionUC
     Private Sub panAction_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panAction.DragDrop
         ' A toolboxItemUC whose buttonType matches no case leaves type unchanged.
         Dim tool As toolboxItemUC = e.Data.GetData(GetType(toolboxItemUC))
+        If tool Is Nothing Then
+            Me.BorderStyle = BorderStyle.None
+            Return
+        End If
         Select Case tool.buttonType
             Case buttonToolbox.buy
                 type = SelbeNorOperatorManager.NortavikActionType.buy
