@@ -13,8 +13,10 @@ Public Class BarTickersHeaderRowUC
             _tick = value
             Me.labTicker.Text = _tick.description
 
-            Me.labColor.ForeColor = New Pen(Me.tick.color).Color
-            Me.labColor.BackColor = New Pen(Me.tick.color).Color
+            Using p As New Pen(Me.tick.color)
+                Me.labColor.ForeColor = p.Color
+                Me.labColor.BackColor = p.Color
+            End Using
             ' This relies on AutoSize having already resized labTicker from the text set above. A
             ' width of 36 puts the swatch at 24+4+36 = 64 and makes the control 96 wide.
             Me.labColor.Left = Me.labTicker.Left + 4 + Me.labTicker.Width
