@@ -29,7 +29,12 @@ Public Class BarTickersHeaderUC
         Dim i As Integer = 1
         Dim iLeft As Integer = 0
         If Not Me.tickers Is Nothing Then
+            Dim oldRows(Me.panTickers.Controls.Count - 1) As System.Windows.Forms.Control
+            Me.panTickers.Controls.CopyTo(oldRows, 0)
             Me.panTickers.Controls.Clear()
+            For Each oldRow As System.Windows.Forms.Control In oldRows
+                oldRow.Dispose()
+            Next
             ' The division is floating-point, so 120 tickers give 3 pages and an empty list gives
             ' 0.
             Me.pageCount = Math.Ceiling(Me.tickers.Count / Me.pageSize)
