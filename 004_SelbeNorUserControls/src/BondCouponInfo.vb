@@ -60,10 +60,12 @@ Public Class BondCouponInfo
 
     End Sub
 
-    Private Sub txtTasa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTasa.TextChanged
-        ' Redraws only while checked and numeric.
+    Private Sub txtTasa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTasa.TextChanged, chkDescontar.CheckedChanged
+        ' Redraws with the typed rate while checked and numeric; with rate 0 when unchecked.
         If Me.chkDescontar.Checked And IsNumeric(Me.txtTasa.Text) Then
             dibujar(CDbl(Me.txtTasa.Text))
+        ElseIf Not Me.chkDescontar.Checked Then
+            dibujar(0)
         End If
     End Sub
 End Class
