@@ -59,22 +59,30 @@ Public Class BondGeneralInfo
                 listadoRetornosSimultaneos.Add(bono.getHistoricalPriceDirty())
                 listadoRetornosSimultaneos.Add(bono.getHistoricalPriceClean())
 
-                Me.picReturns.Image = Image.FromFile(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalPriceDirty(), returnsConfig, listadoRetornosSimultaneos, Nothing, False, Nothing, Nothing))
+                Me.mostrarImagen(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalPriceDirty(), returnsConfig, listadoRetornosSimultaneos, Nothing, False, Nothing, Nothing))
 
                 returnsConfig.showCuadricula = False
                 returnsConfig.colorReturns = Brushes.Red
                 ' The clean series is drawn on top of the dirty chart by passing the current image
                 ' and True. The grid is turned off first so it is not drawn twice, and red sets
                 ' the clean line apart.
-                Me.picReturns.Image = Image.FromFile(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalPriceClean(), returnsConfig, listadoRetornosSimultaneos, Me.picReturns.Image, True, Nothing, Nothing))
+                Me.mostrarImagen(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalPriceClean(), returnsConfig, listadoRetornosSimultaneos, Me.picReturns.Image, True, Nothing, Nothing))
 
             ElseIf Me.optInteresesCorridos.Checked Then
-                Me.picReturns.Image = Image.FromFile(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalIntCorridos(), returnsConfig, Nothing, Nothing, False, Nothing, Nothing))
+                Me.mostrarImagen(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalIntCorridos(), returnsConfig, Nothing, Nothing, False, Nothing, Nothing))
 
             ElseIf Me.optRendimiento.Checked Then
-                Me.picReturns.Image = Image.FromFile(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalTIR(), returnsConfig, Nothing, Nothing, False, Nothing, Nothing))
+                Me.mostrarImagen(BrateBex.dibujar.dibujarRetornos(bono.getHistoricalTIR(), returnsConfig, Nothing, Nothing, False, Nothing, Nothing))
             End If
         End If
+    End Sub
+
+    Private Sub mostrarImagen(ByVal ruta As String)
+        Dim anterior As Image = Me.picReturns.Image
+        Using desdeArchivo As Image = Image.FromFile(ruta)
+            Me.picReturns.Image = New Bitmap(desdeArchivo)
+        End Using
+        If Not anterior Is Nothing Then anterior.Dispose()
     End Sub
 
     Private Sub BondGeneralInfo_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
