@@ -36,6 +36,8 @@ Public Class dataImporterFieldUC
     Private Sub optFecha_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFecha.CheckedChanged
         If (optFecha.Checked) Then
             txtNombre.Enabled = False
+        Else
+            txtNombre.Enabled = True
         End If
 
     End Sub
@@ -49,8 +51,8 @@ Public Class dataImporterFieldUC
         hash.Add("columnName", IIf(optFecha.Checked, "fecha", txtNombre.Text))
         ' With neither date nor numeric checked, the type falls back to "alfanumerica".
         hash.Add("columnType", IIf(optFecha.Checked, "fecha", IIf(optSerie.Checked, "numerica", "alfanumerica")))
-        hash.Add("include", chkRetorno.Checked)
-        hash.Add("doubleLine", chkImportar.Checked)
+        hash.Add("include", chkImportar.Checked)
+        hash.Add("doubleLine", chkRetorno.Checked)
 
         Return hash
     End Function
