@@ -18,13 +18,15 @@ Public Class DataReportUC
     Dim WithEvents dref As New SelbeNorDataRefresher.DataRefresher
 
     Public Sub fill(ByVal refType As refreshType)
-        ' This flag is static and turns off the cross-thread check for every control in the
-        ' process. It is needed here because fill also runs from dref's doRefresh event, which can
-        ' fire on the worker threads started below.
-        Control.CheckForIllegalCrossThreadCalls = False
+        ' fill also runs from dref's doRefresh event, which can fire on the worker threads started
+        ' below, so such calls are passed to the UI thread.
         ' Any exception skips the remaining counts and is swallowed, so those labels keep their
         ' previous text.
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New fillDelegate(AddressOf fill), refType)
+                Return
+            End If
             If refType = refreshType.EMPRESAS Or refType = refreshType.ALL Then
                 labEmpresas.Text = RenveDex.tickerDAL.getTickersCountByCountry("", 0)
                 labNoticias.Text = RenveDex.tickerDAL.getNewsCount()
@@ -48,6 +50,8 @@ Public Class DataReportUC
         End Try
     End Sub
 
+    Private Delegate Sub fillDelegate(ByVal refType As refreshType)
+
     Private Sub cmdLoadRetornos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoadRetornos.Click
         RaiseEvent loadRetornos()
     End Sub
@@ -55,8 +59,14 @@ Public Class DataReportUC
     Private Sub cmdNewsComplete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewsComplete.Click
         ' CInt fails on empty or non-numeric text, and Date fails on an impossible day or month;
         ' in either case loadNews is not raised.
-        Dim ini As New Date(CInt(txtYear.Text), CInt(txtMonth.Text), CInt(txtDay.Text))
-        Dim fin As New Date(CInt(txtYearEnd.Text), CInt(txtMonthEnd.Text), CInt(txtDayEnd.Text))
+        Dim ini As Date
+        Dim fin As Date
+        Try
+            ini = New Date(CInt(txtYear.Text), CInt(txtMonth.Text), CInt(txtDay.Text))
+            fin = New Date(CInt(txtYearEnd.Text), CInt(txtMonthEnd.Text), CInt(txtDayEnd.Text))
+        Catch ex As Exception
+            Exit Sub
+        End Try
         RaiseEvent loadNews(ini, fin, txtTicker.Text)
     End Sub
 
