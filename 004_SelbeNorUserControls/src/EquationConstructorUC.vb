@@ -143,8 +143,10 @@ Public Class EquationConstructorUC
     End Sub
 
     Private Sub EquationConstructorUC_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
+        Me.BackColor = Color.Transparent
         Dim toolItem As toolboxItemUC
         toolItem = CType(e.Data.GetData(GetType(toolboxItemUC)), toolboxItemUC)
+        If toolItem Is Nothing Then Return
         Dim ctrlToAdd As Object
         ctrlToAdd = New Object
         ' Only actions, conditions and operations create a control on drop.
@@ -161,6 +163,7 @@ Public Class EquationConstructorUC
             Case buttonToolbox.operation
                 addOperation(ctrlToAdd)
         End Select
+        If Not TypeOf ctrlToAdd Is Control Then Return
         ' e.X and e.Y are screen coordinates; subtracting this control's and its parent's offsets
         ' places the drop near the cursor, and needs Parent to be set.
         ctrlToAdd.Top = e.Y - Me.Top - Me.Parent.Top
@@ -259,27 +262,30 @@ Public Class EquationConstructorUC
             ' FileMode.Create overwrites an existing file.
             Dim destination As System.IO.FileStream = _
                 New System.IO.FileStream(file, System.IO.FileMode.Create)
-            Dim str As New System.IO.MemoryStream()
+            Try
+                Dim str As New System.IO.MemoryStream()
 
-            Dim xmlSer As System.Xml.Serialization.XmlSerializer
+                Dim xmlSer As System.Xml.Serialization.XmlSerializer
 
 
-            Dim objControl As Object
-            Dim arlControls As New ArrayList
-            ' Only canvas objects are written; each is stamped with the current strategy name
-            ' first so loading can restore it.
-            For Each objControl In Me.Controls
-                If Not (objControl.GetType.GetInterface("EquationConstructorObject") Is Nothing) Then
-                    objControl.nombre = txtNombre.Text
-                    arlControls.Add(objControl.saveSourceCode())
-                End If
-            Next
+                Dim objControl As Object
+                Dim arlControls As New ArrayList
+                ' Only canvas objects are written; each is stamped with the current strategy name
+                ' first so loading can restore it.
+                For Each objControl In Me.Controls
+                    If Not (objControl.GetType.GetInterface("EquationConstructorObject") Is Nothing) Then
+                        objControl.nombre = txtNombre.Text
+                        arlControls.Add(objControl.saveSourceCode())
+                    End If
+                Next
 
-            ' The ArrayList holds items of several types, so every serializable type must be
-            ' listed in getTypeSerialized or Serialize and Deserialize fail.
-            xmlSer = New System.Xml.Serialization.XmlSerializer(GetType(ArrayList), getTypeSerialized())
-            xmlSer.Serialize(destination, arlControls)
-            destination.Close()
+                ' The ArrayList holds items of several types, so every serializable type must be
+                ' listed in getTypeSerialized or Serialize and Deserialize fail.
+                xmlSer = New System.Xml.Serialization.XmlSerializer(GetType(ArrayList), getTypeSerialized())
+                xmlSer.Serialize(destination, arlControls)
+            Finally
+                destination.Close()
+            End Try
         End If
     End Sub
 
@@ -301,30 +307,35 @@ Public Class EquationConstructorUC
             ' The canvas is emptied before the file is opened.
             Me.limpiarOperandos()
             Dim source As System.IO.FileStream = New System.IO.FileStream(file, System.IO.FileMode.Open)
-            Dim str As New System.IO.MemoryStream()
+            Dim reader As System.Xml.XmlReader = Nothing
+            Try
+                Dim str As New System.IO.MemoryStream()
 
-            Dim xmlSer As System.Xml.Serialization.XmlSerializer
+                Dim xmlSer As System.Xml.Serialization.XmlSerializer
 
-            xmlSer = New System.Xml.Serialization.XmlSerializer(GetType(ArrayList), getTypeSerialized())
-            Dim readerSettings As New System.Xml.XmlReaderSettings()
-            ' DTDs are rejected and no resolver is set, so reading the file fetches no external
-            ' entities.
-            readerSettings.DtdProcessing = System.Xml.DtdProcessing.Prohibit
-            readerSettings.XmlResolver = Nothing
-            Dim reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(source, readerSettings)
-            Dim arlControls As ArrayList = DirectCast(xmlSer.Deserialize(reader), ArrayList)
-            ' Every item must be an EquationConstructorObjectSerializable and rebuilds its own
-            ' control; the last non-empty name read ends up in txtNombre.
-            For Each objControlSer In arlControls
-                objControl = DirectCast(objControlSer.getControl(), EquationConstructorObject)
-                objControl.loadSourceCode(objControlSer)
-                AddHandler objControl.delete, AddressOf eliminarOperando
-                Me.Controls.Add(objControl)
-                If objControl.nombre <> String.Empty Then
-                    Me.txtNombre.Text = objControl.nombre
-                End If
-            Next
-            source.Close()
+                xmlSer = New System.Xml.Serialization.XmlSerializer(GetType(ArrayList), getTypeSerialized())
+                Dim readerSettings As New System.Xml.XmlReaderSettings()
+                ' DTDs are rejected and no resolver is set, so reading the file fetches no external
+                ' entities.
+                readerSettings.DtdProcessing = System.Xml.DtdProcessing.Prohibit
+                readerSettings.XmlResolver = Nothing
+                reader = System.Xml.XmlReader.Create(source, readerSettings)
+                Dim arlControls As ArrayList = DirectCast(xmlSer.Deserialize(reader), ArrayList)
+                ' Every item must be an EquationConstructorObjectSerializable and rebuilds its own
+                ' control; the last non-empty name read ends up in txtNombre.
+                For Each objControlSer In arlControls
+                    objControl = DirectCast(objControlSer.getControl(), EquationConstructorObject)
+                    objControl.loadSourceCode(objControlSer)
+                    AddHandler objControl.delete, AddressOf eliminarOperando
+                    Me.Controls.Add(objControl)
+                    If objControl.nombre <> String.Empty Then
+                        Me.txtNombre.Text = objControl.nombre
+                    End If
+                Next
+            Finally
+                If reader IsNot Nothing Then reader.Close()
+                source.Close()
+            End Try
         End If
     End Sub
 
