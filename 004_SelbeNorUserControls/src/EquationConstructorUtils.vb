@@ -26,8 +26,10 @@ Public Class EquationConstructorUtils
                 Dim condition As NortavikOperation = getConditionByControl(DirectCast(ctrl, OperationUC), tickersInvolved)
                 ' A non-empty nombre overrides the per-control name on every condition, so all
                 ' conditions share it.
-                condition.nombreVariable = IIf(nombre <> String.Empty, nombre, DirectCast(ctrl, OperationUC).nombre)
-                tradingInstruction.conditions.Add(condition)
+                If Not condition Is Nothing Then
+                    condition.nombreVariable = IIf(nombre <> String.Empty, nombre, DirectCast(ctrl, OperationUC).nombre)
+                    tradingInstruction.conditions.Add(condition)
+                End If
             End If
             If LCase(TypeName(ctrl)) = LCase(g.ah(-1628908022)) Then
                 Dim action As New NortavikAction(DirectCast(ctrl, ActionUC).getTicker, DirectCast(ctrl, ActionUC).getCant, DirectCast(ctrl, ActionUC).getActionType, DirectCast(ctrl, ActionUC).getComision)
@@ -187,31 +189,35 @@ Public Class EquationConstructorUtils
                 getOperandoByControl(b, operando2, method2, params2, tickersInvolved)
             End If
 
-            Select Case DirectCast(ctrl.panOperator.Controls(0), toolboxItemUC).buttonType
-                Case buttonToolbox.suma
-                    opertorSapx = TEIOperadorOperacion.Suma
-                Case buttonToolbox.division
-                    opertorSapx = TEIOperadorOperacion.Division
-                Case buttonToolbox.multiplicacion
-                    opertorSapx = TEIOperadorOperacion.MULTIPLICACION
-                Case buttonToolbox.resta
-                    opertorSapx = TEIOperadorOperacion.RESTA
-                Case buttonToolbox.raiz
-                    opertorSapx = TEIOperadorOperacion.RAIZ
-                Case buttonToolbox.potencia
-                    opertorSapx = TEIOperadorOperacion.POW
-                Case buttonToolbox._and
-                    opertorSapx = TEIOperadorOperacion._AND
-                Case buttonToolbox._or
-                    opertorSapx = TEIOperadorOperacion._OR
-                Case buttonToolbox.mayor
-                    opertorSapx = TEIOperadorOperacion.MAYOR
-                Case buttonToolbox.menor
-                    opertorSapx = TEIOperadorOperacion.MENOR
-                Case buttonToolbox.igual
-                    opertorSapx = TEIOperadorOperacion.Igual
+            If ctrl.panOperator.Controls.Count > 0 Then
+                Select Case DirectCast(ctrl.panOperator.Controls(0), toolboxItemUC).buttonType
+                    Case buttonToolbox.suma
+                        opertorSapx = TEIOperadorOperacion.Suma
+                    Case buttonToolbox.division
+                        opertorSapx = TEIOperadorOperacion.Division
+                    Case buttonToolbox.multiplicacion
+                        opertorSapx = TEIOperadorOperacion.MULTIPLICACION
+                    Case buttonToolbox.resta
+                        opertorSapx = TEIOperadorOperacion.RESTA
+                    Case buttonToolbox.raiz
+                        opertorSapx = TEIOperadorOperacion.RAIZ
+                    Case buttonToolbox.potencia
+                        opertorSapx = TEIOperadorOperacion.POW
+                    Case buttonToolbox._and
+                        opertorSapx = TEIOperadorOperacion._AND
+                    Case buttonToolbox._or
+                        opertorSapx = TEIOperadorOperacion._OR
+                    Case buttonToolbox.mayor
+                        opertorSapx = TEIOperadorOperacion.MAYOR
+                    Case buttonToolbox.menor
+                        opertorSapx = TEIOperadorOperacion.MENOR
+                    Case buttonToolbox.igual
+                        opertorSapx = TEIOperadorOperacion.Igual
 
-            End Select
+                End Select
+            Else
+                setError(g.ah(-1628908105), ctrl, String.Empty)
+            End If
             Dim OperationResult As New NortavikOperation(ctrl.nombre, operando1, operando2, opertorSapx, method1, method2, params1, params2)
             Return OperationResult
         End If
