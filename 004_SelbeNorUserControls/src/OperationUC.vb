@@ -85,11 +85,11 @@ Public Class OperationUC
 
     Private Sub panOperator_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panOperator.DragDrop
 
+        Dim button As toolboxItemUC = CType(e.Data.GetData(GetType(toolboxItemUC)), toolboxItemUC)
+        If button Is Nothing Then Exit Sub
+
         ' Only one operator control may sit in the slot, so the old one is removed first.
         panOperator.Controls.Clear() 'solo puede haber un control
-
-
-        Dim button As toolboxItemUC = CType(e.Data.GetData(GetType(toolboxItemUC)), toolboxItemUC)
 
         addOperator(button.buttonType)
     End Sub
@@ -212,6 +212,7 @@ Public Class OperationUC
 
         ' Every slot holds at most one control. The layout, search and save code all read only
         ' Item(0).
+        If pan.Controls.Count > 0 AndAlso Not pan.Controls.Item(0).Equals(control) Then pan.Controls.Item(0).Dispose()
         pan.Controls.Clear() 'solo puede haber un control
         pan.Controls.Add(control)
 
@@ -400,7 +401,7 @@ Public Class OperationUC
             Return True
         End If
         If panOperando1.Controls.Count > 0 Then
-            Return CType(panOperando1.Controls.Item(0), EquationConstructorObject).findObject(obj)
+            If CBool(CType(panOperando1.Controls.Item(0), EquationConstructorObject).findObject(obj)) Then Return True
         End If
         If panOperando2.Controls.Count > 0 Then
             Return CType(panOperando2.Controls.Item(0), EquationConstructorObject).findObject(obj)
