@@ -18,6 +18,9 @@ Public Class PortfolioMetrics
         If Not filled Then
             Dim portfolio As New DortaRio.Portfolio(portfolioId)
             Dim i As Integer = 0
+            For k As Integer = Me.panMetrics.Controls.Count - 1 To 0 Step -1
+                Me.panMetrics.Controls(k).Dispose()
+            Next
             Me.panMetrics.Controls.Clear()
             For Each metrica As metric In metrics
                 Dim metricData As ArrayList = portfolio.getHistoricMetric(metrica.type, metrica.subtype)
