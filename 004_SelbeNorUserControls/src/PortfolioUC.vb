@@ -73,8 +73,8 @@ Public Class PortfolioUC
     End Sub
 
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
-        ' Only "Capital Neto" selects MARKET_CAP; any other item, or no selection, uses NET_CAP.
-        loadDiversificatedGraphs(IIf(cmbMostrar.SelectedItem = "Capital Neto", metrics.MARKET_CAP, metrics.NET_CAP))
+        ' Only "Capital Neto" selects NET_CAP; any other item, or no selection, uses MARKET_CAP.
+        loadDiversificatedGraphs(IIf(cmbMostrar.SelectedItem = "Capital Neto", metrics.NET_CAP, metrics.MARKET_CAP))
     End Sub
 
     Public Sub loadDiversificatedGraphs(ByVal show As String)
