@@ -17,9 +17,11 @@ Public Class selbeNorTab
         If Not ivbFirstTabVisible Then
             ' Paints white over the strip to the right of the last tab and along the left edge,
             ' hiding the default background.
-            e.Graphics.FillRectangle(New Pen(Color.White).Brush, Me.GetTabRect(Me.TabPages.Count - 1).X + Me.GetTabRect(Me.TabPages.Count - 1).Width, 0, 4000, 4000)
-            e.Graphics.FillRectangle(New Pen(Color.White).Brush, 0, 0, 2, 4000)
-            e.Graphics.FillRectangle(New Pen(Color.White).Brush, 0, 21, 10, 4000)
+            Using whiteBrush As New SolidBrush(Color.White)
+                e.Graphics.FillRectangle(whiteBrush, Me.GetTabRect(Me.TabPages.Count - 1).X + Me.GetTabRect(Me.TabPages.Count - 1).Width, 0, 4000, 4000)
+                e.Graphics.FillRectangle(whiteBrush, 0, 0, 2, 4000)
+                e.Graphics.FillRectangle(whiteBrush, 0, 21, 10, 4000)
+            End Using
         End If
 
 
@@ -65,6 +67,7 @@ Public Class selbeNorTab
 
         linearGradientBrush.Dispose()
         tabTextBrush.Dispose()
+        stringFlags.Dispose()
     End Sub
 
 End Class
