@@ -54,6 +54,9 @@ Public Class TickersGridUC
     Public Function fillGrid(ByVal _dt As DataTable)
         ddata = _dt
 
+        Do While panTickers.Controls.Count > 0
+            panTickers.Controls(0).Dispose()
+        Loop
         panTickers.Controls.Clear()
 
         ' Pages round up, so 2805 rows at 50 per page give 57 pages; with no rows pageCount is 0.
@@ -186,7 +189,7 @@ Public Class TickersGridUC
 
     Public Sub close()
 
-        Me.Finalize()
+        Me.Dispose()
 
     End Sub
 
