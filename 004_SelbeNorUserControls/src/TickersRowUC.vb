@@ -24,6 +24,7 @@ Public Class TickersRowUC
 
     Private VarPortfolio As Portfolio
     Private th As System.Threading.Thread
+    Private stopRefresh As Boolean = False
 
     Public parentId As String
     ''' <summary>
@@ -242,9 +243,10 @@ Public Class TickersRowUC
                 Me.labPortfolioName.Text = data("Name")
                 Me.panPortfolio.Location = New Point(0, 0)
                 VarPortfolio = New DortaRio.Portfolio(Me.data("idPortfolio"))
-                ' refreshPortfolio never returns, so this thread keeps updating the row once a
-                ' minute for as long as it runs.
+                ' refreshPortfolio runs until close is called or the row is disposed, so this
+                ' thread keeps updating the row once a minute until then.
                 th = New System.Threading.Thread(AddressOf Me.refreshPortfolio)
+                th.IsBackground = True
                 th.Start()
 
             Case rowType.free
@@ -318,15 +320,16 @@ Public Class TickersRowUC
 
 
             Case rowType.ticker
-                SeatchInControl(Me.labName, search)
-                SeatchInControl(Me.labSector1, search)
-                SeatchInControl(Me.labSector2, search)
-                ' Each SeatchInControl call sets the row background, so the last control checked
-                ' decides the row colour. For ticker rows that control is chkTicker.
-                SeatchInControl(Me.chkTicker, search)
+                ' Each SeatchInControl call sets the row background, so the row is highlighted
+                ' again when any of its controls matched. Or calls all four, so each is coloured.
+                If CBool(SeatchInControl(Me.labName, search)) Or CBool(SeatchInControl(Me.labSector1, search)) Or _
+                    CBool(SeatchInControl(Me.labSector2, search)) Or CBool(SeatchInControl(Me.chkTicker, search)) Then
+                    Me.BackColor = Color.Beige
+                End If
             Case rowType.index
-                SeatchInControl(Me.labNombreIndex, search)
-                SeatchInControl(Me.labTickerIndex, search)
+                If CBool(SeatchInControl(Me.labNombreIndex, search)) Or CBool(SeatchInControl(Me.labTickerIndex, search)) Then
+                    Me.BackColor = Color.Beige
+                End If
             Case rowType.portfolio
                 SeatchInControl(Me.labPortfolioName, search)
 
@@ -358,9 +361,11 @@ Public Class TickersRowUC
         If InStr(LCase(ControlToSearch.Text), SearchText) > 0 Then
             ControlToSearch.ForeColor = Color.Red
             Me.BackColor = Color.Beige
+            retorno = True
         Else
             ControlToSearch.ForeColor = Color.Black
             Me.BackColor = Color.White
+            retorno = False
         End If
 
         Return retorno
@@ -380,26 +385,21 @@ Public Class TickersRowUC
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub refreshPortfolio()
-        ' This is a shared setting, so it turns off the cross-thread check for every control in
-        ' the process. The label updates below run on the worker thread.
-        Control.CheckForIllegalCrossThreadCalls = False
-
+        ' The label updates are marshalled to the thread that owns the control.
         Do
+            If stopRefresh OrElse Me.IsDisposed Then Exit Do
+
             Dim renta As Double = VarPortfolio.getResult
 
-            If renta < 0 Then
-                Me.labResult.ForeColor = Color.Red
-            ElseIf renta > 0 Then
-                Me.labResult.ForeColor = Color.Green
-            Else
-                Me.labResult.ForeColor = Color.Black
-            End If
-
-            ' For example, 2.5 shows as "+2.5 %" and 0 shows as "0 %".
-            Me.labResult.Text = CType(IIf(renta > 0, "+", String.Empty), String) & CType(renta, String) & " %"
-
-            ' The parts are not zero-padded, so five past nine shows as "9:5".
-            Me.labLastRefresh.Text = Now.Day & "/" & Now.Month & "/" & Now.Year & "-" & Now.Hour & ":" & Now.Minute
+            Try
+                If Me.InvokeRequired Then
+                    Me.Invoke(New Action(Of Double)(AddressOf showResult), renta)
+                Else
+                    showResult(renta)
+                End If
+            Catch ex As InvalidOperationException
+                Exit Do
+            End Try
 
             ' 60000 ms is one minute between refreshes.
             Threading.Thread.Sleep(60000)
@@ -407,7 +407,24 @@ Public Class TickersRowUC
         Loop
 
     End Sub
+
+    Private Sub showResult(ByVal renta As Double)
+        If renta < 0 Then
+            Me.labResult.ForeColor = Color.Red
+        ElseIf renta > 0 Then
+            Me.labResult.ForeColor = Color.Green
+        Else
+            Me.labResult.ForeColor = Color.Black
+        End If
+
+        ' For example, 2.5 shows as "+2.5 %" and 0 shows as "0 %".
+        Me.labResult.Text = CType(IIf(renta > 0, "+", String.Empty), String) & CType(renta, String) & " %"
+
+        ' The parts are not zero-padded, so five past nine shows as "9:5".
+        Me.labLastRefresh.Text = Now.Day & "/" & Now.Month & "/" & Now.Year & "-" & Now.Hour & ":" & Now.Minute
+End Sub
     Public Sub close()
+        stopRefresh = True
         Me.Finalize()
     End Sub
 #End Region
