@@ -20,7 +20,7 @@ Public Class covarMatrixUC
 
         ' The ticker must be in the list before fill, which rebuilds the whole matrix from it. The
         ' white background undoes the highlight set on drag enter.
-        Me.tickers.Add(e.Data.GetData(GetType(String)))
+        If Not Me.tickers.Contains(e.Data.GetData(GetType(String))) Then Me.tickers.Add(e.Data.GetData(GetType(String)))
         Me.fill(currType)
         Me.BackColor = Color.White
     End Sub
@@ -71,7 +71,7 @@ Public Class covarMatrixUC
             If type <> matrixType.returns Then
                 dr1 = RenveDex.CovarianceDAL.getReturnsByTicker(Me.tickers.Item(i), dtInicio, dtFinal, filtro)
                 ' Hashtable.Add throws ArgumentException for a key already present, so a ticker
-                ' dropped twice makes fill fail here, or on the base-100 table in returns mode.
+                ' listed twice makes fill fail here, or on the base-100 table in returns mode.
                 retornos.Add(Me.tickers.Item(i), dr1)
                 ' Standard deviation and mean are kept in percent for the distribution charts.
                 stdevs.Add(Me.tickers.Item(i), SelbeNorUtils.Stats.getStDev(dr1, 0, dr1.Rows.Count - 1, "Retornos") * 100)
@@ -176,14 +176,27 @@ Public Class covarMatrixUC
         ' dt gets one row per ticker pair, so its square root is the side of the grid; 3 tickers
         ' give 9 rows and a 3 by 3 matrix.
         Dim ctrMat As New matrixUC(Math.Sqrt(dt.Rows.Count), Math.Sqrt(dt.Rows.Count), dt, Me.tickers, descriptions)
+        Do While Me.panMatrix.Controls.Count > 0
+            Dim oldCtl As Control = Me.panMatrix.Controls(0)
+            Me.disposeImages(oldCtl)
+            oldCtl.Dispose()
+        Loop
         Me.panMatrix.Controls.Clear()
         Me.panMatrix.Controls.Add(ctrMat)
 
     End Sub
 
+    Private Sub disposeImages(ByVal ctl As Control)
+        Dim pic As PictureBox = TryCast(ctl, PictureBox)
+        If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then pic.Image.Dispose()
+        For Each child As Control In ctl.Controls
+            disposeImages(child)
+        Next
+    End Sub
+
 
     Private Sub panMatrix_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panMatrix.DragDrop
-        Me.tickers.Add(e.Data.GetData(GetType(String)))
+        If Not Me.tickers.Contains(e.Data.GetData(GetType(String))) Then Me.tickers.Add(e.Data.GetData(GetType(String)))
         Me.fill(currType)
         Me.BackColor = Color.White
 
