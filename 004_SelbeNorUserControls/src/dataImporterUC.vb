@@ -72,7 +72,7 @@ Public Class dataImporterUC
         Dim values_role As String() = line_values.Split(",")
 
         For index As Integer = 0 To values_role.Length - 1
-            itemConfig = New dataImporterFieldUC(IIf(chkTitles.Checked, values_title(index), String.Empty), values_role(index), index + 1)
+            itemConfig = New dataImporterFieldUC(If(chkTitles.Checked, values_title(index), String.Empty), values_role(index), index + 1)
             itemConfig.Top = index * itemConfig.Height
             panFields.Controls.Add(itemConfig)
         Next
