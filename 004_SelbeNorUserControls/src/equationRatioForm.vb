@@ -56,8 +56,10 @@ Public Class equationRatioForm
             Dim innerCouner As Integer
             ' Rnd gives a value from 0 up to 1, so rounding into Integer yields 0 to 100000;
             ' 0.123456 becomes 12346.
-            innerCouner = Rnd(1) * 100000
-            ratio.sourceCode = AppDomain.CurrentDomain.BaseDirectory + "myOperations\" + CStr(innerCouner) + ".txt"
+            Do
+                innerCouner = Rnd(1) * 100000
+                ratio.sourceCode = AppDomain.CurrentDomain.BaseDirectory + "myOperations\" + CStr(innerCouner) + ".txt"
+            Loop While System.IO.File.Exists(ratio.sourceCode)
             myEquationManager.save(ratio.sourceCode)
 
 
