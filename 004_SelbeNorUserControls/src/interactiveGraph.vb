@@ -19,6 +19,7 @@ Public Class interactiveGraph
     Private Sub getClickObject(ByVal x As Integer, ByVal y As Integer)
         ' The bounds are equal, so a row matches only when both coordinates equal the click point
         ' exactly; only the first match is raised and a miss raises nothing.
+        If auxDt Is Nothing Then Exit Sub
         Dim dr() As DataRow = auxDt.Select("xCoord >= " & x & _
                                                    " and xCoord <= " & x & _
                                                    " and yCoord >= " & y & _
@@ -28,7 +29,7 @@ Public Class interactiveGraph
     Public Sub dibujarPointGraph(ByVal dt1 As DataTable, ByVal dt2 As DataTable, ByVal field1 As String, ByVal field2 As String, ByVal conf As BrateBex.pointChartConfig, ByVal specials As ArrayList)
         image.Width = Me.Width
         image.Height = Me.Height
-        img = BrateBex.dibujar.dibujarPointGraph(dt1, dt1, field1, field2, conf, specials, auxDt)
+        img = BrateBex.dibujar.dibujarPointGraph(dt1, dt2, field1, field2, conf, specials, auxDt)
         ' Load treats img as a file path or URL.
         image.Load(img)
     End Sub
