@@ -41,7 +41,7 @@ Public Class processWorking
             If Not feriado Then
                 ' Runs only on every tenth non-feriado call, and only once a previous sample
                 ' exists, since a zero lastProcessTime converts to False.
-                If count Mod 10 = 0 AndAlso lastProcessTime Then
+                If count Mod 10 = 0 AndAlso lastProcessTime AndAlso day <> lastProcessDay Then
 
                     Dim nowProcess As Long = DateTime.Now.Ticks - lastProcessTime
                     ' Ticks are 100 ns, so 25,000,000 ticks give 2.5 seconds.
@@ -51,7 +51,7 @@ Public Class processWorking
                     ' interval: 90 left and 10 done in 2.5 s gives 22.5, stored as 22.
                     dias = (days - day) / ordensProcessadasGlobal * segundos
 
-                    labEstimateTime.Text = dias & " dias restantes"
+                    labEstimateTime.Text = dias & " segundos restantes"
                 End If
                 lastProcessTime = DateTime.Now.Ticks
                 lastProcessDay = day

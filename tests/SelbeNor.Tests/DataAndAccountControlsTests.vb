@@ -200,7 +200,7 @@ Public Class DataAndAccountControlsTests
         Dim bar As ProgressBar = F(Of ProgressBar)(pw, "progressProcess")
         Assert.Equal({110, 200}, {bar.Value, bar.Maximum})
         Assert.Equal("dia 11", F(Of Label)(pw, "labSubtitulo").Text)
-        Assert.EndsWith(" dias restantes", F(Of Label)(pw, "labEstimateTime").Text)
+        Assert.EndsWith(" segundos restantes", F(Of Label)(pw, "labEstimateTime").Text)
         F(Of Button)(pw, "cmdCancelar").PerformClick()
         Assert.True(pw.cancelled AndAlso pw.IsDisposed)
     End Sub
