@@ -55,9 +55,9 @@ Public Class returnsUC
         ' Starts at 1 because each row uses the previous row's Close, so row 0 gets no return and
         ' retornos holds Rows.Count - 1 values.
         For i = 1 To data.Rows.Count - 1
-            ' Previous Close over this Open, so the rows must be in date order.
-            data.Rows(i)("Return") = data.Rows(i - 1)("Close") / data.Rows(i)("Open")
-            data.Rows(i)("LnReturn") = Math.Log(data.Rows(i - 1)("Close") / data.Rows(i)("Open"))
+            ' This Close over the previous Close, so the rows must be in date order.
+            data.Rows(i)("Return") = data.Rows(i)("Close") / data.Rows(i - 1)("Close")
+            data.Rows(i)("LnReturn") = Math.Log(data.Rows(i)("Close") / data.Rows(i - 1)("Close"))
             retornos.Add(data.Rows(i)("LnReturn"))
         Next
 
