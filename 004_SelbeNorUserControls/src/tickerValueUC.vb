@@ -73,7 +73,7 @@ Public Class TickerValueUC
 
     End Sub
     Private Sub labTicker_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles labTicker.DragLeave
-        Me.BackColor = Color.Transparent
+        Me.BackColor = If(type = tickerValueType.portfolio, Color.LightGray, Color.Wheat)
     End Sub
 
     Private Sub labTicker_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles labTicker.DragDrop
@@ -88,12 +88,13 @@ Public Class TickerValueUC
     End Sub
 
     Private Sub labValue_dragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles labValue.DragLeave
-
+        Me.BackColor = If(type = tickerValueType.portfolio, Color.LightGray, Color.Wheat)
     End Sub
 
     Private Sub labValue_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles labValue.DragDrop
         ' Only drops that carry a toolboxItemUC are handled here.
         Dim var As toolboxItemUC = e.Data.GetData(GetType(toolboxItemUC))
+        If var Is Nothing Then Exit Sub
         Dim name As String = var.getFunctionName
         ' Only the label is upper-cased; the loader gets the name as dropped.
         labValue.Text = UCase(name)
