@@ -57,7 +57,7 @@ Public Class Monitor
                 Tray.labCount.Text = newCount
                 Tray.Show()
                 Dim t As New Thread(AddressOf closeAlertDelayed)
-                t.Start()
+                t.Start(news)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -68,35 +68,35 @@ Public Class Monitor
         CType(sender, Label).ForeColor = Color.Green
     End Sub
     Private Sub labClick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim n As New News
-        n.setNews(sender.Text)
-        n.ShowDialog()
+        Using n As New News
+            n.setNews(sender.Text)
+            n.ShowDialog()
+        End Using
     End Sub
     Private Sub labMouseLeave(ByVal sender As Object, ByVal e As EventArgs)
         CType(sender, Label).ForeColor = Color.Black
     End Sub
 
-    Private Delegate Sub closeAlertDelegate()
+    Private Delegate Sub closeAlertDelegate(ByVal popup As TrayMessage)
     ''' <summary>
-    ''' Closes whichever popup news holds at call time.
+    ''' Closes the given popup, and clears news if it still holds that popup.
     ''' </summary>
-    Private Sub closeAlert()
+    Private Sub closeAlert(ByVal popup As TrayMessage)
         If Me.InvokeRequired Then
             Dim d As New closeAlertDelegate(AddressOf closeAlert)
-            Me.Invoke(d)
-        Else : If Not news Is Nothing Then
-                news.Hide()
-                news.Close()
-                news = Nothing
-            End If
+            Me.Invoke(d, popup)
+        Else
+            popup.Hide()
+            popup.Close()
+            If news Is popup Then news = Nothing
         End If
     End Sub
     ''' <summary>
     ''' Runs on its own thread so the five-second wait does not block the form.
     ''' </summary>
-    Private Sub closeAlertDelayed()
+    Private Sub closeAlertDelayed(ByVal popup As Object)
         Thread.Sleep(5000)
-        closeAlert()
+        closeAlert(popup)
     End Sub
 
 End Class
