@@ -78,13 +78,13 @@ Public Class desktopTicker
 
 
     Private Sub desktopTicker_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        ' Reactivating on Deactivate and on Leave pulls focus back to this window whenever another
-        ' window takes it.
-        Me.Activate()
+        ' On Deactivate and on Leave the window stays on top without taking focus back from
+        ' the window that now has it.
+        Me.TopMost = True
     End Sub
 
     Private Sub desktopTicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
-        Me.Activate()
+        Me.TopMost = True
     End Sub
 
     Private Sub desktopTicker_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
