@@ -49,6 +49,8 @@ Public Class Graph
     Private Shared gris As New SolidBrush(Color.FromArgb(101, 101, 101))
     Private Shared lapizVerde As New Pen(Color.FromArgb(5, 218, 100))
     Private Shared lapizBlue As New Pen(Color.FromArgb(149, 218, 230))
+    Private Shared lapizChocolate As New Pen(Color.Chocolate, 2)
+    Private Shared lapizSeleccion As New Pen(Color.DarkRed, 3)
     Private Shared yScreenPoint As Integer = 300
     Private Shared xScreen As Integer = 0
 #End Region
@@ -183,7 +185,7 @@ Public Class Graph
                 ' Y is a Single, so a Double.MaxValue stored in it becomes positive infinity,
                 ' which fails the test below and prints "infinito". When X equals Y, only one
                 ' value is written.
-                gr.DrawString("" & tramo.X & IIf((Not tramo.Y = tramo.X), " - " & IIf(tramo.Y < Double.MaxValue, "" & tramo.Y, "infinito"), String.Empty), New Font(fuentePrincipal, 10, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), Brushes.Black, XTramos + 10, YTramos + yCorrection)
+                gr.DrawString("" & tramo.X & IIf((Not tramo.Y = tramo.X), " - " & IIf(tramo.Y < Double.MaxValue, "" & tramo.Y, "infinito"), String.Empty), fuente, Brushes.Black, XTramos + 10, YTramos + yCorrection)
                 yCorrection += YCostoCartera
             Next
         Next
@@ -252,14 +254,16 @@ Public Class Graph
             ' it moves both. Starting at 171 leaves the axis column at 170 undrawn. Beige minor
             ' lines every 5 pixels appear only with mostrarValores.
             If (startX - comienzo_X) Mod yDescEjeY = 0 Then
-                Dim myPen As New Pen(Drawing.Color.Black)
-                myPen.DashStyle = Drawing2D.DashStyle.Dot
-                gr.DrawLine(myPen, startX, comienzo_Y, startX, fin_Y)
-            Else
-                If mostrarValores And (startX - comienzo_X) Mod 5 = 0 Then
-                    Dim myPen As New Pen(Drawing.Color.Beige)
+                Using myPen As New Pen(Drawing.Color.Black)
                     myPen.DashStyle = Drawing2D.DashStyle.Dot
                     gr.DrawLine(myPen, startX, comienzo_Y, startX, fin_Y)
+                End Using
+            Else
+                If mostrarValores And (startX - comienzo_X) Mod 5 = 0 Then
+                    Using myPen As New Pen(Drawing.Color.Beige)
+                        myPen.DashStyle = Drawing2D.DashStyle.Dot
+                        gr.DrawLine(myPen, startX, comienzo_Y, startX, fin_Y)
+                    End Using
                 End If
             End If
             startX = startX + 1
@@ -268,13 +272,15 @@ Public Class Graph
         Dim startY = fin_Y + 1
         While startY <= comienzo_Y
             If (startY - fin_Y) Mod yDescEjeY = 0 Then
-                Dim myPen As New Pen(Drawing.Color.Black)
-                myPen.DashStyle = Drawing2D.DashStyle.Dot
-                gr.DrawLine(myPen, comienzo_X, startY, Fin_X, startY)
+                Using myPen As New Pen(Drawing.Color.Black)
+                    myPen.DashStyle = Drawing2D.DashStyle.Dot
+                    gr.DrawLine(myPen, comienzo_X, startY, Fin_X, startY)
+                End Using
             ElseIf (startY - fin_Y) Mod 5 = 0 Then
-                Dim myPen As New Pen(Drawing.Color.Beige)
-                myPen.DashStyle = Drawing2D.DashStyle.Dot
-                gr.DrawLine(myPen, comienzo_X, startY, Fin_X, startY)
+                Using myPen As New Pen(Drawing.Color.Beige)
+                    myPen.DashStyle = Drawing2D.DashStyle.Dot
+                    gr.DrawLine(myPen, comienzo_X, startY, Fin_X, startY)
+                End Using
             End If
             startY = startY + 1
         End While
@@ -285,7 +291,9 @@ Public Class Graph
             ' Labels are placed every 50 pixels, from 220 to 670. Example: with precioMaximo 100
             ' the label at 220 reads 9.62.
             If (startX - comienzo_X) Mod 50 = 0 Then
-                gr.DrawString(Format(getPriceByXLocation(startX), "#.##"), New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte), False), Brushes.Black, startX - 10, 6)
+                Using fuenteEje As New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte), False)
+                    gr.DrawString(Format(getPriceByXLocation(startX), "#.##"), fuenteEje, Brushes.Black, startX - 10, 6)
+                End Using
             End If
             startX = startX + 1
         End While
@@ -323,11 +331,13 @@ Public Class Graph
         If Not pointsExtra Is Nothing Then
             For Each prevPoint In pointsExtra
                 Dim solidPoint As PointF = getPoint(prevPoint, escalaTiempo)
+                If Not pen Is pencil Then pen.Dispose()
                 pen = New Pen(Color.Blue, 3)
                 gr.DrawLine(pen, solidPoint.X - 5, solidPoint.Y - 5, solidPoint.X + 5, solidPoint.Y + 5)
                 gr.DrawLine(pen, solidPoint.X + 5, solidPoint.Y - 5, solidPoint.X - 5, solidPoint.Y + 5)
             Next
         End If
+        If Not pen Is pencil Then pen.Dispose()
         Return True
     End Function
     Private Shared Function getPoint(ByVal yield As PointF, ByVal meses As Double) As PointF
@@ -501,7 +511,7 @@ Public Class Graph
             Dim startPoint As New PointF
             Dim startPointTeorico As New PointF
             Dim startPointTeoricoConAlmacenamiento As New PointF
-            Dim pen As New Pen(Color.Chocolate, 2)
+            Dim pen As Pen = lapizChocolate
             Dim contador = 0
             If Not escenarioTasa Then
                 dibujarEscalaTiempo(gr)
@@ -525,14 +535,14 @@ Public Class Graph
                             pen = instrumento.getPen
                             removeOneClicked(instrumento)
                         Else
-                            pen = New Pen(Pens.DarkRed.Brush, 3)
+                            pen = lapizSeleccion
                             clickedPoints.Add(clicked)
                             selectedNode = clicked
                             dibujarLineas(getOneClicked(instrumento), gr)
                         End If
                         processedClicks.Add(clicked)
                     ElseIf viewClick(instrumento) Then
-                        pen = New Pen(Pens.DarkRed.Brush, 3)
+                        pen = lapizSeleccion
                         dibujarLineas(getOneClicked(instrumento), gr)
                     Else
                         pen = instrumento.getPen
@@ -719,24 +729,26 @@ Public Class Graph
     End Function
     Public Shared Function dibujarTickerReferenciaFuturo(ByVal ticker As String, ByVal vencimiento As String, ByVal color As Brush, ByVal count As Integer, ByRef gr As Graphics)
         color = Brushes.Black
-        gr.FillRectangle(Brushes.Gold, 890, 5, 400, 100)
-        gr.DrawString("Ticker: " & ticker, New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 10 + count * 15)
-        gr.DrawString("Vto: " & vencimiento, New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 20 + count * 15)
-        gr.DrawString("Exchange: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 30 + count * 15)
-        gr.DrawString("Broker: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 40 + count * 15)
-        gr.DrawString("Instrumento: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 50 + count * 15)
-        gr.DrawString("Mercado: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 60 + count * 15)
-        gr.DrawString("Instrumento: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 900, 70 + count * 15)
-        gr.FillRectangle(Brushes.Gold, 30, 468, 750, 130)
-        gr.DrawString("Cantidad: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 468 + count * 15)
-        gr.DrawString("Precio: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 478 + count * 15)
-        gr.DrawString("Cashflow: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 488 + count * 15)
-        gr.DrawString("Tasa: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 498 + count * 15)
-        gr.DrawString("Accrued Interes: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 508 + count * 15)
-        gr.DrawString("Vto: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 518 + count * 15)
-        gr.DrawString("Carry: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 528 + count * 15)
-        gr.DrawString("Theta: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 538 + count * 15)
-        gr.DrawString("Gamma: ", New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte)), color, 40, 548 + count * 15)
+        Using fuenteDetalle As New Font(fuentePrincipal, 8, FontStyle.Bold, GraphicsUnit.Pixel, CType(0, Byte))
+            gr.FillRectangle(Brushes.Gold, 890, 5, 400, 100)
+            gr.DrawString("Ticker: " & ticker, fuenteDetalle, color, 900, 10 + count * 15)
+            gr.DrawString("Vto: " & vencimiento, fuenteDetalle, color, 900, 20 + count * 15)
+            gr.DrawString("Exchange: ", fuenteDetalle, color, 900, 30 + count * 15)
+            gr.DrawString("Broker: ", fuenteDetalle, color, 900, 40 + count * 15)
+            gr.DrawString("Instrumento: ", fuenteDetalle, color, 900, 50 + count * 15)
+            gr.DrawString("Mercado: ", fuenteDetalle, color, 900, 60 + count * 15)
+            gr.DrawString("Instrumento: ", fuenteDetalle, color, 900, 70 + count * 15)
+            gr.FillRectangle(Brushes.Gold, 30, 468, 750, 130)
+            gr.DrawString("Cantidad: ", fuenteDetalle, color, 40, 468 + count * 15)
+            gr.DrawString("Precio: ", fuenteDetalle, color, 40, 478 + count * 15)
+            gr.DrawString("Cashflow: ", fuenteDetalle, color, 40, 488 + count * 15)
+            gr.DrawString("Tasa: ", fuenteDetalle, color, 40, 498 + count * 15)
+            gr.DrawString("Accrued Interes: ", fuenteDetalle, color, 40, 508 + count * 15)
+            gr.DrawString("Vto: ", fuenteDetalle, color, 40, 518 + count * 15)
+            gr.DrawString("Carry: ", fuenteDetalle, color, 40, 528 + count * 15)
+            gr.DrawString("Theta: ", fuenteDetalle, color, 40, 538 + count * 15)
+            gr.DrawString("Gamma: ", fuenteDetalle, color, 40, 548 + count * 15)
+        End Using
         Return True
     End Function
 #End Region
