@@ -61,6 +61,7 @@ Public Class GraphContable
             pen.DashStyle = Drawing2D.DashStyle.Dash
             Dim iHor2 As Integer = CInt(j * 10 + (iDes * 65) + 100)
             gr.DrawLine(pen, iHor2 - 5, 10, iHor2 - 5, i * 10)
+            pen.Dispose()
         Next
 
         drawAnotaciones(maxIVer, anotaciones, gr)
@@ -135,6 +136,7 @@ Public Class GraphContable
                         ' A trend line needs the previous year, so it starts from the second year.
                         If nroAno > 0 Then
                             value_ant = valores(posIn)(posOut)(nroAno - 1)
+                            posX_ant = posX - (variableIn.Count * (variableOut.Count * config.espacioEntreVariablesOut + config.espacioEntreVariablesIn) + config.espacioEntreAnos)
                             posYValueAnt = getAlturaBarra(value_ant, valores, config)
                             If config.showLines Then
                                 Dim pen As New Drawing.Pen(Color.Blue)
