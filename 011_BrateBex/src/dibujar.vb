@@ -47,6 +47,8 @@ Public Module dibujar
         ' This JPEG copy is the base that dibujarPunteroMouse loads, so that method needs a prior
         ' call to this one.
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "save.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "grafico_interactivo_from_dibujarValoresCartera_ESCALA.bmp"
 
     End Function
@@ -61,6 +63,8 @@ Public Module dibujar
             Graph.dibujarPunteroMouse(x, y, Graficos)
         End If
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "graficoMouseOver.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "graficoMouseOver.jpg"
 
     End Function
@@ -83,6 +87,8 @@ Public Module dibujar
         Graph.dibujarNodoBinomial(nodoInicial, 1, 1, 0, Graficos, escalaBinomial, maxLevel)
 
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "grafico_interactivo_from_dibujarValoresCartera_ESCALA.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "grafico_interactivo_from_dibujarValoresCartera_ESCALA.bmp"
 
     End Function
@@ -111,6 +117,8 @@ Public Module dibujar
         Graph.dibujarTasas(points, Graficos, interpolacionLineal, pointsExtra, pen)
 
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "curvaRendimientos.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "curvaRendimientos.bmp"
 
     End Function
@@ -130,6 +138,8 @@ Public Module dibujar
         End If
 
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "curvaFuturos.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        gr.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "curvaFuturos.bmp"
 
     End Function
@@ -163,6 +173,8 @@ Public Module dibujar
         nr = Rnd(1) * 1000
 
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "ReturnsGraph" & CStr(nr) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "ReturnsGraph" & CStr(nr) & ".bmp"
 
     End Function
@@ -187,6 +199,8 @@ Public Module dibujar
         graphVolatilidades.dibujarLineaRetornos(volatilities, volatilities, volatilities, Graficos, Pens.DarkMagenta, config, Nothing, DateTime.MinValue, DateTime.MinValue, maxVol, minVol, Nothing)
         graphVolatilidades.dibujarLineaVerticalByPrice(price, minVol, maxVol, Graficos, config)
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "VolSmile.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "VolSmile.bmp"
 
     End Function
@@ -198,6 +212,8 @@ Public Module dibujar
         GraphContable.dibujarMatrix(arr, Graficos, type)
         ' Fixed name, and pic is not set, so deleteLastFile never removes this file.
         imagen.Save(System.AppDomain.CurrentDomain.BaseDirectory + "matriz.bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return System.AppDomain.CurrentDomain.BaseDirectory + "matriz.bmp"
     End Function
     Public Function dibujarGraficoBarras(ByVal variablesOut As ArrayList, ByVal variablesIn As ArrayList, ByVal anos As ArrayList, ByVal valores As ArrayList, ByVal coloresOut As ArrayList, ByVal config As BarChartConfig) As Object
@@ -214,6 +230,8 @@ Public Module dibujar
         pic = System.AppDomain.CurrentDomain.BaseDirectory + "matriz" & (Rnd(1) * 10000).ToString.Replace(",", String.Empty).Replace(".", "") & ".bmp"
 
         imagen.Save(pic, System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return pic
     End Function
     Public Function dibujarHistograma(ByVal valores As System.Data.DataTable, ByVal config As histogramChartConfig) As Object
@@ -228,6 +246,8 @@ Public Module dibujar
         pic = System.AppDomain.CurrentDomain.BaseDirectory + "matriz" & (Rnd(1) * 10000).ToString.Replace(",", String.Empty).Replace(".", "") & ".bmp"
 
         imagen.Save(pic, System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return pic
     End Function
     Public Function dibujarGaussiana(ByVal desv As Double, ByVal mean As Double, ByVal conf As gaussChartConfig) As Object
@@ -242,6 +262,8 @@ Public Module dibujar
         pic = System.AppDomain.CurrentDomain.BaseDirectory + "matriz" & (Rnd(1) * 10000).ToString.Replace(",", String.Empty).Replace(".", "") & ".bmp"
 
         imagen.Save(pic, System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return pic
     End Function
     Public Function dibujarGraficoTorta(ByVal dt As System.Data.DataTable, ByVal conf As pieChartConfig) As Object
@@ -255,6 +277,8 @@ Public Module dibujar
         pic = System.AppDomain.CurrentDomain.BaseDirectory + "matriz" & (Rnd(1) * 10000).ToString.Replace(",", String.Empty).Replace(".", "") & ".bmp"
 
         imagen.Save(pic, System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return pic
     End Function
     Public Function dibujarPointGraph(ByVal dt1 As System.Data.DataTable, ByVal dt2 As System.Data.DataTable, ByVal value As String, ByVal conf As pointChartConfig, Optional hiperSpecialPoints As ArrayList = Nothing, Optional ByRef clickableObjects As System.Data.DataTable = Nothing) As Object
@@ -273,6 +297,8 @@ Public Module dibujar
         pic = System.AppDomain.CurrentDomain.BaseDirectory + "matriz" & (Rnd(1) * 10000).ToString.Replace(",", String.Empty).Replace(".", "") & ".bmp"
 
         imagen.Save(pic, System.Drawing.Imaging.ImageFormat.Bmp)
+        Graficos.Dispose()
+        imagen.Dispose()
         Return pic
     End Function
 
