@@ -19,8 +19,9 @@ Public Class graphUtils
     ''' </summary>
     Public Shared Function getColorImage(ByVal col As Color) As Bitmap
         Dim img As New Bitmap(25, 16)
-        Dim gr As Graphics = Graphics.FromImage(img)
-        gr.FillRectangle(New Pen(col).Brush, 0, 0, 25, 16)
+        Using gr As Graphics = Graphics.FromImage(img), br As New SolidBrush(col)
+            gr.FillRectangle(br, 0, 0, 25, 16)
+        End Using
 
         Return img
     End Function
