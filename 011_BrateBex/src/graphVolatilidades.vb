@@ -4,7 +4,7 @@ Public Class graphVolatilidades
     Public Shared Function dibujarVolatilidades(ByRef gr As Graphics, retornos As DataTable, config As ReturnsConfig, arrRetornos As ArrayList, functions As ArrayList, dtRangos As DataTable)
         Dim x As Integer
         ' Any value other than asc or desc, in any letter case, falls back to desc.
-        If LCase(config.orderReturns) <> "asc" And LCase(config.orderReturns) <> "desc" Then config.orderReturns = "desc"
+        If LCase(config.orderReturns) <> "asc" And LCase(config.orderReturns) <> "desc" Then config.orderReturns = "desc" Else config.orderReturns = LCase(config.orderReturns)
         If arrRetornos Is Nothing Then
             arrRetornos = New ArrayList()
         End If
@@ -83,7 +83,7 @@ Public Class graphVolatilidades
                     contadorArray += 1
                 Next
             End If
-            If config.volumen Then dibujarLineaRetornos(pointsVolumen, pointsVolumen, pointsVolumen, gr, Pens.Gold, config, arrRetornos, minFecha, maxFecha)
+            If config.volumen Then dibujarLineaRetornos(pointsVolumen, pointsVolumen, pointsVolumen, gr, Pens.Gold, config, Nothing, minFecha, maxFecha)
             If config.open Then dibujarLineaRetornos(pointsLow, pointsHigh, pointsOpen, gr, Pens.Blue, config, arrRetornos, minFecha, maxFecha)
             If config.max Then dibujarLineaRetornos(pointsLow, pointsHigh, pointsHigh, gr, Pens.Green, config, arrRetornos, minFecha, maxFecha)
             If config.min Then dibujarLineaRetornos(pointsLow, pointsHigh, pointsLow, gr, Pens.Orange, config, arrRetornos, minFecha, maxFecha)
@@ -102,7 +102,7 @@ Public Class graphVolatilidades
         For Each item As DataTable In x
             ' A non-zero row count converts to True, so empty tables are skipped.
             If item.Rows.Count Then
-                If item.Rows.Item(item.Rows.Count - 1).Item("fecha") < n Then
+                If IIf(y = "desc", item.Rows.Item(item.Rows.Count - 1).Item("fecha"), item.Rows.Item(0).Item("fecha")) < n Then
                     If y = "desc" Then
                         n = item.Rows.Item(item.Rows.Count - 1).Item("fecha")
                     Else
@@ -188,8 +188,7 @@ Public Class graphVolatilidades
         Dim max_y As Double
         Dim min_y As Double
         ' Without a table list the scale comes from the points' own Y values; otherwise it comes
-        ' from priceField across every table. Volume and overlays are therefore drawn on the price
-        ' scale.
+        ' from priceField across every table. Overlays are therefore drawn on the price scale.
         If arrRetornos Is Nothing Then
             min_y = getMaxMinPointF(False, False, pointsDraw) * config.lowerPricePercent
             max_y = getMaxMinPointF(True, False, pointsDraw) * config.upperPricePercent
@@ -209,6 +208,7 @@ Public Class graphVolatilidades
             point = draw
             Dim indexDtRango As Integer
             If Not dtRangos Is Nothing Then
+                indexRango = -1
                 indexDtRango = dtRangos.Rows.Count
                 For Each item As DataRow In dtRangos.Rows
                     indexDtRango -= 1
@@ -231,16 +231,16 @@ Public Class graphVolatilidades
             If minFecha = Nothing And maxFecha = Nothing Then
                 x = getXByPointF(point, max, min, IIf(config.showEjeY, config.StartXVolatilidades + 50, config.StartYVolatilidades), config.EndXVolatilidades)
             Else
-                x = getXByPointF(point, maxFechaInt, minFechaint, IIf(config.showEjeY, config.StartXVolatilidades + 50, config.StartYVolatilidades), config.EndXVolatilidades)
+                x = getXByPointF(point, maxFechaInt, minFechaint, IIf(config.showEjeY, config.StartXVolatilidades + 50, config.StartXVolatilidades), config.EndXVolatilidades)
             End If
 
 
             Dim PREN As Pen
             ' Date labels are kept at least 150 px apart.
             If x - actualX > 150 Then
-                If config.showEjeX Then
+                If config.showEjeX AndAlso Not arrRetornos Is Nothing Then
                     gr.DrawLine(New Pen(config.colorReturns), x, config.EndYVolatilidades - 15, x, config.EndYVolatilidades - 20)
-                    gr.DrawString(Format(CDate(arrRetornos.Item(0).Rows(arrRetornos.Item(0).Rows.Count - contadorArray).Item("fecha")), config.cFormatDate), New Font("Microsoft Sans Serif", 10, FontStyle.Bold, GraphicsUnit.Pixel), config.colorReturns, x - 24, config.EndYVolatilidades - 10)
+                    gr.DrawString(Format(CDate(arrRetornos.Item(arrRetornos.Count - 1).Rows(IIf(config.orderReturns = "asc", contadorArray, arrRetornos.Item(arrRetornos.Count - 1).Rows.Count - 1 - contadorArray)).Item("fecha")), config.cFormatDate), New Font("Microsoft Sans Serif", 10, FontStyle.Bold, GraphicsUnit.Pixel), config.colorReturns, x - 24, config.EndYVolatilidades - 10)
                 End If
                 actualX = x
 
@@ -256,7 +256,7 @@ Public Class graphVolatilidades
                     If lastColor <> indexRango Then
                         ' A range's label is drawn only when the next range begins, at the
                         ' position saved when the previous one started.
-                        If MPrimerLetrero <> 0 And NPrimerLetrero <> 0 Then gr.DrawString(dtRangos.Rows.Item(dtRangos.Rows.Count - indexRango).Item("nombre"), New Font("Times New Roman", 12, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, MPrimerLetrero, NPrimerLetrero)
+                        If MPrimerLetrero <> 0 And NPrimerLetrero <> 0 Then gr.DrawString(dtRangos.Rows.Item(dtRangos.Rows.Count - 1 - lastColor).Item("nombre"), New Font("Times New Roman", 12, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, MPrimerLetrero, NPrimerLetrero)
                         MPrimerLetrero = x
                         ' The label goes to the half of the chart away from the price: near the
                         ' top if the point is low, near the bottom otherwise.
@@ -278,7 +278,7 @@ Public Class graphVolatilidades
             contadorArray += 1
         Next
         ' Draws the label still pending for the last range reached.
-        If MPrimerLetrero <> 0 And NPrimerLetrero <> 0 Then gr.DrawString(dtRangos.Rows.Item(dtRangos.Rows.Count - indexRango - 1).Item("nombre"), New Font("Times New Roman", 12, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, MPrimerLetrero, NPrimerLetrero)
+        If MPrimerLetrero <> 0 And NPrimerLetrero <> 0 Then gr.DrawString(dtRangos.Rows.Item(dtRangos.Rows.Count - lastColor - 1).Item("nombre"), New Font("Times New Roman", 12, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, MPrimerLetrero, NPrimerLetrero)
         Return True
     End Function
 
@@ -361,7 +361,7 @@ Public Class graphVolatilidades
                 gr.DrawLine(PREN, IIf(config.showEjeY, config.StartXVolatilidades + 50, config.StartXVolatilidades), y, config.EndXVolatilidadesCuadricula, y)
                 If config.showEjeY Then
                     gr.DrawLine(New Pen(config.colorReturns, 3), config.StartXVolatilidades + 40, y, config.StartXVolatilidades + 47, y)
-                    Dim valorY As Object = getPriceByY(y, max, min, IIf(config.showEjeY, config.StartXVolatilidades + 50, config.StartYVolatilidades), IIf(config.showEjeX, config.EndYVolatilidades - 30, config.EndYVolatilidades))
+                    Dim valorY As Object = getPriceByY(y, max * config.upperPricePercent, min * config.lowerPricePercent, IIf(config.showEjeY, config.StartXVolatilidades + 50, config.StartYVolatilidades), IIf(config.showEjeX, config.EndYVolatilidades - 30, config.EndYVolatilidades))
                     gr.DrawString("$ " & Format(valorY, config.cFormatPrices), New Font("Microsoft Sans Serif", 10, FontStyle.Bold, GraphicsUnit.Pixel), config.colorReturns, config.StartXVolatilidades, y - 5)
                     MAXPrices -= 1
                 End If
