@@ -45,6 +45,7 @@ Public Class histogramGraph
     Private Shared Function calcularAltura(ByVal valor As Double, ByVal minValue As Double, ByVal maxValue As Double, ByVal config As histogramChartConfig) As Integer
         ' Heights are scaled against the maximum, not the range. Example: valor 0.5, max 2 and
         ' maxBarHeight 100 give 25 pixels.
+        If maxValue = 0 Then Return 0
         Dim perCent As Double = valor / maxValue
         Return perCent * config.maxBarHeight
     End Function
@@ -70,13 +71,15 @@ Public Class histogramGraph
         ' lines and the rest are beige.
         While tope <= 100
             If tope Mod 25 = 0 Then
-                Dim xPen As New Pen(Color.Black)
-                xPen.DashStyle = Drawing2D.DashStyle.Dot
-                gr.DrawLine(xPen, 0, tope, 1000, tope)
+                Using xPen As New Pen(Color.Black)
+                    xPen.DashStyle = Drawing2D.DashStyle.Dot
+                    gr.DrawLine(xPen, 0, tope, 1000, tope)
+                End Using
             ElseIf tope Mod 5 = 0 Then
-                Dim xPen As New Pen(Color.Beige)
-                xPen.DashStyle = Drawing2D.DashStyle.Dot
-                gr.DrawLine(xPen, 0, tope, 1000, tope)
+                Using xPen As New Pen(Color.Beige)
+                    xPen.DashStyle = Drawing2D.DashStyle.Dot
+                    gr.DrawLine(xPen, 0, tope, 1000, tope)
+                End Using
             End If
             tope += 1
         End While
