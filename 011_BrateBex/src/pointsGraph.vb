@@ -87,11 +87,15 @@ Public Class pointsGraph
                 Dim Font As New Font("Tahoma", 12, System.Drawing.FontStyle.Bold, GraphicsUnit.Pixel, 0, True)
                 Dim pen1 As New Pen(Color.FromArgb(0, 121, 158))
                 gr.DrawString(x.ejeYLabel, Font, pen1.Brush, tittleYPosX, tittleYPosY)
+                Font.Dispose()
+                pen1.Dispose()
             End If
             If x.ejeXLabel <> String.Empty Then
                 Dim Font As New Font("Tahoma", 12, System.Drawing.FontStyle.Bold, GraphicsUnit.Pixel, 0, True)
                 Dim pen1 As New Pen(Color.FromArgb(0, 121, 158))
                 gr.DrawString(x.ejeXLabel, Font, pen1.Brush, tittleX, tittleY)
+                Font.Dispose()
+                pen1.Dispose()
             End If
         End If
         Return True
