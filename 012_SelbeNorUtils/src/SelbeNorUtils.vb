@@ -128,10 +128,10 @@ Public Class SelbeNorUtils
                 valu = String.Empty
             Case Is = String.Empty
             Case Else
-                ' When the second-to-last character is a percent sign, it becomes a comma before
-                ' the remaining percent signs are stripped, so "12%5" turns into "12,5".
+                ' When the second-to-last character is a percent sign, it becomes a point before
+                ' the remaining percent signs are stripped, so "12%5" turns into "12.5".
                 If Right(valu, 2)(0) = "%" Then
-                    valu = Mid(valu, 1, Len(valu) - 2) & "," & valu(valu.Length - 1)
+                    valu = Mid(valu, 1, Len(valu) - 2) & "." & valu(valu.Length - 1)
                 End If
                 Return getNumberInCulture(Val(Replace(valu, "%", String.Empty, 1, -1, CompareMethod.Binary)))
         End Select
@@ -224,9 +224,14 @@ Public Class SelbeNorUtils
 
         'Obtenemos el stream del request
         Dim strm As System.IO.Stream = request.GetRequestStream()
-        strm.Write(bFile, 0, bFile.Length)
-        strm.Close()
-        strm.Dispose()
+        Try
+            strm.Write(bFile, 0, bFile.Length)
+        Finally
+            strm.Close()
+            strm.Dispose()
+        End Try
+        ' The response ends the transfer and throws if the server refused it.
+        request.GetResponse().Close()
         Return (ftpServer & strRemoteFileName)
     End Function
     ''' <summary>
