@@ -48,7 +48,7 @@ Partial Public Class Stats
 
         Dim returns As DataTable = Nothing
         CountReturnTransitions(dt, returns, corr, 0, 0)
-        Return Math.Sqrt(getVariance(dt, 1, dt.Rows.Count - 1, "return"))
+        Return Math.Sqrt(getVariance(dt, 1, dt.Rows.Count - 1, "ret"))
 
     End Function
 
@@ -67,7 +67,7 @@ Partial Public Class Stats
 
     Public Shared Function getMean(ByVal dt As DataTable, ByVal startIndex As Integer, ByVal endIndex As Integer, ByVal value As String)
 
-        If Not dt.Columns.Contains("return") Then
+        If Not dt.Columns.Contains("return") AndAlso Not dt.Columns.Contains("ret") Then
             Dim corr As New covarianceStructure
             corr.variable1 = "return"
             corr.variable2 = "return"
@@ -102,7 +102,7 @@ Partial Public Class Stats
         End If
 
         CountReturnTransitions(dt, benchmarkDt, corr, counter, counter2)
-        ComputeCovarianceSums(dt, benchmarkDt, corr, startIndex1, 0, counter, counter2)
+        ComputeCovarianceSums(dt, benchmarkDt, corr, startIndex1, startIndex2, counter, counter2)
 
 
     End Sub
@@ -118,7 +118,7 @@ Partial Public Class Stats
         ' Index is the first four digits of |x| with the point removed, so 1.2345 gives "1234",
         ' index 1234. The tiny offset added above makes even 0.5 print enough digits ("0500",
         ' index 500).
-        If x < 0.001 And x > -0.001 Then z = 0 Else z = Math.Abs(x).ToString.Replace(".", String.Empty).Replace("-", String.Empty).Substring(0, 4)
+        If x < 0.001 And x > -0.001 Then z = 0 Else z = Math.Abs(x).ToString(Globalization.CultureInfo.InvariantCulture).Replace(".", String.Empty).Replace("-", String.Empty).Substring(0, 4)
         Dim p As Double = NormTable.Item(z)
         ' The table holds values for |x| only, so a negative x uses symmetry: P(-x) = 1 - P(x).
         If x < 0 Then p = 1 - p
