@@ -31,6 +31,7 @@ Public Class laNacion
 
         Dim mc As String = EncodedStrings.DecodeString(1589978101)
         mcdataStocks = nortavikHttpDataUtils.getWeb(mc)
+        mdTbl = Nothing
         mdTbl = getStocks(key)
     End Sub
 
