@@ -71,20 +71,24 @@ Public Class nortavikHttpDataUtils
             req.Timeout = 10000
             req.UserAgent = "User-Agent: Mozilla/4.0 (Compatible; Windows NT 5.1; MSIE 6.0) (compatible; MSIE 6.0; Windows NT 5.1; .NET CLR 1.1.4322; .NET CLR 2.0.50727; OfficeLiveConnector.1.4; OfficeLivePatch.0.0)"
             Dim res As System.Net.WebResponse = req.GetResponse()
-            Dim sr As New System.IO.StreamReader(res.GetResponseStream)
-            Dim html As String = sr.ReadLine()
-            Dim temp As String = html
-            While temp IsNot Nothing
-                temp = sr.ReadLine()
-                html &= temp
-            End While
-            req = Nothing
-            res = Nothing
+            Using res
+                Dim sr As New System.IO.StreamReader(res.GetResponseStream)
+                Using sr
+                    Dim html As String = sr.ReadLine()
+                    Dim temp As String = html
+                    While temp IsNot Nothing
+                        temp = sr.ReadLine()
+                        html &= temp
+                    End While
+                    req = Nothing
+                    res = Nothing
 
-            sr.Dispose()
-            sr = Nothing
+                    sr.Dispose()
+                    sr = Nothing
 
-            Return html
+                    Return html
+                End Using
+            End Using
         Catch ex As Exception
             Return String.Empty
         End Try
@@ -101,35 +105,45 @@ Public Class nortavikHttpDataUtils
             req.Timeout = 10000
             req.UserAgent = "User-Agent: Mozilla/4.0 (Compatible; Windows NT 5.1; MSIE 6.0) (compatible; MSIE 6.0; Windows NT 5.1; .NET CLR 1.1.4322; .NET CLR 2.0.50727; OfficeLiveConnector.1.4; OfficeLivePatch.0.0)"
             Dim res As System.Net.WebResponse = req.GetResponse()
+            Using res
 
-            ' The buffer holds ContentLength + 1 bytes. An unknown length of -1 gives an empty
-            ' buffer and an empty file. A length beyond Integer range throws, and the call returns
-            ' String.Empty.
-            Dim returnValue(CInt(res.ContentLength)) As Byte
-            Dim iSize As Integer = returnValue.Length
-            Dim iRead As Integer
-            iRead = 0
-            Dim stream As System.IO.Stream = res.GetResponseStream
-            While iSize > 0
-                ' Reading stops when the buffer is full or the stream returns 0. Only iRead bytes
-                ' are written, so a shorter body leaves no trailing zeros.
-                Dim read As Integer = stream.Read(returnValue, iRead, iSize)
-                If read = 0 Then
-                    Exit While
-                End If
-                iRead += read
-                iSize -= read
-                ' Reports the running total after each chunk; every chunk then adds a 100 ms
-                ' pause.
-                RaiseEvent downloadProgress(res.ContentLength, iRead)
-                Thread.Sleep(100)
-            End While
-            Dim fs As New FileStream(destination, FileMode.Create)
-            fs.Write(returnValue, 0, iRead)
-            stream.Close()
-            fs.Close()
-            req = Nothing
-            res = Nothing
+                ' The buffer holds ContentLength + 1 bytes. An unknown length of -1 starts with an
+                ' empty buffer that grows as data arrives. A length beyond Integer range throws, and
+                ' the call returns String.Empty.
+                Dim returnValue(CInt(res.ContentLength)) As Byte
+                Dim iSize As Integer = returnValue.Length
+                Dim iRead As Integer
+                iRead = 0
+                Dim stream As System.IO.Stream = res.GetResponseStream
+                Using stream
+                    While iSize > 0 OrElse res.ContentLength < 0
+                        If iSize = 0 Then
+                            ReDim Preserve returnValue(returnValue.Length * 2)
+                            iSize = returnValue.Length - iRead
+                        End If
+                        ' Reading stops when a buffer of known length is full or the stream returns 0.
+                        ' Only iRead bytes are written, so a shorter body leaves no trailing zeros.
+                        Dim read As Integer = stream.Read(returnValue, iRead, iSize)
+                        If read = 0 Then
+                            Exit While
+                        End If
+                        iRead += read
+                        iSize -= read
+                        ' Reports the running total after each chunk; every chunk then adds a 100 ms
+                        ' pause.
+                        RaiseEvent downloadProgress(res.ContentLength, iRead)
+                        Thread.Sleep(100)
+                    End While
+                    Dim fs As New FileStream(destination, FileMode.Create)
+                    Using fs
+                        fs.Write(returnValue, 0, iRead)
+                        stream.Close()
+                        fs.Close()
+                    End Using
+                End Using
+                req = Nothing
+                res = Nothing
+            End Using
         Catch ex As Exception
             Return String.Empty
         End Try
@@ -208,6 +222,7 @@ Public Class nortavikHttpDataUtils
         ' the culture's decimal separator. Any exception gives Nothing.
         Try
             Dim posLabelStart As Integer = getPosLabel(data, label)
+            If posLabelStart = 0 Then Return Nothing
             Dim startValuePos As Integer
             startValuePos = posLabelStart + IIf(offset <> 0, offset, Len(label) - 2)
             Dim posEnd As Integer
