@@ -25,6 +25,7 @@ Public Class ForexReturnsUC
     End Sub
 
     Private Sub BarTickers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles BarTickers.DragDrop
+        If e.Data.GetData(GetType(toolboxItemUC)) Is Nothing Then Exit Sub
         Dim droppedButton As SelbeNorUserControls.buttonToolbox = CType(e.Data.GetData(GetType(toolboxItemUC)).buttonType, SelbeNorUserControls.buttonToolbox)
 
         Dim symbol As String = String.Empty
