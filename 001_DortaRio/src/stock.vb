@@ -63,11 +63,12 @@ Public Class stock
     End Function
 
     ''' <summary>
-    ''' Does not depend on _long, and gives 0 when payoff is True.
+    ''' The entry leg of getCashflow: the buy price plus commission, paid long and received short.
+    ''' Gives 0 when payoff is True.
     ''' </summary>
     Public Overrides Function getCashflowNow(Optional ByVal payoff As Boolean = False) As Double
-        Dim A As Double = -precioCompra
-        Return CType(IIf(Not payoff, ((A + getComision(precioCompra)) * cantidad), 0), Double)
+        Dim A As Double = IIf(Me._long, -1, 1) * (precioCompra + getComision(precioCompra))
+        Return CType(IIf(Not payoff, (A * cantidad), 0), Double)
     End Function
 
     ''' <summary>
@@ -431,6 +432,9 @@ Public Class stock
             If Not (covarianceParamsUsed.startDate = params.startDate And covarianceParamsUsed.endDate = params.endDate) Then
                 setParams = True
                 covarianceParamsUsed = params
+                ' Both tables belong to the old dates, so the one not loaded now reloads when asked.
+                _returnsOnMemoryWithDateParams = Nothing
+                _returnsBenchMarkOnMemoryWithDateParams = Nothing
             End If
         End If
 
