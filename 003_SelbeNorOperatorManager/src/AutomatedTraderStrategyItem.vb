@@ -171,11 +171,9 @@ Public Class AutomatedTraderStrategyItem
             For Each action As NortavikAction In ti.actions
                 str += action.getEnglishDescription
             Next
-            ' Returns after the first instruction, so later instructions never appear in the text.
-            ' With no instructions the result is empty.
-            Return str
         Next
-        Return String.Empty
+        ' Each later instruction follows after " AND ". With no instructions the result is empty.
+        Return str
     End Function
 
 End Class

@@ -58,7 +58,11 @@ Public Class OperatorManagerTests
         ti.conditions.Add(cond)
         ti.actions.Add(New NortavikAction("GOOG", 0, "SMS", 0) With {.phoneNumber = "5550100"})
         Dim st As New AutomatedTraderStrategyItem With {.tradingInstructions = New ArrayList From {ti}}
-        Assert.Equal("WHEN Adjusted close: GOOG greater than 100 and Adjusted close: IBM smaller than 50, Enviar SMS a al numero 5550100", st.getEnglish())
+        Dim one As String = "Adjusted close: GOOG greater than 100 and Adjusted close: IBM smaller than 50, Enviar SMS a al numero 5550100"
+        Assert.Equal("WHEN " & one, st.getEnglish())
+        ' A second instruction follows the first.
+        st.tradingInstructions.Add(ti)
+        Assert.Equal("WHEN " & one & " AND " & one, st.getEnglish())
         Assert.Equal("False", cond.operar(New Hashtable From {{"date", DortaRioTests.d}}))
     End Sub
 
