@@ -1,7 +1,7 @@
 Imports SelbeNorUtils
 Imports BrateBex
 ''' <summary>
-''' Drop target that places a marker per dropped bond and, once three markers are present, draws a
+''' Drop target that places a marker per dropped bond and, once four markers are present, draws a
 ''' fitted cubic curve as the background image.
 ''' </summary>
 Public Class BondRatesCurve
@@ -38,8 +38,9 @@ Public Class BondRatesCurve
         bt.Left = toScreenCoordHorizontal(bono)
         AddHandler bt.deleteItem, AddressOf deleteTickerOnGraph
         Controls.Add(bt)
-        ' Fitting and drawing only run once three or more markers are present.
-        If Controls.Count >= 3 Then
+        ' Fitting and drawing only run once four or more markers are present, as a cubic has four
+        ' coefficients.
+        If Controls.Count >= 4 Then
             graph()
         End If
 
@@ -55,8 +56,8 @@ Public Class BondRatesCurve
             i = i + 1
         Next
 
-        ' Below three markers the curve image is cleared instead of refitted.
-        If Controls.Count < 3 Then
+        ' Below four markers the curve image is cleared instead of refitted.
+        If Controls.Count < 4 Then
             BackgroundImage = Nothing
         Else
             graph()
