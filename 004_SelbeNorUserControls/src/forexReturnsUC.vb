@@ -84,10 +84,10 @@ Public Class ForexReturnsUC
 #Region "STARTS"
     Private Sub start(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        currentFunctionsOnChart.Add("ema,20")
-        currentFunctionsOnChart.Add("ema,30")
-        currentFunctionsOnChart.Add("ema,100")
-        currentFunctionsOnChart.Add("ema,200")
+        currentFunctionsOnChart.Add("EMA,20," + colors(1))
+        currentFunctionsOnChart.Add("EMA,30," + colors(2))
+        currentFunctionsOnChart.Add("EMA,100," + colors(3))
+        currentFunctionsOnChart.Add("EMA,200," + colors(4))
         currentFunctionCharts.Add("EURUSD")
         colorIndex = 5 ' el cero es blanco ya para el precio
         ' fillCombos must run before calculateReturns, which reads the selected periodicity; it
