@@ -170,7 +170,7 @@ Public Class CarteraTradingDinamico
                 ' one: Stats' table overloads need a "return" column that dtResults lacks.
                 If Stats.NormTable.Count = 0 Then Stats.loadNormDist()
                 Dim z As Double = (Stats.NormTable.Cast(Of Double).Count(Function(p) p < CDbl(parameters("probability"))) + 1) / 1000
-                Dim changes As New ArrayList(Me.dtResults.Rows.Cast(Of DataRow).Take(Me.dtResults.Rows.Count + CInt(parameters("lag"))).Select(Function(r) CDbl(r("change"))).ToArray())
+                Dim changes As New ArrayList(Me.dtResults.Rows.Cast(Of DataRow).Take(Me.dtResults.Rows.Count - Math.Abs(CInt(parameters("lag")))).Select(Function(r) CDbl(r("change"))).ToArray())
                 Return parameters("dineroAcumulado") * z * Stats.getStDev(changes)
             Case Else
                 ' An unknown name returns 0.
@@ -385,11 +385,12 @@ Public Class CarteraTradingDinamico
 
     ''' <summary>
     ''' Window of rows lim1..lim2 in dtResults. With 20 rows, lag 0 and 5 observations, it covers
-    ''' rows 15 to 19. The result is 0 when the window falls outside the rows.
+    ''' rows 15 to 19; lag 1 or -1 ends it a row earlier, as the sign of lag is ignored (see
+    ''' getVariable). The result is 0 when the window falls outside the rows.
     ''' </summary>
     Public Function getStDev(ByVal observations As Integer, ByVal lag As Integer, ByVal variable As String) As Double
-        Dim lim2 As Integer = Me.dtResults.Rows.Count + lag - 1
-        Dim lim1 As Integer = Me.dtResults.Rows.Count + lag - observations
+        Dim lim2 As Integer = Me.dtResults.Rows.Count - Math.Abs(lag) - 1
+        Dim lim1 As Integer = Me.dtResults.Rows.Count - Math.Abs(lag) - observations
 
         If Me.DTdailyReturns.Rows.Count > lim2 And lim2 >= 0 And lim1 >= 0 Then
             Return Stats.getStDev(Me.dtResults, lim1, lim2, variable)

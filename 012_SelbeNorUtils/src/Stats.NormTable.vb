@@ -1,7 +1,7 @@
 Partial Public Class Stats
     ''' <summary>
     ''' Fills the shared NormTable with values of the standard normal cumulative distribution, P(Z ≤
-    ''' z), on a grid of thousandths. The method makes 4340 Add calls in a fixed order, and the
+    ''' z), on a grid of thousandths. The method makes 4339 Add calls in a fixed order, and the
     ''' position of each value is what ties it to its z. Index 0 holds z = 0.001, and each later
     ''' index is one thousandth higher. The first entries therefore follow index = 1000·z − 1. For
     ''' example, z = 1.000 sits at index 999 and z = 0.500 at index 499. Reordering, inserting or
@@ -3063,7 +3063,6 @@ Partial Public Class Stats
         ' Index 2999, z = 3.000. The value is 0.998650101968369, so the band −3..3 holds 2 ·
         ' 0.998650101968369 − 1 = 0.997300203936738 of the mass, the three-sigma 99.73%.
         NormTable.Add(0.998650101968369)
-        NormTable.Add(0.99865010196837)
         NormTable.Add(0.998654527174915)
         NormTable.Add(0.998658939121323)
         NormTable.Add(0.99866333784293)

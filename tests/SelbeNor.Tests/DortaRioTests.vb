@@ -107,6 +107,11 @@ Public Class DortaRioTests
         c.tickMonitor(tickers)
         c.closeDay(d)
         Assert.Equal(1000 * 1.645 * (60 / 36 / 12 + 65 / 39 / 13) / Math.Sqrt(2), c.getValueOfVariable("varOnMoney", Ht("lag", 0, "probability", 0.95, "dineroAcumulado", 1000)), 9)
+        ' A third day, which lag 1 leaves out. At 99.9 % z is 3.091, the first z with P(Z <= z) >= 0.999.
+        m.AutomatedTradingMonitorAddReturn(New stockReturn(13, 13, 13, 13, 13, d, 1, 0))
+        c.tickMonitor(tickers)
+        c.closeDay(d)
+        Assert.Equal(1000 * 3.091 * (60 / 36 / 12 + 65 / 39 / 13) / Math.Sqrt(2), c.getValueOfVariable("varOnMoney", Ht("lag", 1, "probability", 0.999, "dineroAcumulado", 1000)), 9)
     End Sub
 
     <Fact>
