@@ -28,11 +28,11 @@ Public Class YahooDataSource
     Public optionsData As String
     Dim datayc As String
     ''' <summary>
-    ''' Both getData and getDataOptions write this field, and getPrice and getOptions read it.
-    ''' Loading options for a second ticker therefore changes the ticker getPrice looks for
-    ''' inside the quote page loaded earlier.
+    ''' getData writes this field and getPrice reads it; getDataOptions keeps its own ticker in
+    ''' _optionsTicker for getOptions.
     ''' </summary>
     Public _tick As String
+    Dim _optionsTicker As String
     Public historicReturnsData As String
     Public newsData As String
     Public indexesData As String
@@ -440,7 +440,7 @@ Public Class YahooDataSource
         If key <> nortavikHttpDataUtils.getKey() Then Throw New Exception(EncodedStrings.DecodeString(1589981468))
         Dim url As String = EncodedStrings.DecodeString(1589974230) & ticker
         optionsData = nortavikHttpDataUtils.getWeb(url)
-        _tick = ticker
+        _optionsTicker = ticker
     End Sub
 
     Public Function getOptions(filterBidAsk As Boolean, key As String) As Data.DataSet Implements NortavikHttpOptions.getOptions
@@ -470,10 +470,11 @@ Public Class YahooDataSource
         End Try
 
         ' n is the start of the chain section. The first row label, built from the uppercased
-        ' _tick, is searched from there, and N2 marks where the second group of rows begins.
+        ' _optionsTicker, is searched from there, and N2 marks where the second group of rows
+        ' begins.
         Dim n As Object = nortavikHttpDataUtils.getPosLabel(optionsData, EncodedStrings.DecodeString(1589974177), 1)
 
-        N1 = nortavikHttpDataUtils.getPosLabel(optionsData, EncodedStrings.DecodeString(1589974192) & _tick.ToUpper & EncodedStrings.DecodeString(1589974104), n)
+        N1 = nortavikHttpDataUtils.getPosLabel(optionsData, EncodedStrings.DecodeString(1589974192) & _optionsTicker.ToUpper & EncodedStrings.DecodeString(1589974104), n)
         N2 = nortavikHttpDataUtils.getPosLabel(optionsData, EncodedStrings.DecodeString(1589974122), 1)
 
         memu = String.Empty
@@ -528,7 +529,7 @@ Public Class YahooDataSource
             ' With filterBidAsk True a row is kept only when both quote values were found.
             ' With False every row is kept, including ones with empty quotes.
             If (meib <> String.Empty And memc <> String.Empty) Or filterBidAsk = False Then dt.Rows.Add(r)
-            N1 = nortavikHttpDataUtils.getPosLabel(optionsData, EncodedStrings.DecodeString(1589974192) & _tick.ToUpper & EncodedStrings.DecodeString(1589974104), m)
+            N1 = nortavikHttpDataUtils.getPosLabel(optionsData, EncodedStrings.DecodeString(1589974192) & _optionsTicker.ToUpper & EncodedStrings.DecodeString(1589974104), m)
         Loop
         ds.Tables.Add(dt)
         Return ds
