@@ -105,11 +105,11 @@ Public Class NodoBinomial
             ' Delta shares plus the bond reproduce the up child's value.
             delta = (nsUp.NodeValue - nsDw.NodeValue) / (nsUp.SpotPrice - nsDw.SpotPrice)
             bond = (nsUp.NodeValue - (nsUp.SpotPrice * delta)) / r
-            If pAmericano Then
+            If pAmericano AndAlso Not barreraActiva Then
                 Dim ValorEjercer As Double = der.getCashflow(SpotPrice, True, True)
 
-                ' Exercise replaces the value only when it pays more. Fejercido keeps the exercise
-                ' value either way.
+                ' Exercise replaces the value only when it pays more, and a knocked-out node stays
+                ' at 0. Fejercido keeps the exercise value either way.
                 If NodeValue < ValorEjercer Then
                     ejercido = True
                     NodeValue = ValorEjercer
@@ -125,6 +125,10 @@ Public Class NodoBinomial
         Else
 
             NodeValue = der.getCashflow(SpotPrice, True, True)
+            If Not barrera Is Nothing AndAlso SpotPrice < barrera.limit Then
+                NodeValue = 0
+                barreraActiva = True
+            End If
             If pAmericano Then
                 If NodeValue > 0 Then
                     ejercido = True
