@@ -32,10 +32,11 @@ Public Class Portfolio
         Dim yahoo As New yahoo
         Dim result As Double = 0
         Dim changeTotal As Double = 0
-        ' Each component counts for one fifth, whatever its real weight. For example, changes of 2
-        ' and 3 give 0.4 + 0.6 = 1.0.
-        Dim ponderation As Double = 1 / 5
+        ' Each component counts by its weight in the portfolio. For example, changes of 2 and 3 with
+        ' weights of 60 and 40 give 1.2 + 1.2 = 2.4.
+        Dim ponderation As Double
         For Each drow As DataRow In Me.getComponents.Rows
+            ponderation = drow("Ponderacion") / 100
             yahoo.getData(Trim(drow("Ticker")), utils.getKey())
             changeTotal = yahoo.getChange(utils.getKey())
 
