@@ -13,7 +13,7 @@ Public Class StockSimulatorDAL
         ' The ticker is used as a LIKE pattern. Quotes are doubled, but % and _ still match as
         ' wildcards.
         sqlString = "select " & IIf(max, "MAX", "MIN") & "(sr_date) FROM Stock_Return where sr_ticker like '" + Replace(ticker, "'", "''") + "'"
-        sqlString = sqlString & IIf(max, " AND sd_date <> '2999-12-31'", String.Empty)
+        sqlString = sqlString & IIf(max, " AND sr_date <> '2999-12-31'", String.Empty)
         Dim dt As DataTable
         dt = consulta(sqlString).Tables(0)
         ' MAX and MIN always yield one row, and that value is null when nothing matches, so the caller

@@ -25,7 +25,7 @@ CREATE TABLE operationDates (portfolio int NOT NULL, dateIndex int NOT NULL, fec
 CREATE TABLE nav ([date] datetime NOT NULL);
 CREATE TABLE returns_view (ticker varchar(20) NOT NULL, [day] datetime NOT NULL, [year] int NOT NULL, [month] int NOT NULL, [return] float NULL, wd int NOT NULL);
 CREATE TABLE bonos_cartera_v (ticker varchar(20) NOT NULL);
-CREATE TABLE Stock_Return (sr_ticker varchar(20) NOT NULL, sr_date datetime NOT NULL, sd_date datetime NOT NULL DEFAULT GETDATE());
+CREATE TABLE Stock_Return (sr_ticker varchar(20) NOT NULL, sr_date datetime NOT NULL);
 CREATE TABLE Stock_Data (sd_ticker varchar(20) NOT NULL, sd_type varchar(20) NOT NULL, sd_date datetime NOT NULL);
 CREATE TABLE VariablesDefinidas (idVariable int IDENTITY(1,1) PRIMARY KEY, NombreVariable nvarchar(100) NOT NULL, TipoVariable nvarchar(50) NULL);
 CREATE TABLE DatosVariablesDefinidas (idVaribleDefinida int NOT NULL, FechaDato nvarchar(50) NULL, Valor nvarchar(100) NULL);

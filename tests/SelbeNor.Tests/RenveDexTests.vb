@@ -83,8 +83,8 @@ Public Class RenveDexTests
     <Fact>
     Public Sub StockSimulatorDateLimits()
         Run("INSERT INTO Stock_Return (sr_ticker, sr_date) VALUES ('J10', '2021-03-09'), ('J10', '2021-03-05')")
-        ' The last date leaves out rows marked with the sd_date 2999-12-31.
-        Run("INSERT INTO Stock_Return (sr_ticker, sr_date, sd_date) VALUES ('J10', '2021-03-12', '2999-12-31')")
+        ' The last date leaves out the date 2999-12-31.
+        Run("INSERT INTO Stock_Return (sr_ticker, sr_date) VALUES ('J10', '2999-12-31')")
         Assert.Equal({"2021.03.05", "2021.03.09"}, {StockSimulatorDAL.getMinDateReturnByTicker("J10"), StockSimulatorDAL.getMaxDateReturnByTicker("J10")})
         Run("INSERT INTO Stock_Data (sd_ticker, sd_type, sd_date) VALUES ('J10', '2011', '2011-02-01'), ('J10', '2011', '2011-06-30')")
         Assert.Equal({CStr(#2/1/2011#), CStr(#6/30/2011#)}, {StockSimulatorDAL.getMinDateDataByTicker("J10", "2011"), StockSimulatorDAL.getMaxDateDataByTicker("J10", "2011")})
