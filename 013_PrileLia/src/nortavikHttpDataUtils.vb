@@ -6,7 +6,7 @@ Imports System.Threading
 ''' InStr: 1-based, with 0 meaning not found.
 ''' </summary>
 Public Class nortavikHttpDataUtils
-    Public Shared Function getWebText(ByVal url As String, ByVal byRefOriginalHtml As String) As String
+    Public Shared Function getWebText(ByVal url As String, ByRef byRefOriginalHtml As String) As String
 
         Dim html As String = getWeb(url)
         byRefOriginalHtml = html

@@ -30,7 +30,9 @@ Public Class HttpDataUtilsTests
     Public Sub GetWebTextKeepsOnlyTheLongTagsWithoutLinks()
         Dim longTag As String = "<div class=""" & New String("x"c, 70) & """>"
         Dim page As String = "<html>" & longTag & "<b>short</b><a href=""" & New String("y"c, 70) & """>&nbsp;$5</html>"
-        Dim text As String = nortavikHttpDataUtils.getWebText(Serve(page), Nothing)
+        Dim html As String = String.Empty
+        Dim text As String = nortavikHttpDataUtils.getWebText(Serve(page), html)
+        Assert.Equal(page, html)
         Assert.Contains("div class=", text)
         Assert.DoesNotContain("href", text)
         Assert.DoesNotContain("short", text)
