@@ -123,6 +123,9 @@ Public Class panelStocksUC
         Me.panStocks.Controls.Clear()
         cont = 0
         For Each obj In stocks
+            ' The view buttons call this, so each item takes the new type before it is placed.
+            DirectCast(obj, panelStocksItemUC).type = type
+            DirectCast(obj, panelStocksItemUC).configureType()
             positionate(obj, cont)
             Me.panStocks.Controls.Add(obj)
             cont += 1
@@ -308,8 +311,6 @@ Public Class panelStocksUC
 
     Private Sub cmdListado_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdListado.Click
         panStocks.Controls.Clear()
-        ' The type is only applied to items created afterwards or on reDraw. filPanStocks does not
-        ' reconfigure existing items.
         type = panelStockItemType.list
         colsPerRow = 3
         cont = 0

@@ -44,6 +44,8 @@ Public Class UserControlsTests
             F(Of Button)(tiles(0), "cmdCerrar").PerformClick()
             Assert.Equal({0, 154}, stocks.Controls.Cast(Of panelStocksItemUC).Select(Function(t) t.Left))
             F(Of Button)(panel, "cmdListado").PerformClick()
+            ' The tiles already shown take the list layout too.
+            Assert.Equal({299, 299}, stocks.Controls.Cast(Of panelStocksItemUC).Select(Function(t) t.Width))
             panel.addTicker("GOOG")
             panel.addTicker("^GDAXI")
             Dim last As panelStocksItemUC = stocks.Controls.Cast(Of panelStocksItemUC).Last()
