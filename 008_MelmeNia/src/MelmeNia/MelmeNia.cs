@@ -62,12 +62,13 @@ namespace MelmeNia
                 while (tickerEnumerator.MoveNext())
                 {
                     DortaRio.stock current = (DortaRio.stock)tickerEnumerator.Current;
-                    this.tickerThread = new Thread(new ThreadStart(this.monitorTicker));
+                    // A local per worker: rounds that overlap do not share it.
+                    Thread tickerThread = new Thread(new ThreadStart(this.monitorTicker));
                     // The worker learns its ticker only from the thread name, so the name must be
                     // the exact ticker string.
-                    this.tickerThread.Name = current.ticker ;
-                    workers.Add(this.tickerThread);
-                    this.tickerThread.Start();
+                    tickerThread.Name = current.ticker ;
+                    workers.Add(tickerThread);
+                    tickerThread.Start();
                     this.threadsOnline++;
                 }
                 tickers.Clear();
