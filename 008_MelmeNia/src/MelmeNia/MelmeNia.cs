@@ -125,21 +125,21 @@ namespace MelmeNia
             double open = 0.0;
             if ((gateway.price != null) && (gateway.price != string.Empty))
             {
-                // A leading dollar sign is stripped before parsing; other non-numeric text makes
-                // Convert throw on this worker thread.
-                price = Convert.ToDouble(gateway.price.Replace("$", ""));
+                // A leading dollar sign is stripped before parsing; other non-numeric text leaves
+                // 0, which counts as a failed fetch below.
+                double.TryParse(gateway.price.Replace("$", ""), out price);
             }
             if ((gateway.volume != null) && (gateway.volume != string.Empty))
             {
-                volume = Convert.ToDouble(gateway.volume);
+                double.TryParse(gateway.volume, out volume);
             }
             if ((gateway.change != null) && (gateway.change != string.Empty))
             {
-                change = Convert.ToDouble(gateway.change.Replace("$", ""));
+                double.TryParse(gateway.change.Replace("$", ""), out change);
             }
             if ((gateway.open != null) && (gateway.open != string.Empty))
             {
-                open = Convert.ToDouble(gateway.open.Replace("$", ""));
+                double.TryParse(gateway.open.Replace("$", ""), out open);
             }
             // A price of zero is treated as a failed fetch rather than a real quote.
             if (price != 0.0)
