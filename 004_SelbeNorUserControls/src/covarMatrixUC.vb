@@ -19,7 +19,8 @@ Public Class covarMatrixUC
     Private Sub covarMatrixUC_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
 
         ' The ticker must be in the list before fill, which rebuilds the whole matrix from it. The
-        ' white background undoes the highlight set on drag enter.
+        ' white background undoes the highlight set on drag enter. A drop without text adds nothing.
+        If e.Data.GetData(GetType(String)) Is Nothing Then Exit Sub
         If Not Me.tickers.Contains(e.Data.GetData(GetType(String))) Then Me.tickers.Add(e.Data.GetData(GetType(String)))
         Me.fill(currType)
         Me.BackColor = Color.White
@@ -196,6 +197,7 @@ Public Class covarMatrixUC
 
 
     Private Sub panMatrix_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panMatrix.DragDrop
+        If e.Data.GetData(GetType(String)) Is Nothing Then Exit Sub
         If Not Me.tickers.Contains(e.Data.GetData(GetType(String))) Then Me.tickers.Add(e.Data.GetData(GetType(String)))
         Me.fill(currType)
         Me.BackColor = Color.White

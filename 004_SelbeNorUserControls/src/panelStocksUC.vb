@@ -330,7 +330,8 @@ Public Class panelStocksUC
 
     Private Sub colocarItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles panStocks.DragDrop
 
-        ' Only string data is read from the drop.
+        ' Only string data is read from the drop; a drop without text, such as files, adds nothing.
+        If e.Data.GetData(GetType(System.String)) Is Nothing Then Exit Sub
         addTicker(e.Data.GetData(GetType(System.String)))
     End Sub
 

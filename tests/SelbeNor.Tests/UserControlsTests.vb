@@ -28,6 +28,9 @@ Public Class UserControlsTests
             Dim stocks As Panel = F(Of Panel)(panel, "panStocks")
             GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(stocks,
                 {New DragEventArgs(New DataObject("GOOG"), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+            ' A drop that carries no text, such as files, adds nothing.
+            GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(stocks,
+                {New DragEventArgs(New DataObject(DataFormats.FileDrop, {"a.txt"}), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
             panel.addTicker("EUR/USD")
             Dim tiles = stocks.Controls.Cast(Of panelStocksItemUC).ToList()
             Assert.Equal({"BBVA.MC", "GOOG", "EUR/USD"}, tiles.Select(Function(t) t.ticker))
