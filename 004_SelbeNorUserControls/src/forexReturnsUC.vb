@@ -45,11 +45,13 @@ Public Class ForexReturnsUC
                 ' Any button other than EMA and SMA is treated as a currency pair here.
                 fxId = droppedButton
         End Select
+        ' A cancelled prompt stores nothing. The entry is split on commas, so a decimal comma in
+        ' the period is kept as a dot, which EMA and RSI turn back into a comma.
+        If symbol <> String.Empty AndAlso title = String.Empty Then Exit Sub
+        title = title.Replace(",", ".")
 
         If symbol <> String.Empty Then
-            ' Entries take the form "NAME,period,colorName", e.g. "EMA,20,Red". The period must
-            ' not contain a comma, since the entry is split on commas and the third field is read
-            ' as a color name.
+            ' Entries take the form "NAME,period,colorName", e.g. "EMA,20,Red".
             currentFunctionsOnChart.Add(symbol + "," + title + "," + colors(colorIndex))
         Else
             ' Only one pair is charted at a time, so a dropped pair replaces the current one.
