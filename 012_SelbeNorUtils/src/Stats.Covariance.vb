@@ -15,8 +15,10 @@ Partial Public Class Stats
             AlignRows(dtReturns1, dtReturns2, t0Stock, t0Benchmark, corr)
             corr.startIndex1 = t0Stock
             corr.startIndex2 = t0Benchmark
-            ' endRow1 and endRow2 start at 0 and come back as the rows where counting stopped; they
-            ' bound the ranges used next.
+            ' endRow1 and endRow2 start at the aligned rows, so the moves are paired by date, and
+            ' come back as the rows where counting stopped; they bound the ranges used next.
+            endRow1 = t0Stock
+            endRow2 = t0Benchmark
             CountReturnTransitions(dtReturns1, dtReturns2, corr, endRow1, endRow2)
             ComputeCovarianceSums(dtReturns1, dtReturns2, corr, t0Stock, t0Benchmark, endRow1, endRow2)
         End If

@@ -22,6 +22,22 @@ Public Class StatsTests
         Assert.Equal(8.0 / 3, Stats.getVariance(dt, 0, 3, "return"), 10)
         Assert.Equal(Math.Sqrt(8.0 / 3), Stats.getStDev(dt, 0, 3, "return"), 10)
     End Sub
+
+    <Fact>
+    Public Sub CovarianceCountsMovesFromTheFirstSharedDate()
+        ' The benchmark starts a day earlier; from 2 January both go up, down, up.
+        Dim series = Function(first As Integer, values As Double())
+                         Dim dt As New DataTable
+                         dt.Columns.Add("date", GetType(Date))
+                         dt.Columns.Add("v", GetType(Double))
+                         For i = 0 To values.Length - 1 : dt.Rows.Add(New Date(2021, 1, first + i), values(i)) : Next
+                         Return dt
+                     End Function
+        Dim corr As New covarianceStructure With {.variable1 = "v", .variable2 = "v"}
+        Stats.getCovariance(series(2, {100, 110, 99, 108.9}), series(1, {50, 100, 110, 99, 108.9}), corr)
+        Assert.Equal({1, 0, 0, 2}, {corr.matrixSubas(0, 0), corr.matrixSubas(0, 1), corr.matrixSubas(1, 0), corr.matrixSubas(1, 1)})
+        Assert.Equal(1.0, corr.correlation, 9)
+    End Sub
 End Class
 
 Public Class SelbeNorUtilsTests
