@@ -497,6 +497,10 @@ Public Class stock
     End Function
     Public Function getRetornosHistogramDistribution(Optional ByVal firstDate As String = "", Optional ByVal endDate As String = "") As Object
         Dim criteria As String = String.Empty
+        ' Returns are measured over the whole history; only the rows from firstDate to endDate are
+        ' counted.
+        If firstDate <> String.Empty Then criteria = My.Resources.[date] & " >= #" & SelbeNorUtils.SelbeNorUtils.getDateFromString(firstDate).ToString("yyyy-MM-dd") & "#"
+        If endDate <> String.Empty Then criteria &= IIf(criteria = String.Empty, "", " AND ") & My.Resources.[date] & " <= #" & SelbeNorUtils.SelbeNorUtils.getDateFromString(endDate).ToString("yyyy-MM-dd") & "#"
         Dim returns As DataTable = Me.getReturns(False)
         Dim rows As DataRow() = returns.Select(criteria)
 

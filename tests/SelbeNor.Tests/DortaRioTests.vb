@@ -43,6 +43,9 @@ Public Class DortaRioTests
         Dim h As DataTable = s.getRetornosHistogramDistribution()
         Assert.Equal(15, h.Rows.Count)
         Assert.Equal("1 0 0 0 0 0 0 0 0 1 0 0 0 0 1", String.Join(" ", h.Rows.Cast(Of DataRow).Select(Function(r) r("count"))))
+        ' From 6 to 7 March: -0.0476 and 0.05 only.
+        h = s.getRetornosHistogramDistribution("2021-03-06", "2021-03-07")
+        Assert.Equal({"-4", "5"}, {CStr(h.Rows(0)("bin")), CStr(h.Rows(h.Rows.Count - 1)("bin"))})
         ' Base 100 against the newest close, oldest first.
         Dim b As DataTable = s.getRetornosBase100()
         Assert.Equal(100 / 1.1, CDbl(b.Rows(0)("precio")), 6)
